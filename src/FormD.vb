@@ -1,0 +1,396 @@
+Public Class FormD
+    Public Einstellungen As cEinstellungen
+    Public DGV As cDGVDrucken
+    Public FormKopfText As String
+    Public ps As Printing.PaperSize
+    Public var As cVarDrucken
+    Public pd As Printing.PrintDocument
+    '- - - - - - - - - - - - - -
+    Dim RandL, RandO, Weite, Hoehe As Integer 'Maße der Druckfläche in mm
+    Dim efp As PointF 'Ecken für die Vorlage von Kopf und Ende 
+    Dim ObLi, UnRe As PointF 'Koordinaten für die Ecken einer Palette
+    '- - - - - - - - - - - - - -
+    'werte zur Seiten Formatierung 
+    Dim anzZeilenErsteSeite As Integer
+    Dim anzZeilenNormaleSeite As Integer
+    Dim anzZeilenLetzteSeite As Integer
+    Dim AnzSeiten As Integer
+    Dim abSeite1 As Double
+    Dim abSeite2 As Double
+    Dim zeilenZähler As Integer
+    Dim akSeite As Integer
+    '- - - - - - - - - - - - - - -
+    Public dListe As List(Of String)
+    '- - - - - - - - - - - - - - - - - - - - - 
+    '- - - - - - - - - - - - - - - - - - - - -
+    Private Sub FormD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Einstellungen, DGV and var must be assigned before the form is shown.
+        Einstellungen.ComponentenErstellen()
+        DGV.dgvAnzeigen()
+        DGV.DatenUebergeben(dListe)
+        LB_Ausgang.Hide()
+        LB_eingang.Hide()
+        LB_Kas.Hide()
+        LB_KasSteuer.Hide()
+        LB_SteuerBetrag.Hide()
+        LB_Steuern.Hide()
+
+        LB_Test.Hide()
+
+        Me.Text = FormKopfText & "   " & Dateiname
+        Me.Height = 497
+        PA_Abschluss.Left = -5
+        PA_Abschluss.Width = Me.Width
+        ' The panel spans the whole width from 5 px left of the edge and sits 15 px under the
+        ' grid. The buttons lie over it and are brought to front to stay visible.
+        PA_Abschluss.Top = DGV.DGV.Top + DGV.DGV.Height + 15
+        BT_Abbruch.Top = PA_Abschluss.Top + 10
+        BT_Abbruch.Left = Me.Width - (BT_Abbruch.Width + 25)
+        BT_Abbruch.BringToFront()
+        BT_vorschau.Top = BT_Abbruch.Top
+        BT_vorschau.Left = BT_Abbruch.Left - (BT_vorschau.Width + 20)
+        BT_vorschau.BringToFront()
+    End Sub
+    '- - - - - - - - - - - -
+    Public Sub FormAnzeigen(ByVal lst As List(Of String))
+        ' Must be set before ShowDialog, because FormD_Load hands dListe to the grid.
+        dListe = lst
+        Me.ShowDialog()
+        ' ShowDialog returns only once the form is closed, so these steps run after it.
+        Einstellungen.ComponentenErstellen()
+        DGV.dgvAnzeigen()
+        DGV.DatenUebergeben(dListe)
+        LB_Ausgang.Hide()
+        LB_eingang.Hide()
+        LB_Kas.Hide()
+        LB_KasSteuer.Hide()
+        LB_SteuerBetrag.Hide()
+        LB_Steuern.Hide()
+        LB_Test.Hide()
+        Me.Height = 497
+        PA_Abschluss.Left = -5
+        PA_Abschluss.Width = Me.Width
+        PA_Abschluss.Top = DGV.DGV.Top + DGV.DGV.Height + 15
+        BT_Abbruch.Top = PA_Abschluss.Top + 10
+        BT_Abbruch.Left = Me.Width - (BT_Abbruch.Width + 25)
+        BT_Abbruch.BringToFront()
+        BT_vorschau.Top = BT_Abbruch.Top
+        BT_vorschau.Left = BT_Abbruch.Left - (BT_vorschau.Width + 20)
+        BT_vorschau.BringToFront()
+    End Sub
+    '- - - - - - - - - - - - - - - - - - - - - 
+    Private Sub frmAbout_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        PA_Abschluss.Width = Me.Width
+        PA_Abschluss.Left = -5
+        PA_Abschluss.Width = Me.Width
+        PA_Abschluss.Top = DGV.DGV.Top + DGV.DGV.Height + 15
+        BT_Abbruch.Top = PA_Abschluss.Top + 10
+        BT_Abbruch.Left = Me.Width - (BT_Abbruch.Width + 25)
+        BT_Abbruch.BringToFront()
+        BT_vorschau.Top = BT_Abbruch.Top
+        BT_vorschau.Left = BT_Abbruch.Left - (BT_vorschau.Width + 20)
+        BT_vorschau.BringToFront()
+    End Sub
+    '- - - - - - - - - - - - - - - -
+    Private Sub Drucken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Drucken.Click
+        VormatDucken()
+    End Sub
+    '- - - - - - - - - - - - - - - - - - - 
+    Private Sub VormatDucken()
+        Dim ps As String
+        With PrintDialog1
+            ps = "A4"
+            .Document = PrintEinstellungen
+            .AllowSomePages = True
+            '-----------------
+            If var.Querdruck Then
+                PrintEinstellungen.DefaultPageSettings.Landscape = True
+            Else
+                PrintEinstellungen.DefaultPageSettings.Landscape = False
+            End If
+            PrintPreviewDialog1.Document = PrintEinstellungen
+            PrintPreviewDialog1.ShowDialog(Me)
+        End With
+    End Sub
+    '- - - - - - - - - - - - - - - - - - - - - 
+    Private Sub PrintEinstellungen_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintEinstellungen.PrintPage
+        '-----
+        Dim RandL As Integer = var.RandLinks - pd.DefaultPageSettings.HardMarginX * 0.254
+        Dim RandO As Integer = var.RandOben - pd.DefaultPageSettings.HardMarginX * 0.254
+        Dim Weite As Integer = var.druckWeite
+        Dim Hoehe As Integer = var.druckHoehe
+        Dim Zeile As Integer = 0
+        ' Line step in whole mm, e.g. size 10 gives 3.81, rounded to 4.
+        Dim DruckSchriftHoehe As Integer = var.SchriftGroesse * 0.381 'Abstand der Zeilen = 1,6mm also. 6pt
+        Dim Stift As New Pen(Brushes.Black, 0.2) 'Die Stärke des Stiftes liegt bei 0,2
+        Dim Schrift = New Font(var.Schrift, var.SchriftGroesse)
+        ' From here all coordinates and the 0.2 pen width are millimetres; the font size stays in
+        ' points.
+        e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        e.Graphics.DrawRectangle(Stift, RandL, RandO, Weite, Hoehe)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("minDruckerLinks = " & var.minDruckerLinks, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("minDruckerRechts = " & var.minDruckerRechts, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("minDruckerOben = " & var.minDruckerOben, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("minDruckerUnten = " & var.minDruckerUnten, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("RandOben = " & var.RandOben, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("RandRechts = " & var.RandRechts, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("RandUnten = " & var.RandUnten, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("RandLinks = " & var.RandLinks, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("PapierWeite = " & var.PapierWeite, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("PapierHoehe = " & var.PapierHoehe, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("Schrift = " & var.Schrift, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Zeile = Zeile + DruckSchriftHoehe
+        e.Graphics.DrawString("SchriftGroesse = " & var.SchriftGroesse, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+    End Sub
+    '- - - - - - - - - - - - - - -
+    Private Sub Laden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Laden.Click
+        DGV.Laden()
+    End Sub
+    '- - - - - - - - - - - - - - - - 
+    Private Sub BT_vorschau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_vorschau.Click
+        ' Row height is rounded to whole millimetres, e.g. size 10 gives 5.08, stored as 5.
+        Dim schriftgröse As Double = CInt(var.SchriftGroesse * 0.508) 'höhe einer Zeile
+        zeilenZähler = 0
+        ' abSeite1 and abSeite2 are written by KopfspalteDrucken and KopfUeberschrift while a page
+        ' is drawn. This count therefore uses the values of the last drawn page, or 0 before any
+        ' page was drawn.
+        SeitenBerechnen(abSeite1, abSeite2, schriftgröse)
+        '- - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -
+        With PrintDialog1
+            .Document = PrintDocument1
+            .AllowSomePages = True
+            If var.Querdruck Then
+                PrintDocument1.DefaultPageSettings.Landscape = True
+            Else
+                PrintDocument1.DefaultPageSettings.Landscape = False
+            End If
+            PrintPreviewDialog1.Document = PrintDocument1
+            PrintPreviewDialog1.ShowDialog()
+        End With
+    End Sub
+    '- - - - - - - - - - - - - -
+    Private Sub KopfUeberschrift(ByVal e As Printing.PrintPageEventArgs, ByVal Font12fett As Font, ByVal Font8 As Font, ByVal pen2 As Pen, ByVal KopfName As String)
+        Dim ab As Integer
+        Dim projekt As String
+        Dim seite As String = "Page: " & akSeite.ToString & "/" & AnzSeiten.ToString
+        Dim i As Integer = 0
+        LB_Test.Font = Font12fett
+        LB_Test.Text = KopfName
+        e.Graphics.FillRectangle(Brushes.LightBlue, efp.X, efp.Y, Weite, 7)
+        e.Graphics.DrawRectangle(pen2, efp.X, efp.Y, Weite, 7)
+        ' Centres the title: half the band width minus half the measured text width in mm.
+        ab = efp.X + Weite / 2 - LB_Test.Width * 0.254 / 2
+        e.Graphics.DrawString(KopfName, Font12fett, Brushes.Black, ab, efp.Y + 1)
+        ' Needs a Datum value in row 0. The loop adds the date of the last row holding a date, so
+        ' the header reads "first - last". If only row 0 holds a date, that date shows twice.
+        projekt = DGV.DGV.Rows(0).Cells("Datum").Value.ToString
+        '- - - 
+        For i = DGV.DGV.RowCount - 1 To 0 Step -1
+            If DGV.DGV.Rows(i).Cells("Datum").Value IsNot Nothing Then
+                If IsDate(DGV.DGV.Rows(i).Cells("Datum").Value) Then
+                    projekt = projekt & " - " & DGV.DGV.Rows(i).Cells("Datum").Value.ToString
+                    Exit For
+                End If
+            End If
+        Next
+        '- - - - 
+        ab = efp.X
+        e.Graphics.DrawString(projekt, Font8, Brushes.Black, ab + 1, efp.Y + 2)
+        LB_Test.Font = Font8
+        LB_Test.Text = seite
+        ab = CInt(efp.X + Weite - LB_Test.Width * 0.254) - 2
+        e.Graphics.DrawString(seite, Font8, Brushes.Black, ab, efp.Y + 2)
+        ' The title band is 7 mm high; abSeite2 is set 2 mm below it.
+        efp.Y = efp.Y + 7
+        abSeite2 = efp.Y + 2
+    End Sub
+    '- - - - - - - - - - - - - - -
+    Private Sub KopfDaten(ByVal e As Printing.PrintPageEventArgs, ByVal Font8 As Font, ByVal pen2 As Pen)
+        Dim Text() As String
+        Dim Ab As Integer
+        '-... projekt daten
+        efp.Y = efp.Y + 2
+        Ab = CInt(efp.Y) + 3
+        ' ProjektDaten must split into at least eight parts on Chr(255). Part 0 is never printed.
+        ' Parts 1 to 4 form the left column, and parts 5, 7 and 6 the right one, 50 mm further in.
+        ' A part is only printed when it is longer than one character.
+        Text = DGV.ProjektDaten.Split(Chr(255))
+        If Text(1).Length > 1 Then
+            e.Graphics.DrawString(Text(1), Font8, Brushes.Black, efp.X + 3, Ab)
+            Ab = Ab + 4
+        End If
+        If Text(2).Length > 1 Then
+            e.Graphics.DrawString(Text(2), Font8, Brushes.Black, efp.X + 3, Ab)
+            Ab = Ab + 4
+        End If
+        If Text(3).Length > 1 Then
+            e.Graphics.DrawString(Text(3), Font8, Brushes.Black, efp.X + 3, Ab)
+            Ab = Ab + 4
+        End If
+        If Text(4).Length > 1 Then
+            e.Graphics.DrawString(Text(4), Font8, Brushes.Black, efp.X + 3, Ab)
+            Ab = Ab + 4
+        End If
+        Ab = CInt(efp.Y) + 3
+        If Text(5).Length > 1 Then
+            e.Graphics.DrawString(Text(5), Font8, Brushes.Black, efp.X + 53, Ab)
+            Ab = Ab + 4
+        End If
+        If Text(7).Length > 1 Then
+            e.Graphics.DrawString(Text(7), Font8, Brushes.Black, efp.X + 53, Ab)
+            ' Leaves one empty line of 4 mm between part 7 and part 6.
+            Ab = Ab + 8
+        End If
+        If Text(6).Length > 1 Then
+            e.Graphics.DrawString(Text(6), Font8, Brushes.Black, efp.X + 53, Ab)
+            Ab = Ab + 4
+        End If
+        ' The box is always 21 mm high, however many lines were printed.
+        e.Graphics.DrawRectangle(pen2, efp.X, efp.Y, Weite, 21)
+        efp.Y = efp.Y + 21
+
+    End Sub
+    '- - - - - - - - - - - - - - - - - - - - - 
+    Public Sub KopfspalteDrucken(ByVal e As Printing.PrintPageEventArgs, ByVal Font As Font, ByVal pen As Pen, ByVal schriftgrösse As Double)
+        Dim text() As String
+        Dim i As Integer
+        Dim abstand As Double
+        text = DGV.SpaltenText.Split(Chr(255))
+        abstand = 0
+        '- - - - - - - - - - - - - - 
+        efp.Y = efp.Y + 2
+        e.Graphics.DrawLine(pen, efp.X, efp.Y, efp.X + var.druckWeite, efp.Y)
+        ' The header row is 1.1 times the row height, e.g. 5 mm gives 5.5 mm.
+        e.Graphics.DrawLine(pen, efp.X, efp.Y + (schriftgrösse + schriftgrösse / 10), efp.X + var.druckWeite, efp.Y + (schriftgrösse + schriftgrösse / 10))
+        '- - - - - - - - - 
+        For i = 0 To DGV.Spalten - 2
+            e.Graphics.DrawLine(pen, CSng(efp.X + abstand), efp.Y, CSng(efp.X + abstand), CSng(efp.Y + (schriftgrösse + schriftgrösse / 10)))
+            If text(i) IsNot Nothing Then
+
+                ' Each heading is cut to its column width, converted from pixels at 0.254 mm each.
+                e.Graphics.DrawString(TextLänge(text(i), DGV.DGV.Columns(i).Width * 0.254, Font), Font, Brushes.Black, efp.X + abstand + 0.5, efp.Y + (schriftgrösse / 5))
+
+            End If
+            abstand = abstand + DGV.DGV.Columns(i).Width * 0.254
+        Next
+        '-------------
+        e.Graphics.DrawLine(pen, efp.X + var.druckWeite, efp.Y, efp.X + var.druckWeite, efp.Y + (schriftgrösse + schriftgrösse / 10))
+        efp.Y = efp.Y + (schriftgrösse + schriftgrösse / 10)
+        abSeite1 = efp.Y
+        abSeite2 = efp.Y
+    End Sub
+    '- - - - - - - - - - - - - - - - - - - 
+    Private Sub Totale(ByVal e As Printing.PrintPageEventArgs, ByVal Font As Font, ByVal pen2 As Pen, ByVal nP1 As PointF, ByVal nP2 As PointF, ByVal hl1 As PointF, ByVal hl2 As PointF, ByVal zeilenAbstand As Double, ByVal abText As Double)
+        '----------------------
+        Dim akp As PointF
+        Dim i As Integer
+        Dim text As String = SPR(332)
+        '----------------------
+        nP1.Y = nP1.Y + 1
+        nP2.Y = nP2.Y + 1
+        hl1.X = nP1.X
+        hl1.Y = nP1.Y
+        hl2.X = nP1.X
+        hl2.Y = hl1.Y + zeilenAbstand
+        akp = nP1
+        akp.Y = hl1.Y + abText
+        e.Graphics.DrawString(text, Font, Brushes.Black, akp)
+        '-----
+        e.Graphics.DrawLine(pen2, nP1, nP2)
+        e.Graphics.DrawLine(pen2, hl1, hl2)
+        For i = 0 To DGV.DGV.ColumnCount - 1
+            If DGV.DGV.Columns(i).Name = "Eingang" Then
+                e.Graphics.DrawLine(pen2, hl1, hl2)
+                e.Graphics.DrawString(LB_eingang.Text, Font, Brushes.Black, akp)
+            End If
+            If DGV.DGV.Columns(i).Name = "Ausgang" Then
+                e.Graphics.DrawLine(pen2, hl1, hl2)
+                e.Graphics.DrawString(LB_Ausgang.Text, Font, Brushes.Black, akp)
+            End If
+            If DGV.DGV.Columns(i).Name = "SteuernBetrag" Then
+                e.Graphics.DrawLine(pen2, hl1, hl2)
+                e.Graphics.DrawString(LB_SteuerBetrag.Text, Font, Brushes.Black, akp)
+            End If
+            If DGV.DGV.Columns(i).Name = "KasSteuer" Then
+                e.Graphics.DrawLine(pen2, hl1, hl2)
+                e.Graphics.DrawString(LB_KasSteuer.Text, Font, Brushes.Black, akp)
+            End If
+            If DGV.DGV.Columns(i).Name = "Kas" Then
+                e.Graphics.DrawLine(pen2, hl1, hl2)
+                e.Graphics.DrawString(LB_Kas.Text, Font, Brushes.Black, akp)
+            End If
+            If DGV.DGV.Columns(i).Name = "Steuer" Then
+                e.Graphics.DrawLine(pen2, hl1, hl2)
+            End If
+            ' akp follows hl1, so each total starts at the left line of its column.
+            hl1.X = hl1.X + DGV.DGV.Columns(i).Width * 0.254
+            hl2.X = hl1.X
+            akp.X = hl1.X
+        Next
+        hl1.X = nP1.X + Weite
+        hl2.X = nP1.X + Weite
+        e.Graphics.DrawLine(pen2, hl1, hl2)
+        nP1.Y = nP1.Y + zeilenAbstand
+        nP2.Y = nP2.Y + zeilenAbstand
+        e.Graphics.DrawLine(pen2, nP1, nP2)
+    End Sub
+    'Zeilen berechnen--------
+    Private Sub SeitenBerechnen(ByVal ab1 As Double, ByVal ab2 As Double, ByVal schriftGrösse As Double)
+        Dim txt As String
+        Dim Seiten As Integer = 0
+        Dim RestZeilen As Integer = DGV.DGV.RowCount
+        ' A row height of 0 makes the quotient infinite, and the Integer conversion then throws
+        ' OverflowException.
+        anzZeilenErsteSeite = (var.druckHoehe - ab1) / schriftGrösse
+        anzZeilenNormaleSeite = (var.druckHoehe - ab2) / schriftGrösse
+        anzZeilenLetzteSeite = 0
+        ' With no rows the loop never runs, so AnzSeiten is 1 and the last page count stays 0.
+        anzZeilenLetzteSeite = RestZeilen
+        '-------------- 
+        RestZeilen = RestZeilen - anzZeilenErsteSeite
+        Seiten = Seiten + 1
+        While RestZeilen > 0
+            anzZeilenLetzteSeite = RestZeilen
+            RestZeilen = RestZeilen - anzZeilenNormaleSeite
+            Seiten = Seiten + 1
+        End While
+        AnzSeiten = Seiten
+        '------
+        txt = "insgesammt Zeilen = " & DGV.DGV.RowCount.ToString & Environment.NewLine
+        txt = txt & "Zeilen erste Seite = " & anzZeilenErsteSeite.ToString & Environment.NewLine
+        txt = txt & "Zeilen normale Seite = " & anzZeilenNormaleSeite.ToString & Environment.NewLine
+        txt = txt & "Zeilen letzte Seite = " & anzZeilenLetzteSeite.ToString & Environment.NewLine
+        txt = txt & "anzal Seiten = " & AnzSeiten.ToString
+        '-----------------------
+    End Sub
+    '- - - - - - - - - - - - - -- - - - - 
+    Private Function TextLänge(ByVal txt As String, ByVal länge As Double, ByVal _font As Font) As String
+        LB_Test.Font = _font
+        If txt IsNot Nothing Then
+            For i = 0 To txt.Length - 1
+                LB_Test.Text = txt
+                If länge < LB_Test.Width * 0.254 Then
+                    txt = txt.Substring(0, txt.Length - 1)
+                Else
+                    Exit For
+                End If
+            Next
+        End If
+        Return txt
+    End Function
+    '- - - - - - - - - - - - - - - 
+    Private Sub BT_Abbruch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_Abbruch.Click
+        Me.Close()
+    End Sub
+End Class
