@@ -103,7 +103,7 @@ Public Class Form1
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' The first Resize event is skipped and only sets FormGeladen. Every later resize realigns
         ' the controls.
-        If FormGeladen = True Then
+        If FormGeladen = True And Me.IsHandleCreated Then
             DGV.KomponentenAufFormAusrichten()
         End If
         FormGeladen = True
@@ -170,12 +170,12 @@ Public Class Form1
                     DGV.DatenbankLaden()
                 End If
             Else
-                MsgBox(mSprache.SPR.Item(289), MsgBoxStyle.Exclamation, mSprache.SPR.Item(291))
+                MsgBox(mSprache.SPR(289), MsgBoxStyle.Exclamation, mSprache.SPR(291))
                 DGV.Filter = False
                 DGV.DatenbankLaden()
             End If
         Else
-            MsgBox(mSprache.SPR.Item(289), MsgBoxStyle.Exclamation, mSprache.SPR.Item(291))
+            MsgBox(mSprache.SPR(289), MsgBoxStyle.Exclamation, mSprache.SPR(291))
             DGV.Filter = False
             DGV.DatenbankLaden()
         End If
@@ -324,7 +324,7 @@ Public Class Form1
         ' Printing and export refuse only an empty grid. One row is enough here, while the button
         ' states need two.
         If DGV_1.RowCount < 1 Then
-            MsgBox(mSprache.SPR.Item(290), MsgBoxStyle.Information, mSprache.SPR.Item(293))
+            MsgBox(mSprache.SPR(290), MsgBoxStyle.Information, mSprache.SPR(293))
         Else
             FormD.dListe = Druckdatei()
             FormD.ShowDialog()
@@ -333,7 +333,7 @@ Public Class Form1
 
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
         If DGV_1.RowCount < 1 Then
-            MsgBox(mSprache.SPR.Item(292), MsgBoxStyle.Critical, mSprache.SPR.Item(295))
+            MsgBox(mSprache.SPR(292), MsgBoxStyle.Critical, mSprache.SPR(295))
         Else
             ftxtExport.DgvName = "DGV_1"
             ftxtExport.ShowDialog()
@@ -672,7 +672,7 @@ Public Class Form1
 
     Private Sub TS_ExcelExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TS_ExcelExport.Click
         If DGV_1.RowCount < 1 Then
-            MsgBox(mSprache.SPR.Item(294), MsgBoxStyle.Critical, mSprache.SPR.Item(297))
+            MsgBox(mSprache.SPR(294), MsgBoxStyle.Critical, mSprache.SPR(297))
         Else
             mNachExcel.Main()
         End If
@@ -680,7 +680,7 @@ Public Class Form1
 
     Private Sub DruckenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         If DGV_1.RowCount < 1 Then
-            MsgBox(mSprache.SPR.Item(296), MsgBoxStyle.Critical, mSprache.SPR.Item(299))
+            MsgBox(mSprache.SPR(296), MsgBoxStyle.Critical, mSprache.SPR(299))
         Else
             FormD.dListe = Druckdatei()
             FormD.ShowDialog()
@@ -690,7 +690,7 @@ Public Class Form1
 
     Private Sub NachExcelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NachExcelToolStripMenuItem.Click
         If DGV_1.RowCount < 1 Then
-            MsgBox(mSprache.SPR.Item(298), MsgBoxStyle.Critical, mSprache.SPR.Item(301))
+            MsgBox(mSprache.SPR(298), MsgBoxStyle.Critical, mSprache.SPR(301))
         Else
             mNachExcel.Main()
         End If
@@ -704,7 +704,7 @@ Public Class Form1
 
     Private Sub TXTToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TXTToolStripMenuItem.Click
         If DGV_1.RowCount < 1 Then
-            MsgBox(mSprache.SPR.Item(300), MsgBoxStyle.Critical, mSprache.SPR.Item(303))
+            MsgBox(mSprache.SPR(300), MsgBoxStyle.Critical, mSprache.SPR(303))
         Else
             ftxtExport.DgvName = "DGV_1"
             ftxtExport.ShowDialog()
@@ -733,9 +733,9 @@ Public Class Form1
             Dim words As String() = stringArray.Split(New Char() {" "c})
             ' The period runs from the Datum of the first grid row to that of the last, in grid
             ' order, in the culture's short date format.
-            LB_Periode.Text = mSprache.SPR.Item(16) & " " & CDate(DGV_1.Rows(0).Cells("Datum").Value).ToString("d") & " - " & CDate(DGV_1.Rows(CInt(words(1)) - 1).Cells("Datum").Value).ToString("d")
+            LB_Periode.Text = mSprache.SPR(16) & " " & CDate(DGV_1.Rows(0).Cells("Datum").Value).ToString("d") & " - " & CDate(DGV_1.Rows(CInt(words(1)) - 1).Cells("Datum").Value).ToString("d")
         Else
-            LB_Periode.Text = mSprache.SPR.Item(16)
+            LB_Periode.Text = mSprache.SPR(16)
         End If
     End Sub
 
@@ -832,6 +832,13 @@ Public Class Form1
                 End
             End If
 
+        End If
+        ' Das Freeware-Kassenbuch wird beim ersten Start mit dem Standardpasswort angelegt.
+        If System.IO.File.Exists(mhs_Folder & "\Cashbook.sdf") = False Then
+            mVar.akDateiPfad = mhs_Folder & "\Cashbook.sdf"
+            mVar.Password = "<default-db-password>"
+            Dim Datenbank As New cDatenbankGenerieren
+            Datenbank.Create()
         End If
     End Sub
 

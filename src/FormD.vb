@@ -272,7 +272,7 @@ Public Class FormD
         efp.Y = efp.Y + 2
         e.Graphics.DrawLine(pen, efp.X, efp.Y, efp.X + var.druckWeite, efp.Y)
         ' The header row is 1.1 times the row height, e.g. 5 mm gives 5.5 mm.
-        e.Graphics.DrawLine(pen, efp.X, efp.Y + (schriftgrösse + schriftgrösse / 10), efp.X + var.druckWeite, efp.Y + (schriftgrösse + schriftgrösse / 10))
+        e.Graphics.DrawLine(pen, efp.X, CSng(efp.Y + (schriftgrösse + schriftgrösse / 10)), efp.X + var.druckWeite, CSng(efp.Y + (schriftgrösse + schriftgrösse / 10)))
         '- - - - - - - - - 
         For i = 0 To DGV.Spalten - 2
             e.Graphics.DrawLine(pen, CSng(efp.X + abstand), efp.Y, CSng(efp.X + abstand), CSng(efp.Y + (schriftgrösse + schriftgrösse / 10)))
@@ -285,7 +285,7 @@ Public Class FormD
             abstand = abstand + DGV.DGV.Columns(i).Width * 0.254
         Next
         '-------------
-        e.Graphics.DrawLine(pen, efp.X + var.druckWeite, efp.Y, efp.X + var.druckWeite, efp.Y + (schriftgrösse + schriftgrösse / 10))
+        e.Graphics.DrawLine(pen, efp.X + var.druckWeite, efp.Y, efp.X + var.druckWeite, CSng(efp.Y + (schriftgrösse + schriftgrösse / 10)))
         efp.Y = efp.Y + (schriftgrösse + schriftgrösse / 10)
         abSeite1 = efp.Y
         abSeite2 = efp.Y

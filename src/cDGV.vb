@@ -79,7 +79,7 @@ Public Class cDGV
             _sprID = value
             ' The column is resized only when more than five columns exist, so setting a width
             ' before the grid is built just stores the value.
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("ID").Width = sprID
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("ID").Width = Breite("ID", sprID)
         End Set
     End Property
 
@@ -89,7 +89,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprIDsec = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("IDsec").Width = sprIDsec
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("IDsec").Width = Breite("IDsec", sprIDsec)
         End Set
     End Property
 
@@ -99,7 +99,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprErstellDatum = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("erstellDatum").Width = sprErstellDatum
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("erstellDatum").Width = Breite("erstellDatum", sprErstellDatum)
         End Set
     End Property
 
@@ -109,7 +109,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprKategorie = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Kategorie").Width = _sprKategorie
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Kategorie").Width = Breite("Kategorie", _sprKategorie)
         End Set
     End Property
 
@@ -119,7 +119,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprEingang = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Eingang").Width = _sprEingang
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Eingang").Width = Breite("Eingang", _sprEingang)
         End Set
     End Property
 
@@ -129,7 +129,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprSteuer = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Steuer").Width = _sprSteuer
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Steuer").Width = Breite("Steuer", _sprSteuer)
         End Set
     End Property
 
@@ -139,7 +139,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprAusgang = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Ausgang").Width = _sprAusgang
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Ausgang").Width = Breite("Ausgang", _sprAusgang)
         End Set
     End Property
 
@@ -149,7 +149,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprSteuerBetrag = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("SteuernBetrag").Width = _sprSteuerBetrag
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("SteuernBetrag").Width = Breite("SteuernBetrag", _sprSteuerBetrag)
         End Set
     End Property
 
@@ -159,7 +159,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprKasseSteuer = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("KasSteuer").Width = _sprKasseSteuer
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("KasSteuer").Width = Breite("KasSteuer", _sprKasseSteuer)
         End Set
     End Property
 
@@ -169,7 +169,7 @@ Public Class cDGV
         End Get
         Set(ByVal value As Integer)
             _sprKasse = value
-            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Kas").Width = _sprKasse
+            If Form1.DGV_1.Columns.Count > 5 Then Form1.DGV_1.Columns("Kas").Width = Breite("Kas", _sprKasse)
         End Set
     End Property
 
@@ -741,23 +741,29 @@ Public Class cDGV
         fKontrolle.TB_KasseBreite.Text = sprKasse.ToString()
 
     End Sub
+    ''' <summary>
+    ''' Mono lehnt eine Breite unter MinimumWidth ab, wo .NET sie auf MinimumWidth hebt.
+    ''' </summary>
+    Private Function Breite(ByVal Spalte As String, ByVal Wert As Integer) As Integer
+        Return Math.Max(Wert, Form1.DGV_1.Columns(Spalte).MinimumWidth)
+    End Function
     Public Sub DGVspaltenBreitenEinstellen()
-        Form1.DGV_1.Columns("ID").Width = sprID
-        Form1.DGV_1.Columns("IDsec").Width = sprIDsec
+        Form1.DGV_1.Columns("ID").Width = Breite("ID", sprID)
+        Form1.DGV_1.Columns("IDsec").Width = Breite("IDsec", sprIDsec)
         Form1.DGV_1.Columns("Jahr").Width = 35
         Form1.DGV_1.Columns("Monat").Width = 23
         Form1.DGV_1.Columns("Tag").Width = 23
-        Form1.DGV_1.Columns("erstellDatum").Width = sprErstellDatum
-        Form1.DGV_1.Columns("Datum").Width = sprDatum
-        Form1.DGV_1.Columns("Beleg").Width = sprBeleg
-        Form1.DGV_1.Columns("Konto").Width = sprKonto
-        Form1.DGV_1.Columns("Kategorie").Width = sprKategorie
-        Form1.DGV_1.Columns("Eingang").Width = sprEingang
-        Form1.DGV_1.Columns("Steuer").Width = sprSteuer
-        Form1.DGV_1.Columns("Ausgang").Width = sprAusgang
-        Form1.DGV_1.Columns("SteuernBetrag").Width = sprSteuerBetrag
-        Form1.DGV_1.Columns("KasSteuer").Width = sprKasseSteuer
-        Form1.DGV_1.Columns("Kas").Width = sprKasse
+        Form1.DGV_1.Columns("erstellDatum").Width = Breite("erstellDatum", sprErstellDatum)
+        Form1.DGV_1.Columns("Datum").Width = Breite("Datum", sprDatum)
+        Form1.DGV_1.Columns("Beleg").Width = Breite("Beleg", sprBeleg)
+        Form1.DGV_1.Columns("Konto").Width = Breite("Konto", sprKonto)
+        Form1.DGV_1.Columns("Kategorie").Width = Breite("Kategorie", sprKategorie)
+        Form1.DGV_1.Columns("Eingang").Width = Breite("Eingang", sprEingang)
+        Form1.DGV_1.Columns("Steuer").Width = Breite("Steuer", sprSteuer)
+        Form1.DGV_1.Columns("Ausgang").Width = Breite("Ausgang", sprAusgang)
+        Form1.DGV_1.Columns("SteuernBetrag").Width = Breite("SteuernBetrag", sprSteuerBetrag)
+        Form1.DGV_1.Columns("KasSteuer").Width = Breite("KasSteuer", sprKasseSteuer)
+        Form1.DGV_1.Columns("Kas").Width = Breite("Kas", sprKasse)
 
     End Sub
 
@@ -1413,7 +1419,7 @@ Public Class cDGV
             .Columns.Add("ID", "ID")
             colZahl = 0
             .Columns(colZahl).MinimumWidth = 40
-            .Columns(colZahl).Width = 2
+            .Columns(colZahl).Width = 40
             .Columns(colZahl).SortMode = DataGridViewColumnSortMode.NotSortable
             .Columns(colZahl).Resizable = True
             .Columns(colZahl).ReadOnly = True
@@ -1422,7 +1428,7 @@ Public Class cDGV
             .Columns.Add("IDsec", "IDsec")
             colZahl += 1
             .Columns(colZahl).MinimumWidth = 40
-            .Columns(colZahl).Width = 2
+            .Columns(colZahl).Width = 40
             .Columns(colZahl).SortMode = DataGridViewColumnSortMode.NotSortable
             .Columns(colZahl).Resizable = True
             .Columns(colZahl).ReadOnly = True

@@ -108,7 +108,7 @@ Public Class fcfg
 
         ' Without Pro, the path always points to Cashbook.sdf in the folder of the last file.
         If mVar.Pro = False Then
-            akNeueDateiPFAD = IO.Path.GetDirectoryName(mVar.akDateiPfad) & "\Cashbook.sdf"
+            akNeueDateiPFAD = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\Cashbook\Cashbook.sdf"
             mVar.akDateiPfad = akNeueDateiPFAD
             mVar.Projektname = "Cashbook.sdf"
             mVar.Dateiname = "Cashbook.sdf"

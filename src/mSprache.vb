@@ -95,7 +95,7 @@ Module mSprache
                     If IsNumeric(tempbuch(0)) Then
                         ' If the tested column is empty or "---", the text from column 3 is used
                         ' instead.
-                        If tempbuch(sprache).Length > 0 And tempbuch(sprache) <> "---" Then
+                        If tempbuch(sprache + 2).Length > 0 And tempbuch(sprache + 2) <> "---" Then
                             SPR(CInt(tempbuch(0))) = tempbuch(sprache + 2)
                         Else
                             SPR(CInt(tempbuch(0))) = tempbuch(3)

@@ -1,0 +1,3 @@
+Public Class ConnectionDB
+
+End Class
