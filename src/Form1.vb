@@ -142,11 +142,19 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
+        ' Wie beim Doppelklick gilt die ausgewählte Zeile.
+        DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 1
+        DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
+        DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
         fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Kopieren"
         fDatensatzBearbeiten.ShowDialog()
     End Sub
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
+        ' Wie beim Doppelklick gilt die ausgewählte Zeile.
+        DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 1
+        DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
+        DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
         fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Bearbeiten"
         fDatensatzBearbeiten.ShowDialog()
     End Sub

@@ -1613,6 +1613,10 @@ Public Class cDGV
         ds.Tables(0).Rows.Add()
         ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("erstellDatum") = Date.Today
         ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Datum") = SuchtextDemDatensatznamenUmgewandeltWerden(0)
+        ' Jahr, Monat und Tag liest der Filter; sie kommen aus dem Datum.
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Jahr") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Year
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Monat") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Month
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Tag") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Day
         ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Beleg") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(1))
         ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Konto") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(2))
         ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Anmerkung") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(3))
@@ -1685,6 +1689,9 @@ Public Class cDGV
         Next
         ds.Tables(0).Rows(i).Item("erstellDatum") = Date.Today
         ds.Tables(0).Rows(i).Item("Datum") = SuchtextDemDatensatznamenUmgewandeltWerden(0)
+        ds.Tables(0).Rows(i).Item("Jahr") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Year
+        ds.Tables(0).Rows(i).Item("Monat") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Month
+        ds.Tables(0).Rows(i).Item("Tag") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Day
         ds.Tables(0).Rows(i).Item("Beleg") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(1))
         ds.Tables(0).Rows(i).Item("Konto") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(2))
         ds.Tables(0).Rows(i).Item("Anmerkung") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(3))
