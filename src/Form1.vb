@@ -122,6 +122,8 @@ Public Class Form1
     End Sub
 
     Private Sub BindingNavigatorDeleteItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorDeleteItem.Click
+        ' Der Navigator löscht die Zeile erst nach diesem Handler: danach neu rechnen.
+        BeginInvoke(New MethodInvoker(AddressOf mKasseBerechnen.KassenBerechnen))
     End Sub
 
 

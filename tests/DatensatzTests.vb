@@ -2,8 +2,10 @@
 Public Class DatensatzTests
 
     ''' <summary>Öffnet den Datensatzdialog über den Knopf und füllt ihn wie ein Benutzer.</summary>
-    Private Sub Erfassen(ByVal knopf As ToolStripButton, ByVal datum As String, ByVal eingang As String, ByVal ausgang As String, Optional ByVal steuer As String = "")
+    Private Sub Erfassen(ByVal knopf As Func(Of Form1, ToolStripButton), ByVal datum As String, ByVal eingang As String, ByVal ausgang As String, Optional ByVal steuer As String = "")
+        Dim gezeigt As Boolean = False
         Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                      gezeigt = True
                                                       f.TB_Datum.Text = datum
                                                       f.TB_Eingang.Text = eingang
                                                       f.TB_Ausgang.Text = ausgang
@@ -11,7 +13,8 @@ Public Class DatensatzTests
                                                       f.CB_Konto.Text = "Kasse"
                                                       f.BT_OK.PerformClick()
                                                   End Sub)
-        Programm.Ausfuehren(Sub() knopf.PerformClick())
+        Programm.Ausfuehren(Sub() knopf(Forms.Form1).PerformClick())
+        Assert.True(gezeigt, "kein Datensatzdialog")
     End Sub
 
     Private Function Spalte(ByVal name As String) As List(Of String)
@@ -27,15 +30,68 @@ Public Class DatensatzTests
     <Fact>
     Sub NeuerDatensatzErscheintAmDatumMitKassenstand()
         Programm.Starten()
-        Erfassen(Forms.Form1.ToolStripButton1, "10.03.2020", "100", "")
-        Erfassen(Forms.Form1.ToolStripButton1, "05.03.2020", "", "30")
-        Erfassen(Forms.Form1.ToolStripButton1, "20.03.2020", "50", "")
+        Erfassen(Function(f) f.ToolStripButton1, "10.03.2020", "100", "")
+        Erfassen(Function(f) f.ToolStripButton1, "05.03.2020", "", "30")
+        Erfassen(Function(f) f.ToolStripButton1, "20.03.2020", "50", "")
         Assert.Equal({"05.03.2020", "10.03.2020", "20.03.2020"}, Spalte("Datum").Select(Function(d) CDate(d).ToString("dd.MM.yyyy")))
         Assert.Equal({"-30.00", "70.00", "120.00"}, Spalte("Kas").Select(Function(k) CDbl(k).ToString("0.00", Globalization.CultureInfo.InvariantCulture)))
         Programm.Ausfuehren(Sub()
                                 Assert.Equal(150.0, CDbl(Forms.Form1.TB_Eingang.Text))
                                 Assert.Equal(120.0, CDbl(Forms.Form1.TB_Kasse.Text))
                             End Sub)
+    End Sub
+
+    Private Sub Auswaehlen(ByVal zeile As Integer)
+        Programm.Ausfuehren(Sub() Forms.Form1.DGV_1.CurrentCell = Forms.Form1.DGV_1.Rows(zeile).Cells("Datum"))
+    End Sub
+
+    Private Function Betraege(ByVal name As String) As List(Of String)
+        Return Spalte(name).Select(Function(k) If(k = "", "", CDbl(k).ToString("0.00", Globalization.CultureInfo.InvariantCulture))).ToList()
+    End Function
+
+    <Fact>
+    Sub KopierenUndBearbeitenWirkenAufDieAusgewaehlteZeile()
+        Programm.Starten()
+        Erfassen(Function(f) f.ToolStripButton1, "01.02.2021", "10", "")
+        Erfassen(Function(f) f.ToolStripButton1, "02.02.2021", "20", "")
+        Erfassen(Function(f) f.ToolStripButton1, "03.02.2021", "30", "")
+        Auswaehlen(0)
+        ' Kopieren: der Dialog kommt mit den Werten der ausgewählten Zeile.
+        Dim vorgabe As String = Nothing
+        Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                      vorgabe = f.TB_Datum.Text & " " & f.TB_Eingang.Text
+                                                      f.BT_OK.PerformClick()
+                                                  End Sub)
+        Programm.Ausfuehren(Sub() Forms.Form1.ToolStripButton2.PerformClick())
+        Assert.Equal("01.02.2021 10,00", vorgabe)
+        Assert.Equal({"10.00", "10.00", "20.00", "30.00"}, Betraege("Eingang"))
+        ' Bearbeiten der dritten Zeile ändert nur sie.
+        Auswaehlen(2)
+        Erfassen(Function(f) f.ToolStripButton4, "02.02.2021", "25", "")
+        Assert.Equal({"10.00", "10.00", "25.00", "30.00"}, Betraege("Eingang"))
+        Assert.Equal({"10.00", "20.00", "45.00", "75.00"}, Betraege("Kas"))
+    End Sub
+
+    <Fact>
+    Sub GespeicherteDatensaetzeBleibenNachNeustartBearbeitbarUndLoeschbar()
+        Programm.Starten()
+        Erfassen(Function(f) f.ToolStripButton1, "01.01.2022", "100", "")
+        Erfassen(Function(f) f.ToolStripButton1, "02.01.2022", "", "40")
+        Programm.Ausfuehren(Sub() Forms.Form1.AllesSpeichern())
+        ' Nach dem Speichern in derselben Sitzung: bearbeiten, löschen und noch einmal speichern.
+        Auswaehlen(1)
+        Erfassen(Function(f) f.ToolStripButton4, "02.01.2022", "", "45")
+        Erfassen(Function(f) f.ToolStripButton1, "03.01.2022", "7", "")
+        Programm.Ausfuehren(Sub() Forms.Form1.AllesSpeichern())
+        Auswaehlen(0)
+        Programm.Ausfuehren(Sub() Forms.Form1.BindingNavigatorDeleteItem.PerformClick())
+        Assert.Equal({"-45.00", "-38.00"}, Betraege("Kas"))
+        Programm.Ausfuehren(Sub() Assert.Equal(-38.0, CDbl(Forms.Form1.TB_Kasse.Text)))
+        Programm.Ausfuehren(Sub() Forms.Form1.Close())
+        Programm.Starten(neu:=False)
+        Assert.Equal({"", "7.00"}, Betraege("Eingang"))
+        Assert.Equal({"45.00", ""}, Betraege("Ausgang"))
+        Assert.Equal({"-45.00", "-38.00"}, Betraege("Kas"))
     End Sub
 
 End Class

@@ -10,8 +10,14 @@ Module Programm
     Private ReadOnly Antworten As New List(Of Func(Of Form, Boolean))
     Public Meldungen As New List(Of String)
 
+    Private UiThread As Thread
+
+    ''' <summary>
+    ''' My.Forms gehört zum Thread: nur innerhalb von Ausfuehren sind es die Formulare des Programms.
+    ''' </summary>
     ReadOnly Property Forms As Kassenbuch_9.My.MyProject.MyForms
         Get
+            If Thread.CurrentThread IsNot UiThread Then Throw New InvalidOperationException("Programm.Forms nur innerhalb von Programm.Ausfuehren")
             Return Kassenbuch_9.My.MyProject.Forms
         End Get
     End Property
@@ -29,6 +35,7 @@ Module Programm
                                     bereit.Set()
                                     Application.Run()
                                 End Sub)
+            UiThread = t
             t.IsBackground = True
             t.SetApartmentState(ApartmentState.STA)
             t.Start()
@@ -94,6 +101,9 @@ Module Programm
                        Beenden()
                        If neu AndAlso IO.Directory.Exists(home & "/Cashbook") Then IO.Directory.Delete(home & "/Cashbook", True)
                        Meldungen.Clear()
+                       SyncLock Antworten
+                           Antworten.Clear()
+                       End SyncLock
                        mVar.Pro = pro
                        If Not pro Then Antwort(Of fAnmelden)(Sub(f) f.BT_OK.PerformClick())
                        Forms.Form1.Show()
