@@ -758,6 +758,8 @@ Public Class Form1
     End Sub
 
     Private Sub KassenbuchOeffnen()
+        Dim altDateiname As String = mVar.Dateiname
+        Dim altPassword As String = mVar.Password
         fKassenbuchOeffnen.ShowDialog()
         ' An empty kDatei after the dialog leaves everything unchanged, and the open book is not
         ' saved.
@@ -771,6 +773,13 @@ Public Class Form1
         mVar.akDateiPfad = mVar.userPfad & "\Cashbook\" & mVar.Dateiname
 
         fcfg.LetzteKassenbuchDateiLaden()
+        ' Abbrechen der Passwortabfrage: das bisherige Kassenbuch bleibt offen.
+        If mVar.Password = "-1" Then
+            mVar.Dateiname = altDateiname
+            mVar.akDateiPfad = mVar.userPfad & "\Cashbook\" & mVar.Dateiname
+            mVar.Password = altPassword
+            Exit Sub
+        End If
         mSprache.Laden()
         mSprache.Anzeigen()
         PeriodeAnzeigen()

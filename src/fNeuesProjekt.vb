@@ -83,6 +83,8 @@ Public Class fNeuesProjekt
 
     Private Sub BT_Erstellen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BT_Erstellen.Click
         If bearb = False Then 'Neues Projekt
+            ' Das bisherige Kassenbuch wird mit seinen eigenen Daten gespeichert, bevor die neuen gelten.
+            Form1.AllesSpeichern()
             ' Only the confirmation box supplies the stored password. It is cleared whenever the
             ' password has 4 or fewer characters, so a shorter password stores "-1".
             If TB_PasswordBestätigen.Text.Length > 1 Then
@@ -96,7 +98,6 @@ Public Class fNeuesProjekt
             ' file.
             dbErstellen()
             Form1.Grundeinstellungen.sdfDateienSuchen()
-            Form1.AllesSpeichern()
 
             ' Dateiname is reset here with the ".sdf" extension before the last cash book file is
             ' loaded.

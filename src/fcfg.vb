@@ -119,6 +119,8 @@ Public Class fcfg
 
         If IO.File.Exists(mVar.akDateiPfad) Then
             Form1.DGV.DatenbankLaden()
+            ' Nach "Abbrechen" der Passwortabfrage bleibt das offene Kassenbuch.
+            If mVar.Password = "-1" Then Exit Sub
             dbcfgLaden()
         Else
             Form1.DGV.DGVLoeschen()

@@ -93,7 +93,7 @@ Module Programm
     ''' Ein Start wie My.Application: alle Standardinstanzen verworfen, bei neu ohne den Ordner
     ''' Cashbook (erster Start), dann Form1; der Lizenzdialog wird mit "Weiter" geschlossen.
     ''' </summary>
-    Function Starten(Optional ByVal neu As Boolean = True, Optional ByVal pro As Boolean = False) As String
+    Function Starten(Optional ByVal neu As Boolean = True, Optional ByVal pro As Boolean = False, Optional ByVal antwortenBehalten As Boolean = False) As String
         ' Mono liest HOME nur beim Prozessstart: der Testbefehl setzt es auf einen frischen Ordner.
         Dim home As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         If Not home.StartsWith(IO.Path.GetTempPath()) Then Throw New InvalidOperationException("HOME muss ein Ordner unter " & IO.Path.GetTempPath() & " sein")
@@ -102,7 +102,7 @@ Module Programm
                        If neu AndAlso IO.Directory.Exists(home & "/Cashbook") Then IO.Directory.Delete(home & "/Cashbook", True)
                        Meldungen.Clear()
                        SyncLock Antworten
-                           Antworten.Clear()
+                           If Not antwortenBehalten Then Antworten.Clear()
                        End SyncLock
                        mVar.Pro = pro
                        If Not pro Then Antwort(Of fAnmelden)(Sub(f) f.BT_OK.PerformClick())

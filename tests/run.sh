@@ -5,7 +5,7 @@ cd "$(dirname "$0")"
 dotnet build -nologo -v q Kassenbuch9.Tests.vbproj || exit 1
 cd bin/Debug/net48
 export HOME=$(mktemp -d) MONO_IOMAP=all LANG=de_DE.UTF-8
-xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Kassenbuch9.Tests.dll -parallel none -noappdomain "$@" 2>&1 \
+timeout 2400 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe Kassenbuch9.Tests.dll -parallel none -noappdomain "$@" 2>&1 \
   | grep -v "^\s*at \|Gtk-WARNING\|fallback 'C' locale\|not yet implemented\|ThreadAbortException" | tee tests.log
 rc=${PIPESTATUS[0]}
 summe=$(grep -E "Total: [0-9]+" tests.log | tail -1)

@@ -1,0 +1,83 @@
+Imports System.Data.SqlServerCe
+Imports System.IO
+
+<Collection("Programm")>
+Public Class BuecherTests
+
+    Private Sub ProjektdatenEingeben(ByVal menue As Func(Of Form1, ToolStripItem), ByVal name As String, ByVal firma As String, ByVal password As String)
+        Programm.Antwort(Of fNeuesProjekt)(Sub(f)
+                                               If name IsNot Nothing Then f.TB_Projektname.Text = name
+                                               f.TB_Firma.Text = firma
+                                               If password IsNot Nothing Then
+                                                   f.TB_Password.Text = password
+                                                   f.TB_PasswordBestätigen.Text = password
+                                               End If
+                                               f.BT_Erstellen.PerformClick()
+                                           End Sub)
+        Programm.Ausfuehren(Sub() menue(Forms.Form1).PerformClick())
+    End Sub
+
+    Private Sub Oeffnen(ByVal datei As String)
+        Programm.Antwort(Of fKassenbuchOeffnen)(Sub(f) f.LB_KassenBucher.SelectedItem = datei)
+        Programm.Ausfuehren(Sub() Forms.Form1.TS_DateiOeffnen.PerformClick())
+    End Sub
+
+    Private Function Offen() As String
+        Dim datei As String = Nothing
+        Programm.Ausfuehren(Sub() datei = mVar.Dateiname & " " & Forms.Form1.LB_Firma.Text)
+        Return datei
+    End Function
+
+    <Fact>
+    Sub NeuesKassenbuchHatSeinPasswortUndDasBisherigeBehaeltSeineDaten()
+        Dim home As String = Programm.Starten(pro:=True)
+        ProjektdatenEingeben(Function(f) f.ProjektdatenBearbeitenToolStripMenuItem, Nothing, "Alt AG", Nothing)
+        ProjektdatenEingeben(Function(f) f.TS_NeueDatei, "Neu", "Neu GmbH", "geheim1")
+        Assert.Equal("Neu.sdf Neu GmbH", Offen())
+        Dim verbindung As New SqlCeConnection With {.ConnectionString = "Data Source=" & home & "/Cashbook/Neu.sdf; Password=anders; Encrypt = TRUE;"}
+        Assert.Throws(Of SqlCeException)(Sub() verbindung.Open())
+        Oeffnen("Cashbook.sdf")
+        Assert.Equal("Cashbook.sdf Alt AG", Offen())
+    End Sub
+
+    <Fact>
+    Sub FalschesPasswortWirdAbgelehntAbbrechenBehaeltDasOffeneKassenbuch()
+        Programm.Starten(pro:=True)
+        ProjektdatenEingeben(Function(f) f.TS_NeueDatei, "Zweit", "Zweit AG", "geheim2")
+        Oeffnen("Cashbook.sdf")
+        ' Das Passwort wird erst falsch, dann richtig eingegeben.
+        Programm.Antwort(Of fPassword)(Sub(f)
+                                           f.TB_Password.Text = "falsch1"
+                                           f.BT_Weiter.PerformClick()
+                                       End Sub)
+        Dim zweiteAbfrage As Boolean = False
+        Programm.Antwort(Of fPassword)(Sub(f)
+                                           zweiteAbfrage = True
+                                           f.TB_Password.Text = "geheim2"
+                                           f.BT_Weiter.PerformClick()
+                                       End Sub)
+        Oeffnen("Zweit.sdf")
+        Assert.True(zweiteAbfrage)
+        Assert.Equal("Zweit.sdf Zweit AG", Offen())
+        Oeffnen("Cashbook.sdf")
+        Dim vorher As String = Offen()
+        Programm.Antwort(Of fPassword)(Sub(f) f.BT_Abbruch.PerformClick())
+        Oeffnen("Zweit.sdf")
+        Assert.Equal(vorher, Offen())
+        Programm.Ausfuehren(Sub()
+                                Assert.EndsWith("Cashbook.sdf", mVar.akDateiPfad)
+                                Forms.Form1.AllesSpeichern()
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Sub BearbeiteteProjektdatenSindNachNeustartDa()
+        Programm.Starten()
+        ProjektdatenEingeben(Function(f) f.ProjektdatenBearbeitenToolStripMenuItem, Nothing, "Meier AG", Nothing)
+        Assert.Equal("Cashbook.sdf Meier AG", Offen())
+        Programm.Ausfuehren(Sub() Forms.Form1.AllesSpeichern())
+        Programm.Starten(neu:=False)
+        Assert.Equal("Cashbook.sdf Meier AG", Offen())
+    End Sub
+
+End Class
