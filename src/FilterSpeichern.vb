@@ -63,7 +63,7 @@ Public Class FilterSpeichern
         For I = 0 To fFilter.DGV.RowCount - 1
             ' Names match ignoring case and outer spaces, so "Bar " equals "bar", and any match
             ' disables OK. An empty cell in column 2 compares as "".
-            If Trim(CStr(fFilter.DGV.Rows(I).Cells(2).Value)).ToLower = Trim(TB_NeuerFilter.Text).ToLower Then
+            If Trim("" & fFilter.DGV.Rows(I).Cells(2).Value).ToLower = Trim(TB_NeuerFilter.Text).ToLower Then
                 Me.OK_Button.Enabled = False
                 Exit Sub
             End If

@@ -91,7 +91,8 @@ Public Class fFilter
                 .Parent.Controls.Add(myButton(i))
                 .Name = "MBT_" & i
                 .BackColor = Me.BackColor
-                .Size = New System.Drawing.Size(70, 21)
+                ' Unter Mono bleibt ein Knopf unter 22 Pixel Höhe ohne Text.
+                .Size = New System.Drawing.Size(70, 22)
                 ' The buttons sit 70 px apart starting at x 19, so index 11 starts at 789. They
                 ' belong to the form, not to GroupBox1, and BringToFront draws them above it.
                 .Location = New System.Drawing.Point(i * 70 + 19, 95)
@@ -294,7 +295,8 @@ Public Class fFilter
                 .Name = "MBT_" & i
                 .Text = "MBT_" & i
                 .BackColor = Me.BackColor
-                .Size = New System.Drawing.Size(27, 20)
+                ' Unter Mono bleibt ein Knopf unter 22 Pixel Höhe ohne Text.
+                .Size = New System.Drawing.Size(27, 22)
                 ' The buttons sit 27 px apart starting at x 20. The last of the 31 buttons starts
                 ' at 830 and ends at 857.
                 .Location = New System.Drawing.Point(i * 27 + 20, 125)
@@ -721,10 +723,15 @@ Public Class fFilter
         da1.SelectCommand = Command
         da1.FillSchema(ds1, SchemaType.Source)
         Connection.Close()
+        ' Wie bei Konto und Kategorie: neue Zeilen bekommen -1, -2, … und stoßen nicht mit den IDs der Datei zusammen.
+        ds1.Tables(0).Columns("ID").AutoIncrementSeed = -1
+        ds1.Tables(0).Columns("ID").AutoIncrementStep = -1
         da1.Fill(ds1)
 
         cmb1.DataAdapter = da1
 
+        ' Mono: sonst greift das Raster beim Tausch der Tabelle auf seine alte Position zu, die der neuen fehlen kann.
+        BindingSource1.Position = 0
         BindingSource1.DataSource = ds1.Tables(0)
         ' Rows are sorted by name, and the two filter menus below are filled in this order.
         BindingSource1.Sort = "FilterName ASC"
@@ -732,8 +739,9 @@ Public Class fFilter
 
         ' Zeile selektieren lassen das sieht Kacke aus. Spricht später dagegen dann diese Einstellung auszuschalten.
         DGV.RowHeadersVisible = False
+        ' Unter Mono bleibt eine Zeile unter 18 Pixel Höhe ohne Text (vorher 17).
         For i = 0 To DGV.Rows.Count - 1
-            DGV.Rows(i).Height = 17
+            DGV.Rows(i).Height = 18
         Next
 
         ' Aussehen der DGVs anpassen.
@@ -745,8 +753,9 @@ Public Class fFilter
         ' Filtermenu auffüllen
         MS_FilterLaden.Items.Clear()
 
-        ' Aktuell eingestellten Filter speichern
-        htTemp = Form1.TS_FlterAuswahl.Text
+        ' Aktuell eingestellten Filter speichern: den Namen des Filters, nicht den alten Text der Auswahl,
+        ' sonst lädt TS_FlterAuswahl_SelectedIndexChanged den alten Filter über einen neu gewählten.
+        htTemp = mVar.FilterName
 
         ' falls Filter kein Filter vorhanden ist
         If DGV.Rows.Count > 0 Then
@@ -870,8 +879,10 @@ Public Class fFilter
             Form1.DGV.DatenbankMitFilterLaden()
         Else
             Form1.DGV.Filter = False
+            ' Kein Filter: die Auswahl wird leer, ihr Name ist danach wieder wählbar.
+            mVar.FilterName = ""
             Form1.DGV.DatenbankLaden()
-            Form1.TS_Filter.Text = ""
+            Form1.TS_FlterAuswahl.Text = ""
         End If
 
         ' Form leeren
@@ -1197,6 +1208,8 @@ Public Class fFilter
         ' makes that handler skip loading, so hovering the menu only shows the current name.
         ToolstripFilterAnzeigen = False
         MS_FilterLaden.Text = mVar.FilterName
+        ' Kam kein Ereignis (der Name stand schon da), darf die nächste echte Wahl nicht verschluckt werden.
+        ToolstripFilterAnzeigen = True
 
     End Sub
 
@@ -1208,9 +1221,11 @@ Public Class fFilter
             Dim nr As Integer = DGV.CurrentRow.Index
             Dim dr As MsgBoxResult = MsgBox(mSprache.SPR(328) & Trim(DGV.Item(2, nr).Value.ToString) & mSprache.SPR(329), MsgBoxStyle.OkCancel, mSprache.SPR(330))
             If dr = MsgBoxResult.Ok Then
-                ' Removing the bound row only marks it deleted in the DataTable behind DGV. This
-                ' line writes nothing to the database.
-                Me.DGV.Rows.Remove(Me.DGV.Rows(Me.DGV.CurrentRow.Index))
+                ' The row is marked deleted in the DataTable behind DGV through the binding source;
+                ' FilterDateiSpeichern writes that. Mono: removing the grid row itself, with the
+                ' current cell on it, left the grid out of step with the table.
+                DGV.CurrentCell = Nothing
+                BindingSource1.RemoveAt(nr)
                 mFilter.FilterDateiSpeichern()
             End If
 

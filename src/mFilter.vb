@@ -375,9 +375,12 @@ Module mFilter
 
         fFilter.BindingSource1.MoveLast()
         FilterDateiSpeichern()
+        ' Neu aus der Datei laden: unter Mono zeigte das Raster nach dem Hinzufügen leere Zeilen, und
+        ' das Menü "Filter laden" und die Auswahl in Form1 kennen den neuen Namen erst so.
+        fFilter.dbFilterLaden()
 
         For n = 0 To fFilter.DGV.Rows.Count - 1
-            fFilter.DGV.Rows(n).Height = 17
+            fFilter.DGV.Rows(n).Height = 18
         Next
 
 
