@@ -69,17 +69,34 @@ Module Programm
                 End Function)
     End Sub
 
-    ''' <summary>Meldungsfenster (MsgBox) werden mit ihrem Text gemerkt und mit OK geschlossen.</summary>
+    ''' <summary>
+    ''' Der Zeitgeber stößt nur an: die Antwort läuft außerhalb seines Ticks, damit ein Dialog, den
+    ''' sie öffnet, wieder beantwortet werden kann.
+    ''' </summary>
     Private Sub Beantworten(ByVal sender As Object, ByVal e As EventArgs)
+        Traeger.BeginInvoke(New Action(AddressOf BeantwortenJetzt))
+    End Sub
+
+    ''' <summary>Meldungsfenster (MsgBox) werden mit ihrem Text gemerkt und mit OK geschlossen.</summary>
+    Private Sub BeantwortenJetzt()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse f Is Traeger Then Continue For
-            Dim erledigt As Func(Of Form, Boolean) = Nothing
+            Dim offen As List(Of Func(Of Form, Boolean))
             SyncLock Antworten
-                For Each a As Func(Of Form, Boolean) In Antworten
-                    If a(f) Then erledigt = a : Exit For
-                Next
-                If erledigt IsNot Nothing Then Antworten.Remove(erledigt) : Exit Sub
+                offen = Antworten.ToList()
             End SyncLock
+            For Each a As Func(Of Form, Boolean) In offen
+                Dim stelle As Integer
+                SyncLock Antworten
+                    stelle = Antworten.IndexOf(a)
+                    If stelle < 0 Then Continue For
+                    Antworten.RemoveAt(stelle)
+                End SyncLock
+                If a(f) Then Exit Sub
+                SyncLock Antworten
+                    Antworten.Insert(Math.Min(stelle, Antworten.Count), a)
+                End SyncLock
+            Next
             If f.GetType().Name = "MessageBoxForm" Then
                 Meldungen.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & f.Text)
                 f.DialogResult = DialogResult.OK
@@ -107,6 +124,10 @@ Module Programm
                        mVar.Pro = pro
                        If Not pro Then Antwort(Of fAnmelden)(Sub(f) f.BT_OK.PerformClick())
                        Forms.Form1.Show()
+                       ' Antworten für den Start, die nicht gebraucht wurden, verfallen.
+                       SyncLock Antworten
+                           Antworten.Clear()
+                       End SyncLock
                    End Sub)
         Return home
     End Function

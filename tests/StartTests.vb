@@ -24,4 +24,42 @@ Public Class StartTests
         Assert.False(gefragt)
     End Sub
 
+    Private Shared Sub Klicken(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Sub FlaggeImLizenzdialogSchaltetDieSpracheUm()
+        Dim weiter As String = Nothing
+        Programm.Antwort(Of fAnmelden)(Sub(f)
+                                           Klicken(f.PB_Englisch)
+                                           weiter = f.BT_OK.Text
+                                           f.BT_OK.PerformClick()
+                                       End Sub)
+        Programm.Starten(antwortenBehalten:=True)
+        Programm.Ausfuehren(Sub()
+                                Assert.Equal(1, mVar.Sprache)
+                                Assert.Equal(mSprache.SPR(336), weiter)
+                                Assert.Equal("Exit", Forms.Form1.BT_Beenden.Text)
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Sub CodedialogLehntFalscheUndKurzeSchluesselAb()
+        Dim zustand As New List(Of String)
+        Programm.Antwort(Of fAnmelden)(Sub(f) f.BT_IchHabeCode.PerformClick())
+        Programm.Antwort(Of fCode)(Sub(f)
+                                       For Each key As String In {"ABCDE-FGHIK-LMNPQ-RSTUV-WXYZ1", "ABCDE"}
+                                           f.TB_KeyString.Text = key
+                                           zustand.Add(f.BT_OK.Enabled & " " & mVar.Pro)
+                                       Next
+                                       f.CB_Sprache.SelectedIndex = 1
+                                       zustand.Add(f.BT_Abbruch.Text)
+                                       f.BT_Abbruch.PerformClick()
+                                   End Sub)
+        Programm.Starten(antwortenBehalten:=True)
+        Assert.Equal({"False False", "False False", "Cancel"}, zustand)
+        Programm.Ausfuehren(Sub() Assert.False(mVar.Pro))
+    End Sub
+
 End Class
