@@ -167,11 +167,11 @@ Module mNachExcel
             AdrSend = ""
             ' Each address line is added only if one of its parts is not empty. The phone number
             ' comes last, with no line break after it.
-            If Firma.Length > 0 Then AdrSend = Trim(Firma) & Environment.NewLine
-            If Vorname.Length > 0 Or Name.Length > 0 Then AdrSend = AdrSend & Trim(Vorname) & " " & Trim(Name) & Environment.NewLine
-            If Strasse.Length > 0 Then AdrSend = AdrSend & Trim(Strasse) & Environment.NewLine
-            If PLZ.Length > 0 Or Ort.Length > 0 Then AdrSend = AdrSend & Trim(PLZ) & " " & Trim(Ort) & Environment.NewLine
-            If Tel.Length > 0 Then AdrSend = AdrSend & Trim(Tel)
+            If Len(Firma) > 0 Then AdrSend = Trim(Firma) & Environment.NewLine
+            If Len(Vorname) > 0 Or Len(Name) > 0 Then AdrSend = AdrSend & Trim(Vorname) & " " & Trim(Name) & Environment.NewLine
+            If Len(Strasse) > 0 Then AdrSend = AdrSend & Trim(Strasse) & Environment.NewLine
+            If Len(PLZ) > 0 Or Len(Ort) > 0 Then AdrSend = AdrSend & Trim(PLZ) & " " & Trim(Ort) & Environment.NewLine
+            If Len(Tel) > 0 Then AdrSend = AdrSend & Trim(Tel)
             'Adresse als zweite Textbox zu Programmname
             App.ActiveSheet.Shapes.AddTextbox(1, 190, 5, 120, 55).Select()
             App.Selection.ShapeRange.Name = "TB2"
