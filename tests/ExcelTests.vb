@@ -32,8 +32,6 @@ Public Class ExcelTests
         Dim meldungen As Integer = Programm.Meldungen.Count
         Dim koepfe As String = Nothing
         Programm.Ausfuehren(Sub()
-                                ' Wie nach DGV_1.RowValidated, das Mono hier nicht auslöst.
-                                Forms.Form1.BT_EinAus()
                                 Assert.True(Forms.Form1.TS_ExcelExport.Enabled)
                                 Forms.Form1.TS_ExcelExport.PerformClick()
                                 Assert.Empty(Application.OpenForms.OfType(Of ExcelWarten)())
