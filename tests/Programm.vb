@@ -139,4 +139,30 @@ Module Programm
         Next
     End Sub
 
+    Sub Herunterfahren()
+        If Traeger Is Nothing Then Exit Sub
+        Ausfuehren(Sub()
+                       Beenden()
+                       Application.ExitThread()
+                   End Sub)
+        UiThread.Join(10000)
+    End Sub
+
 End Module
+
+''' <summary>
+''' Am Ende aller Tests: die Formulare verwerfen und den UI-Thread beenden, damit der Prozess sauber
+''' endet.
+''' </summary>
+<CollectionDefinition("Programm")>
+Public Class ProgrammSammlung
+    Implements ICollectionFixture(Of ProgrammEnde)
+End Class
+
+Public Class ProgrammEnde
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Programm.Herunterfahren()
+    End Sub
+End Class
