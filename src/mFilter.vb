@@ -376,7 +376,9 @@ Module mFilter
         fFilter.BindingSource1.MoveLast()
         FilterDateiSpeichern()
         ' Neu aus der Datei laden: unter Mono zeigte das Raster nach dem Hinzufügen leere Zeilen, und
-        ' das Menü "Filter laden" und die Auswahl in Form1 kennen den neuen Namen erst so.
+        ' das Menü "Filter laden" und die Auswahl in Form1 kennen den neuen Namen erst so. Der neue
+        ' Name ist nun der aktuelle Filter, den die Auswahl danach zeigt.
+        mVar.FilterName = Trim(strFiltername)
         fFilter.dbFilterLaden()
 
         For n = 0 To fFilter.DGV.Rows.Count - 1
