@@ -1,9 +1,9 @@
 Public Class FormD
-    Public Einstellungen As cEinstellungen
-    Public DGV As cDGVDrucken
+    Public Einstellungen As New cEinstellungen
+    Public DGV As New cDGVDrucken
     Public FormKopfText As String
     Public ps As Printing.PaperSize
-    Public var As cVarDrucken
+    Public var As New cVarDrucken
     Public pd As Printing.PrintDocument
     '- - - - - - - - - - - - - -
     Dim RandL, RandO, Weite, Hoehe As Integer 'Maße der Druckfläche in mm
@@ -25,6 +25,8 @@ Public Class FormD
     '- - - - - - - - - - - - - - - - - - - - -
     Private Sub FormD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Einstellungen, DGV and var must be assigned before the form is shown.
+        pd = PrintDocument1
+        ps = pd.DefaultPageSettings.PaperSize
         Einstellungen.ComponentenErstellen()
         DGV.dgvAnzeigen()
         DGV.DatenUebergeben(dListe)
@@ -180,6 +182,85 @@ Public Class FormD
         End With
     End Sub
     '- - - - - - - - - - - - - -
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
+        ' Jeder Lauf (Vorschau und Druck aus der Vorschau) beginnt wieder bei Seite 1 und Zeile 0.
+        akSeite = 0
+        zeilenZähler = 0
+    End Sub
+    '- - - - - - - - - - - - - -
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim schriftgröse As Double = CInt(var.SchriftGroesse * 0.508) 'höhe einer Zeile wie in BT_vorschau_Click
+        Dim Font12fett As New Font(var.Schrift, 12, FontStyle.Bold)
+        Dim Font8 As New Font(var.Schrift, 8)
+        Dim Schrift As New Font(var.Schrift, var.SchriftGroesse)
+        Dim Stift As New Pen(Brushes.Black, 0.2)
+        Dim abstand As Double
+        Dim zeilen As Integer
+        Dim i As Integer
+        '- - - 
+        RandL = var.RandLinks - pd.DefaultPageSettings.HardMarginX * 0.254
+        RandO = var.RandOben - pd.DefaultPageSettings.HardMarginY * 0.254
+        Weite = var.druckWeite
+        Hoehe = var.druckHoehe
+        e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        akSeite = akSeite + 1
+        If akSeite = 1 Then
+            ' Die Köpfe sind fest hoch: Band 7 mm + 2 mm (KopfUeberschrift), Projektdaten 2 + 21 mm
+            ' (KopfDaten) und Spaltenköpfe 2 mm + 1,1 Zeilen (KopfspalteDrucken) auf der ersten
+            ' Seite, auf den folgenden nur das Band. So steht die Seitenzahl, bevor der erste Kopf
+            ' sie druckt.
+            SeitenBerechnen(RandO + 7 + 2 + 21 + 2 + schriftgröse * 1.1, RandO + 7 + 2, schriftgröse)
+        End If
+        efp = New PointF(RandL, RandO)
+        KopfUeberschrift(e, Font12fett, Font8, Stift, DGV.ProjektName)
+        If akSeite = 1 Then
+            KopfDaten(e, Font8, Stift)
+            KopfspalteDrucken(e, Schrift, Stift, schriftgröse)
+            zeilen = anzZeilenErsteSeite
+        Else
+            efp.Y = abSeite2
+            e.Graphics.DrawLine(Stift, efp.X, efp.Y, efp.X + Weite, efp.Y)
+            zeilen = anzZeilenNormaleSeite
+        End If
+        '- - - Zeilen
+        Do While zeilen > 0 And zeilenZähler < DGV.DGV.RowCount
+            abstand = 0
+            For i = 0 To DGV.DGV.ColumnCount - 1
+                e.Graphics.DrawLine(Stift, CSng(efp.X + abstand), efp.Y, CSng(efp.X + abstand), CSng(efp.Y + schriftgröse))
+                If DGV.DGV.Rows(zeilenZähler).Cells(i).Value IsNot Nothing Then
+                    Schreiben(e, TextLänge(DGV.DGV.Rows(zeilenZähler).Cells(i).Value.ToString, DGV.DGV.Columns(i).Width * 0.254, Schrift), Schrift, Brushes.Black, CSng(efp.X + abstand + 0.5), CSng(efp.Y + schriftgröse / 5))
+                End If
+                abstand = abstand + DGV.DGV.Columns(i).Width * 0.254
+            Next
+            e.Graphics.DrawLine(Stift, efp.X + Weite, efp.Y, efp.X + Weite, CSng(efp.Y + schriftgröse))
+            efp.Y = efp.Y + schriftgröse
+            zeilenZähler = zeilenZähler + 1
+            zeilen = zeilen - 1
+        Loop
+        e.Graphics.DrawLine(Stift, efp.X, efp.Y, efp.X + Weite, efp.Y)
+        '- - - 
+        e.HasMorePages = zeilenZähler < DGV.DGV.RowCount
+        If Not e.HasMorePages Then
+            Totale(e, Schrift, Stift, efp, New PointF(efp.X + Weite, efp.Y), New PointF, New PointF, schriftgröse, schriftgröse / 5)
+        End If
+    End Sub
+    '- - - - - - - - - - - - - -
+    ''' <summary>
+    ''' DrawString für die Druckseite in Millimetern. libgdiplus (Mono) setzt Text ohne die
+    ''' Seiteneinheit an den Ort in Geräteeinheiten: Pixel in der Vorschau, 1/72 Zoll beim Drucker
+    ''' (PostScript). Dort wird der Ort darum in diese umgerechnet.
+    ''' </summary>
+    Private Sub Schreiben(ByVal e As Printing.PrintPageEventArgs, ByVal txt As String, ByVal _font As Font, ByVal pinsel As Brush, ByVal x As Single, ByVal y As Single)
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            x = x * If(pd.PrintController.IsPreview, e.Graphics.DpiX, 72) / 25.4F
+            y = y * If(pd.PrintController.IsPreview, e.Graphics.DpiY, 72) / 25.4F
+        End If
+        e.Graphics.DrawString(txt, _font, pinsel, x, y)
+    End Sub
+    Private Sub Schreiben(ByVal e As Printing.PrintPageEventArgs, ByVal txt As String, ByVal _font As Font, ByVal pinsel As Brush, ByVal p As PointF)
+        Schreiben(e, txt, _font, pinsel, p.X, p.Y)
+    End Sub
+    '- - - - - - - - - - - - - -
     Private Sub KopfUeberschrift(ByVal e As Printing.PrintPageEventArgs, ByVal Font12fett As Font, ByVal Font8 As Font, ByVal pen2 As Pen, ByVal KopfName As String)
         Dim ab As Integer
         Dim projekt As String
@@ -191,7 +272,7 @@ Public Class FormD
         e.Graphics.DrawRectangle(pen2, efp.X, efp.Y, Weite, 7)
         ' Centres the title: half the band width minus half the measured text width in mm.
         ab = efp.X + Weite / 2 - LB_Test.Width * 0.254 / 2
-        e.Graphics.DrawString(KopfName, Font12fett, Brushes.Black, ab, efp.Y + 1)
+        Schreiben(e, KopfName, Font12fett, Brushes.Black, ab, efp.Y + 1)
         ' Needs a Datum value in row 0. The loop adds the date of the last row holding a date, so
         ' the header reads "first - last". If only row 0 holds a date, that date shows twice.
         projekt = DGV.DGV.Rows(0).Cells("Datum").Value.ToString
@@ -206,11 +287,11 @@ Public Class FormD
         Next
         '- - - - 
         ab = efp.X
-        e.Graphics.DrawString(projekt, Font8, Brushes.Black, ab + 1, efp.Y + 2)
+        Schreiben(e, projekt, Font8, Brushes.Black, ab + 1, efp.Y + 2)
         LB_Test.Font = Font8
         LB_Test.Text = seite
         ab = CInt(efp.X + Weite - LB_Test.Width * 0.254) - 2
-        e.Graphics.DrawString(seite, Font8, Brushes.Black, ab, efp.Y + 2)
+        Schreiben(e, seite, Font8, Brushes.Black, ab, efp.Y + 2)
         ' The title band is 7 mm high; abSeite2 is set 2 mm below it.
         efp.Y = efp.Y + 7
         abSeite2 = efp.Y + 2
@@ -227,33 +308,33 @@ Public Class FormD
         ' A part is only printed when it is longer than one character.
         Text = DGV.ProjektDaten.Split(Chr(255))
         If Text(1).Length > 1 Then
-            e.Graphics.DrawString(Text(1), Font8, Brushes.Black, efp.X + 3, Ab)
+            Schreiben(e, Text(1), Font8, Brushes.Black, efp.X + 3, Ab)
             Ab = Ab + 4
         End If
         If Text(2).Length > 1 Then
-            e.Graphics.DrawString(Text(2), Font8, Brushes.Black, efp.X + 3, Ab)
+            Schreiben(e, Text(2), Font8, Brushes.Black, efp.X + 3, Ab)
             Ab = Ab + 4
         End If
         If Text(3).Length > 1 Then
-            e.Graphics.DrawString(Text(3), Font8, Brushes.Black, efp.X + 3, Ab)
+            Schreiben(e, Text(3), Font8, Brushes.Black, efp.X + 3, Ab)
             Ab = Ab + 4
         End If
         If Text(4).Length > 1 Then
-            e.Graphics.DrawString(Text(4), Font8, Brushes.Black, efp.X + 3, Ab)
+            Schreiben(e, Text(4), Font8, Brushes.Black, efp.X + 3, Ab)
             Ab = Ab + 4
         End If
         Ab = CInt(efp.Y) + 3
         If Text(5).Length > 1 Then
-            e.Graphics.DrawString(Text(5), Font8, Brushes.Black, efp.X + 53, Ab)
+            Schreiben(e, Text(5), Font8, Brushes.Black, efp.X + 53, Ab)
             Ab = Ab + 4
         End If
         If Text(7).Length > 1 Then
-            e.Graphics.DrawString(Text(7), Font8, Brushes.Black, efp.X + 53, Ab)
+            Schreiben(e, Text(7), Font8, Brushes.Black, efp.X + 53, Ab)
             ' Leaves one empty line of 4 mm between part 7 and part 6.
             Ab = Ab + 8
         End If
         If Text(6).Length > 1 Then
-            e.Graphics.DrawString(Text(6), Font8, Brushes.Black, efp.X + 53, Ab)
+            Schreiben(e, Text(6), Font8, Brushes.Black, efp.X + 53, Ab)
             Ab = Ab + 4
         End If
         ' The box is always 21 mm high, however many lines were printed.
@@ -279,7 +360,7 @@ Public Class FormD
             If text(i) IsNot Nothing Then
 
                 ' Each heading is cut to its column width, converted from pixels at 0.254 mm each.
-                e.Graphics.DrawString(TextLänge(text(i), DGV.DGV.Columns(i).Width * 0.254, Font), Font, Brushes.Black, efp.X + abstand + 0.5, efp.Y + (schriftgrösse / 5))
+                Schreiben(e, TextLänge(text(i), DGV.DGV.Columns(i).Width * 0.254, Font), Font, Brushes.Black, efp.X + abstand + 0.5, efp.Y + (schriftgrösse / 5))
 
             End If
             abstand = abstand + DGV.DGV.Columns(i).Width * 0.254
@@ -305,30 +386,30 @@ Public Class FormD
         hl2.Y = hl1.Y + zeilenAbstand
         akp = nP1
         akp.Y = hl1.Y + abText
-        e.Graphics.DrawString(text, Font, Brushes.Black, akp)
+        Schreiben(e, text, Font, Brushes.Black, akp)
         '-----
         e.Graphics.DrawLine(pen2, nP1, nP2)
         e.Graphics.DrawLine(pen2, hl1, hl2)
         For i = 0 To DGV.DGV.ColumnCount - 1
             If DGV.DGV.Columns(i).Name = "Eingang" Then
                 e.Graphics.DrawLine(pen2, hl1, hl2)
-                e.Graphics.DrawString(LB_eingang.Text, Font, Brushes.Black, akp)
+                Schreiben(e, LB_eingang.Text, Font, Brushes.Black, akp)
             End If
             If DGV.DGV.Columns(i).Name = "Ausgang" Then
                 e.Graphics.DrawLine(pen2, hl1, hl2)
-                e.Graphics.DrawString(LB_Ausgang.Text, Font, Brushes.Black, akp)
+                Schreiben(e, LB_Ausgang.Text, Font, Brushes.Black, akp)
             End If
             If DGV.DGV.Columns(i).Name = "SteuernBetrag" Then
                 e.Graphics.DrawLine(pen2, hl1, hl2)
-                e.Graphics.DrawString(LB_SteuerBetrag.Text, Font, Brushes.Black, akp)
+                Schreiben(e, LB_SteuerBetrag.Text, Font, Brushes.Black, akp)
             End If
             If DGV.DGV.Columns(i).Name = "KasSteuer" Then
                 e.Graphics.DrawLine(pen2, hl1, hl2)
-                e.Graphics.DrawString(LB_KasSteuer.Text, Font, Brushes.Black, akp)
+                Schreiben(e, LB_KasSteuer.Text, Font, Brushes.Black, akp)
             End If
             If DGV.DGV.Columns(i).Name = "Kas" Then
                 e.Graphics.DrawLine(pen2, hl1, hl2)
-                e.Graphics.DrawString(LB_Kas.Text, Font, Brushes.Black, akp)
+                Schreiben(e, LB_Kas.Text, Font, Brushes.Black, akp)
             End If
             If DGV.DGV.Columns(i).Name = "Steuer" Then
                 e.Graphics.DrawLine(pen2, hl1, hl2)
