@@ -179,6 +179,7 @@ Public Class cDGVDrucken
         With DGV
             .Name = "DGV"
             .RowHeadersVisible = False
+            .AllowUserToAddRows = False 'keine leere Zeile für neue Daten: die Tabelle wird nur gedruckt
             .Visible = True
             .Parent = My.Forms.FormD
             .Parent.Controls.Add(DGV)
@@ -454,7 +455,8 @@ Public Class cDGVDrucken
 
             ' The last split part is not used as a width. Each other value is converted from text
             ' and needs a column at the same index.
-            DGV.Columns(c).Width = txtEmpW(c)
+            ' Mono wirft unter MinimumWidth, wo .NET auf MinimumWidth setzt (so auch unten).
+            DGV.Columns(c).Width = Math.Max(CInt(txtEmpW(c)), DGV.Columns(c).MinimumWidth)
 
         Next
 
@@ -465,7 +467,7 @@ Public Class cDGVDrucken
 
         ' This reads the label width before the font is copied, and the loops below set it again.
         ' Unlike those guarded loops, this line needs an "Eingang" column to exist.
-        DGV.Columns("Eingang").Width = FormD.LB_eingang.Width 'Breite von Double
+        DGV.Columns("Eingang").Width = Math.Max(FormD.LB_eingang.Width, DGV.Columns("Eingang").MinimumWidth) 'Breite von Double
         FormD.LB_eingang.Font = spw  'Schrift übertragen von Schriftart in tabelle
         FormD.LB_Ausgang.Font = spw  'Schrift übertragen
         FormD.LB_SteuerBetrag.Font = spw  'Schrift übertragen
@@ -482,7 +484,7 @@ Public Class cDGVDrucken
 
                 ' Each amount column takes the width of its total label plus r pixels. The labels
                 ' get the table font above first, so their widths match text drawn in the cells.
-                DGV.Columns("Eingang").Width = FormD.LB_eingang.Width + r
+                DGV.Columns("Eingang").Width = Math.Max(FormD.LB_eingang.Width + r, DGV.Columns("Eingang").MinimumWidth)
 
                 Exit For
             End If
@@ -490,7 +492,7 @@ Public Class cDGVDrucken
         For c = 0 To DGV.Columns.Count - 1
             If DGV.Columns(c).Name = "Ausgang" Then
 
-                DGV.Columns("Ausgang").Width = FormD.LB_Ausgang.Width + r
+                DGV.Columns("Ausgang").Width = Math.Max(FormD.LB_Ausgang.Width + r, DGV.Columns("Ausgang").MinimumWidth)
 
                 Exit For
             End If
@@ -499,7 +501,7 @@ Public Class cDGVDrucken
         For c = 0 To DGV.Columns.Count - 1
             If DGV.Columns(c).Name = "SteuernBetrag" Then
 
-                DGV.Columns("SteuernBetrag").Width = FormD.LB_SteuerBetrag.Width + r
+                DGV.Columns("SteuernBetrag").Width = Math.Max(FormD.LB_SteuerBetrag.Width + r, DGV.Columns("SteuernBetrag").MinimumWidth)
 
                 Exit For
             End If
@@ -508,7 +510,7 @@ Public Class cDGVDrucken
         For c = 0 To DGV.Columns.Count - 1
             If DGV.Columns(c).Name = "KasSteuer" Then
 
-                DGV.Columns("KasSteuer").Width = FormD.LB_KasSteuer.Width + r
+                DGV.Columns("KasSteuer").Width = Math.Max(FormD.LB_KasSteuer.Width + r, DGV.Columns("KasSteuer").MinimumWidth)
 
                 Exit For
             End If
@@ -517,7 +519,7 @@ Public Class cDGVDrucken
         For c = 0 To DGV.Columns.Count - 1
             If DGV.Columns(c).Name = "Kas" Then
 
-                DGV.Columns("Kas").Width = FormD.LB_Kas.Width + r
+                DGV.Columns("Kas").Width = Math.Max(FormD.LB_Kas.Width + r, DGV.Columns("Kas").MinimumWidth)
 
                 Exit For
             End If
@@ -526,7 +528,7 @@ Public Class cDGVDrucken
         For c = 0 To DGV.Columns.Count - 1
             If DGV.Columns(c).Name = "Steuer" Then
 
-                DGV.Columns("Steuer").Width = FormD.LB_Steuern.Width + r
+                DGV.Columns("Steuer").Width = Math.Max(FormD.LB_Steuern.Width + r, DGV.Columns("Steuer").MinimumWidth)
 
                 Exit For
             End If
@@ -538,12 +540,14 @@ Public Class cDGVDrucken
         '-----------------------------
 
         'ausgegliedert in ein 3.ten teiler
+        ' Mono rechnet die Fill-Spalte Anmerkung erst beim Layout neu, .NET gleich beim Setzen der Breiten.
+        DGV.PerformLayout()
         For c = 0 To DGV.Columns.Count - 1
             If DGV.Columns(c).Name = "Kategorie" Then
                 ' Kategorie gets a third of the width it shares with Anmerkung. For example, (120
                 ' + 60) / 3 = 60. The division gives a Double that is rounded on assignment, and
                 ' an "Anmerkung" column must exist whenever "Kategorie" does.
-                DGV.Columns("Kategorie").Width = (DGV.Columns("Anmerkung").Width + DGV.Columns("Kategorie").Width) / 3
+                DGV.Columns("Kategorie").Width = Math.Max((DGV.Columns("Anmerkung").Width + DGV.Columns("Kategorie").Width) / 3, DGV.Columns("Kategorie").MinimumWidth)
 
                 Exit For
             End If
@@ -583,6 +587,7 @@ Public Class cDGVDrucken
 
         'berechnet, kontrolliert die gesamtBreite mit der Tabellenbreite
         '--------------------
+        DGV.PerformLayout() 'Fill-Spalte wie oben
         ges = 0 'damit es bei mehrmaligem öffnen nicht hochzählt
         For c = 0 To DGV.Columns.Count - 1
 
