@@ -385,6 +385,9 @@ Public Class cEinstellungen
                 ' printable width. Example: 827 - 25 - 777 = 25, which gives 7 mm.
                 FormD.var.minDruckerRechts = CInt(((FormD.pd.DefaultPageSettings.PaperSize.Width - FormD.pd.DefaultPageSettings.HardMarginX) - FormD.pd.DefaultPageSettings.PrintableArea.Width) * 0.254) + 1
                 FormD.var.minDruckerUnten = CInt(((FormD.pd.DefaultPageSettings.PaperSize.Height - FormD.pd.DefaultPageSettings.HardMarginY) - FormD.pd.DefaultPageSettings.PrintableArea.Height) * 0.254) + 1
+                ' Mono gibt keine druckbare Fläche (0 x 0): rechts und unten gelten dann dieselben
+                ' harten Ränder wie links und oben.
+                If FormD.pd.DefaultPageSettings.PrintableArea.IsEmpty Then FormD.var.minDruckerRechts = FormD.var.minDruckerLinks : FormD.var.minDruckerUnten = FormD.var.minDruckerOben
 
 
                 PapirFormate()     'Befüllen der kombobox ComBox(1) mit Pappierformaten
