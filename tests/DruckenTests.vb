@@ -1,0 +1,111 @@
+Imports System.Drawing
+Imports System.Drawing.Printing
+Imports System.Reflection
+
+<Collection("Programm")>
+Public Class DruckenTests
+
+    ''' <summary>
+    ''' Ein Pro-Kassenbuch mit so vielen Datensätzen, wie der Datensatzdialog mit OK einfügt,
+    ''' dann Drucken in der Werkzeugleiste; die Aktion läuft im offenen Druckfenster (FormD).
+    ''' </summary>
+    Private Sub Drucken(ByVal anzahl As Integer, ByVal aktion As Action(Of FormD))
+        Programm.Starten(pro:=True)
+        Dim fehler As Exception = Nothing
+        Programm.Ausfuehren(Sub()
+                                For i As Integer = 1 To anzahl
+                                    Forms.Form1.DGV.strNeuerDatensatz = String.Join(Chr(255), {Date.Today.AddDays(i - anzahl).ToString("d"), "B" & i, "Kasse", "Einkauf Nummer " & i, "Büro", If(i Mod 2 = 0, "12,50", ""), "", If(i Mod 2 = 0, "", "3,20"), ""})
+                                Next
+                                Programm.Meldungen.Clear()
+                                Programm.Antwort(Of FormD)(Sub(f)
+                                                               Try
+                                                                   aktion(f)
+                                                               Catch ex As Exception
+                                                                   fehler = ex
+                                                               Finally
+                                                                   f.Close()
+                                                               End Try
+                                                           End Sub)
+                                Forms.Form1.TS_Drucken.PerformClick()
+                            End Sub)
+        If fehler IsNot Nothing Then Throw New InvalidOperationException(fehler.ToString(), fehler)
+    End Sub
+
+    ''' <summary>Zeichnet das Dokument des Druckfensters in die Vorschau und gibt die Seiten.</summary>
+    Private Function Vorschau(ByVal f As FormD) As PreviewPageInfo()
+        Dim steuerung As New PreviewPrintController
+        f.pd.PrintController = steuerung
+        f.pd.Print()
+        Return steuerung.GetPreviewPageInfo()
+    End Function
+
+    Private Function SeitenGezaehlt(ByVal f As FormD) As Integer
+        Return CInt(GetType(FormD).GetField("AnzSeiten", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+    End Function
+
+    ''' <summary>
+    ''' Waagrechte Linien über die ganze Tabelle (A4 hoch: vier Fünftel der Bildbreite): je eine
+    ''' Gruppe von Pixelzeilen, die auf 70 % der Bildbreite Tinte tragen.
+    ''' </summary>
+    Private Function Linien(ByVal seite As PreviewPageInfo) As Integer
+        Dim bild As Bitmap = CType(seite.Image, Bitmap)
+        Dim anzahl As Integer = 0
+        Dim vorher As Boolean = False
+        For y As Integer = 0 To bild.Height - 1
+            Dim dunkel As Integer = 0
+            For x As Integer = 0 To bild.Width - 1
+                Dim c As Color = bild.GetPixel(x, y)
+                If CInt(c.R) + c.G + c.B < 384 Then dunkel += 1
+            Next
+            Dim linie As Boolean = dunkel > 0.7 * bild.Width
+            If linie And Not vorher Then anzahl += 1
+            vorher = linie
+        Next
+        Return anzahl
+    End Function
+
+    <Fact>
+    Sub VorschauZeigtAlleDatensaetzeAufDenGezaehltenSeitenMitKopfUndTotal()
+        Dim meldungen, drucker As String, papiere As Integer
+        Dim seiten, zweiterLauf As PreviewPageInfo() : Dim gezaehlt As Integer
+        Dim striche As New List(Of Integer)
+        Drucken(120, Sub(f)
+                         meldungen = String.Join("|", Programm.Meldungen)
+                         drucker = f.Einstellungen.ComBox(0).Text
+                         papiere = f.Einstellungen.ComBox(1).Items.Count
+                         seiten = Vorschau(f)
+                         gezaehlt = SeitenGezaehlt(f)
+                         For Each s As PreviewPageInfo In seiten
+                             striche.Add(Linien(s))
+                         Next
+                         ' Der Druckknopf der Vorschau druckt dieselben Seiten noch einmal.
+                         zweiterLauf = Vorschau(f)
+                     End Sub)
+        Assert.Equal("", meldungen)
+        Assert.Equal("PDF", drucker)
+        Assert.True(papiere > 1)
+        Assert.Equal(3, seiten.Length)
+        Assert.Equal(gezaehlt, seiten.Length)
+        Assert.Equal(seiten.Length, zweiterLauf.Length)
+        ' Seite 1: Band (2), Projektdaten (2), Spaltenköpfe (2), Tabellenende (1); dann Band,
+        ' Tabellenanfang und -ende (4); die letzte zusätzlich die zwei Linien des Totals.
+        Assert.Equal({7, 4, 6}, striche.ToArray())
+    End Sub
+
+    <Fact>
+    Sub PapierUndAusrichtungAendernDieSeitenzahl()
+        Dim a4, a3, a4quer As Integer
+        Drucken(120, Sub(f)
+                         a4 = Vorschau(f).Length
+                         f.Einstellungen.ComBox(1).Text = "A3"
+                         a3 = Vorschau(f).Length
+                         f.Einstellungen.ComBox(1).Text = "A4"
+                         CType(f.Controls("RB1"), RadioButton).PerformClick()
+                         a4quer = Vorschau(f).Length
+                     End Sub)
+        Assert.Equal(3, a4)
+        Assert.True(a3 < a4)
+        Assert.True(a4quer > a4)
+    End Sub
+
+End Class
