@@ -10,8 +10,14 @@ Module Programm
     Private ReadOnly Antworten As New List(Of Func(Of Form, Boolean))
     Public Meldungen As New List(Of String)
 
+    Private UiThread As Thread
+
+    ''' <summary>
+    ''' My.Forms gehört zum Thread: nur innerhalb von Ausfuehren sind es die Formulare des Programms.
+    ''' </summary>
     ReadOnly Property Forms As Kassenbuch_9.My.MyProject.MyForms
         Get
+            If Thread.CurrentThread IsNot UiThread Then Throw New InvalidOperationException("Programm.Forms nur innerhalb von Programm.Ausfuehren")
             Return Kassenbuch_9.My.MyProject.Forms
         End Get
     End Property
@@ -29,6 +35,7 @@ Module Programm
                                     bereit.Set()
                                     Application.Run()
                                 End Sub)
+            UiThread = t
             t.IsBackground = True
             t.SetApartmentState(ApartmentState.STA)
             t.Start()
@@ -86,7 +93,7 @@ Module Programm
     ''' Ein Start wie My.Application: alle Standardinstanzen verworfen, bei neu ohne den Ordner
     ''' Cashbook (erster Start), dann Form1; der Lizenzdialog wird mit "Weiter" geschlossen.
     ''' </summary>
-    Function Starten(Optional ByVal neu As Boolean = True, Optional ByVal pro As Boolean = False) As String
+    Function Starten(Optional ByVal neu As Boolean = True, Optional ByVal pro As Boolean = False, Optional ByVal antwortenBehalten As Boolean = False) As String
         ' Mono liest HOME nur beim Prozessstart: der Testbefehl setzt es auf einen frischen Ordner.
         Dim home As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         If Not home.StartsWith(IO.Path.GetTempPath()) Then Throw New InvalidOperationException("HOME muss ein Ordner unter " & IO.Path.GetTempPath() & " sein")
@@ -94,6 +101,9 @@ Module Programm
                        Beenden()
                        If neu AndAlso IO.Directory.Exists(home & "/Cashbook") Then IO.Directory.Delete(home & "/Cashbook", True)
                        Meldungen.Clear()
+                       SyncLock Antworten
+                           If Not antwortenBehalten Then Antworten.Clear()
+                       End SyncLock
                        mVar.Pro = pro
                        If Not pro Then Antwort(Of fAnmelden)(Sub(f) f.BT_OK.PerformClick())
                        Forms.Form1.Show()
