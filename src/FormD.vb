@@ -178,8 +178,20 @@ Public Class FormD
                 PrintDocument1.DefaultPageSettings.Landscape = False
             End If
             PrintPreviewDialog1.Document = PrintDocument1
+            ' Mono: der Druckknopf der Vorschau (ToolBar, Tag 0) druckt nicht; Vorschau_Drucken druckt für ihn.
+            For Each leiste As ToolBar In PrintPreviewDialog1.Controls.OfType(Of ToolBar)()
+                RemoveHandler leiste.ButtonClick, AddressOf Vorschau_Drucken
+                AddHandler leiste.ButtonClick, AddressOf Vorschau_Drucken
+            Next
             PrintPreviewDialog1.ShowDialog()
         End With
+    End Sub
+    '- - - - - - - - - - - - - -
+    Private Sub Vorschau_Drucken(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        If TypeOf e.Button.Tag Is Integer AndAlso CInt(e.Button.Tag) = 0 Then
+            PrintDocument1.PrintController = New Printing.StandardPrintController 'die Vorschau lässt ihren am Dokument
+            PrintDocument1.Print()
+        End If
     End Sub
     '- - - - - - - - - - - - - -
     Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
@@ -248,12 +260,20 @@ Public Class FormD
     ''' <summary>
     ''' DrawString für die Druckseite in Millimetern. libgdiplus (Mono) setzt Text ohne die
     ''' Seiteneinheit an den Ort in Geräteeinheiten: Pixel in der Vorschau, 1/72 Zoll beim Drucker
-    ''' (PostScript). Dort wird der Ort darum in diese umgerechnet.
+    ''' (PostScript); dort wird der Ort darum in diese umgerechnet. Beim Drucker nimmt es zudem die
+    ''' Schriftgröße in Bildschirmpixeln als 1/72 Zoll, die Schrift wird darum um 72/dpi kleiner.
     ''' </summary>
     Private Sub Schreiben(ByVal e As Printing.PrintPageEventArgs, ByVal txt As String, ByVal _font As Font, ByVal pinsel As Brush, ByVal x As Single, ByVal y As Single)
         If Type.GetType("Mono.Runtime") IsNot Nothing Then
-            x = x * If(pd.PrintController.IsPreview, e.Graphics.DpiX, 72) / 25.4F
-            y = y * If(pd.PrintController.IsPreview, e.Graphics.DpiY, 72) / 25.4F
+            Dim proMM As Single = e.Graphics.DpiX / 25.4F
+            If Not pd.PrintController.IsPreview Then
+                proMM = 72 / 25.4F
+                Using bildschirm As Graphics = CreateGraphics()
+                    _font = New Font(_font.FontFamily, _font.SizeInPoints * 72 / bildschirm.DpiX, _font.Style)
+                End Using
+            End If
+            x = x * proMM
+            y = y * proMM
         End If
         e.Graphics.DrawString(txt, _font, pinsel, x, y)
     End Sub
