@@ -42,6 +42,9 @@ Partial Class fDatensatzBearbeiten
         Me.BT_OK = New System.Windows.Forms.Button
         Me.BT_Abbruch = New System.Windows.Forms.Button
         Me.PA_Abschluss = New System.Windows.Forms.Panel
+        Me.BT_KontoBearbeiten = New System.Windows.Forms.Button
+        Me.BT_KategorieBearbeiten = New System.Windows.Forms.Button
+        Me.BT_SteuerBearbeiten = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
         'DateTimePicker1
@@ -70,7 +73,7 @@ Partial Class fDatensatzBearbeiten
         Me.CB_Konto.FormattingEnabled = True
         Me.CB_Konto.Location = New System.Drawing.Point(107, 65)
         Me.CB_Konto.Name = "CB_Konto"
-        Me.CB_Konto.Size = New System.Drawing.Size(100, 21)
+        Me.CB_Konto.Size = New System.Drawing.Size(82, 21)
         Me.CB_Konto.Sorted = True
         Me.CB_Konto.TabIndex = 3
         '
@@ -98,7 +101,7 @@ Partial Class fDatensatzBearbeiten
         Me.CB_Kategorie.FormattingEnabled = True
         Me.CB_Kategorie.Location = New System.Drawing.Point(232, 65)
         Me.CB_Kategorie.Name = "CB_Kategorie"
-        Me.CB_Kategorie.Size = New System.Drawing.Size(110, 21)
+        Me.CB_Kategorie.Size = New System.Drawing.Size(88, 21)
         Me.CB_Kategorie.Sorted = True
         Me.CB_Kategorie.TabIndex = 4
         '
@@ -216,6 +219,36 @@ Partial Class fDatensatzBearbeiten
         Me.PA_Abschluss.Size = New System.Drawing.Size(361, 92)
         Me.PA_Abschluss.TabIndex = 148
         '
+        'BT_KontoBearbeiten
+        '
+        Me.BT_KontoBearbeiten.Image = My.Resources.Resources.Pencil3_1
+        Me.BT_KontoBearbeiten.Location = New System.Drawing.Point(190, 65)
+        Me.BT_KontoBearbeiten.Name = "BT_KontoBearbeiten"
+        Me.BT_KontoBearbeiten.Size = New System.Drawing.Size(21, 21)
+        Me.BT_KontoBearbeiten.TabIndex = 142
+        Me.BT_KontoBearbeiten.TabStop = False
+        Me.BT_KontoBearbeiten.UseVisualStyleBackColor = True
+        '
+        'BT_KategorieBearbeiten
+        '
+        Me.BT_KategorieBearbeiten.Image = My.Resources.Resources.Pencil3_1
+        Me.BT_KategorieBearbeiten.Location = New System.Drawing.Point(321, 65)
+        Me.BT_KategorieBearbeiten.Name = "BT_KategorieBearbeiten"
+        Me.BT_KategorieBearbeiten.Size = New System.Drawing.Size(21, 21)
+        Me.BT_KategorieBearbeiten.TabIndex = 143
+        Me.BT_KategorieBearbeiten.TabStop = False
+        Me.BT_KategorieBearbeiten.UseVisualStyleBackColor = True
+        '
+        'BT_SteuerBearbeiten
+        '
+        Me.BT_SteuerBearbeiten.Image = My.Resources.Resources.Pencil3_1
+        Me.BT_SteuerBearbeiten.Location = New System.Drawing.Point(288, 106)
+        Me.BT_SteuerBearbeiten.Name = "BT_SteuerBearbeiten"
+        Me.BT_SteuerBearbeiten.Size = New System.Drawing.Size(21, 21)
+        Me.BT_SteuerBearbeiten.TabIndex = 144
+        Me.BT_SteuerBearbeiten.TabStop = False
+        Me.BT_SteuerBearbeiten.UseVisualStyleBackColor = True
+        '
         'fDatensatzBearbeiten
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -223,6 +256,9 @@ Partial Class fDatensatzBearbeiten
         Me.ClientSize = New System.Drawing.Size(351, 239)
         Me.Controls.Add(Me.BT_OK)
         Me.Controls.Add(Me.BT_Abbruch)
+        Me.Controls.Add(Me.BT_KontoBearbeiten)
+        Me.Controls.Add(Me.BT_KategorieBearbeiten)
+        Me.Controls.Add(Me.BT_SteuerBearbeiten)
         Me.Controls.Add(Me.DateTimePicker1)
         Me.Controls.Add(Me.TB_Anmerkung)
         Me.Controls.Add(Me.TB_Datum)
@@ -269,4 +305,7 @@ Partial Class fDatensatzBearbeiten
     Friend WithEvents BT_OK As System.Windows.Forms.Button
     Friend WithEvents BT_Abbruch As System.Windows.Forms.Button
     Friend WithEvents PA_Abschluss As System.Windows.Forms.Panel
+    Friend WithEvents BT_KontoBearbeiten As System.Windows.Forms.Button
+    Friend WithEvents BT_KategorieBearbeiten As System.Windows.Forms.Button
+    Friend WithEvents BT_SteuerBearbeiten As System.Windows.Forms.Button
 End Class

@@ -170,6 +170,14 @@ Public Class fDatensatzBearbeiten
         Me.Height = 275 - toptverschiebung
         PA_Abschluss.Location = New Point(-2, Me.Height - 88)
 
+        ' Die Knöpfe zum Bearbeiten der Listen stehen rechts neben ihrem Feld und fehlen mit ihm.
+        BT_KontoBearbeiten.Location = New Point(CB_Konto.Right + 1, CB_Konto.Top)
+        BT_KategorieBearbeiten.Location = New Point(CB_Kategorie.Right + 1, CB_Kategorie.Top)
+        BT_SteuerBearbeiten.Location = New Point(CB_Steuer.Right + 1, CB_Steuer.Top)
+        BT_KontoBearbeiten.Visible = Form1.DGV.eaKonto
+        BT_KategorieBearbeiten.Visible = Form1.DGV.eaKategorie
+        BT_SteuerBearbeiten.Visible = Form1.DGV.eaSteuer
+
     End Sub
 
     Private Sub ComboxenLaden()
@@ -850,19 +858,19 @@ Public Class fDatensatzBearbeiten
     End Sub
 
 
-    Private Sub BT_SteuerBearbeiten_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BT_SteuerBearbeiten_Click(sender As System.Object, e As System.EventArgs) Handles BT_SteuerBearbeiten.Click
 
         fSteuersatz.ShowDialog()
 
     End Sub
 
-    Private Sub BT_KontoBearbeiten_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BT_KontoBearbeiten_Click(sender As System.Object, e As System.EventArgs) Handles BT_KontoBearbeiten.Click
 
         fKonto.ShowDialog()
 
     End Sub
 
-    Private Sub BT_KategorieBearbeiten_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BT_KategorieBearbeiten_Click(sender As System.Object, e As System.EventArgs) Handles BT_KategorieBearbeiten.Click
 
         fKategorie.ShowDialog()
 
