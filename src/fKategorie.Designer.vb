@@ -40,6 +40,7 @@ Partial Class fKategorie
         '
         'DGV
         '
+        Me.DGV.AllowUserToAddRows = False
         Me.DGV.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
         Me.DGV.Location = New System.Drawing.Point(12, 12)

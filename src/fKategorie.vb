@@ -21,6 +21,8 @@ Public Class fKategorie
     Sub dbKatLaden()
 
         DGV.Columns.Clear()
+        ' Unter Mono erzeugt das Raster die gelöschten Spalten erst bei einer neuen Datenquelle wieder.
+        DGV.DataSource = Nothing
         Dim dbcon As Data.Common.DbConnection = New SqlCeConnection
         dbcon.ConnectionString = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
         Dim cmd As Data.Common.DbCommand = New SqlCeCommand
@@ -62,7 +64,7 @@ Public Class fKategorie
         DGV.Columns("Kategorie").Width = 130
         DGV.Columns("Kategorie").SortMode = DataGridViewColumnSortMode.NotSortable
         DGV.Columns("Kategorie").Resizable = DataGridViewTriState.True
-        DGV.Columns("Kategorie").ReadOnly = False
+        DGV.Columns("Kategorie").ReadOnly = True ' wie DGV.ReadOnly; unter Mono machte False die Zellen per Klick editierbar
         DGV.Columns("ID").Visible = False
 
     End Sub
@@ -227,7 +229,7 @@ Public Class fKategorie
         x = DGV.CurrentRow.Index
         ' Removing a bound row marks its data row as deleted, and the next line saves that at
         ' once.
-        DGV.Rows.Remove(DGV.Rows(x))
+        BindingSource1.RemoveAt(x) ' wie DGV.Rows.Remove, das unter Mono die Tabelle nicht erreicht
         KatSpeichern()
     End Sub
 End Class

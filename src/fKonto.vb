@@ -25,6 +25,8 @@ Public Class fKonto
     Sub dbKontoLaden()
 
         DGV.Columns.Clear()
+        ' Unter Mono erzeugt das Raster die gelöschten Spalten erst bei einer neuen Datenquelle wieder.
+        DGV.DataSource = Nothing
 
 
         Dim conx As System.Data.Common.DbConnection = New System.Data.SqlServerCe.SqlCeConnection
@@ -71,7 +73,7 @@ Public Class fKonto
         DGV.Columns("Konto").Width = 80
         DGV.Columns("Konto").SortMode = DataGridViewColumnSortMode.NotSortable
         DGV.Columns("Konto").Resizable = True
-        DGV.Columns("Konto").ReadOnly = False
+        DGV.Columns("Konto").ReadOnly = True ' wie DGV.ReadOnly; unter Mono machte False die Zellen per Klick editierbar
         DGV.Columns("ID").Visible = False
 
 
@@ -228,7 +230,7 @@ Public Class fKonto
         ' Removing the bound grid row deletes it from the table, and the save below writes that
         ' deletion.
         Dim i As Integer = DGV.CurrentRow.Index
-        DGV.Rows.Remove(DGV.Rows(i))
+        BindingSource1.RemoveAt(i) ' wie DGV.Rows.Remove, das unter Mono die Tabelle nicht erreicht
 
         KontSpeichern()
     End Sub

@@ -57,6 +57,7 @@ Partial Class fSteuersatz
         '
         'DGV
         '
+        Me.DGV.AllowUserToAddRows = False
         Me.DGV.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DGV.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
         Me.DGV.Location = New System.Drawing.Point(12, 12)

@@ -25,6 +25,8 @@ Public Class fSteuersatz
 
     Public Sub dbSteuersatzLaden()
         DGV.Columns.Clear()
+        ' Unter Mono erzeugt das Raster die gelöschten Spalten erst bei einer neuen Datenquelle wieder.
+        DGV.DataSource = Nothing
 
         Dim con As DbConnection = New SqlCeConnection
         con.ConnectionString = "Data Source= " & mVar.akDateiPfad & "; Password= " & mVar.Password & "; Encrypt = TRUE;"
@@ -72,7 +74,7 @@ Public Class fSteuersatz
         DGV.Columns("Steuersatz").Width = 130
         DGV.Columns("Steuersatz").SortMode = DataGridViewColumnSortMode.NotSortable
         DGV.Columns("Steuersatz").Resizable = DataGridViewTriState.True
-        DGV.Columns("Steuersatz").ReadOnly = False
+        DGV.Columns("Steuersatz").ReadOnly = True ' wie DGV.ReadOnly; unter Mono machte False die Zellen per Klick editierbar
 
         DGV.Columns("ID").Visible = False
 
@@ -96,9 +98,8 @@ Public Class fSteuersatz
 
         fDatensatzBearbeiten.CB_Steuer.Items.Clear()
 
-        ' RowCount - 2 leaves out the grid's empty new-row line at the bottom. Each rate gets a
-        ' "%" appended.
-        For i = 0 To DGV.RowCount - 2
+        ' Jede Zeile ist ein Satz (das Raster hat keine Zeile für neue Einträge); jeder bekommt "%".
+        For i = 0 To DGV.RowCount - 1
             If IsNothing(DGV.Rows(i).Cells("Steuersatz").Value) = False Then
                 If DGV.Rows(i).Cells("Steuersatz").Value.ToString <> "" Then
                     fDatensatzBearbeiten.CB_Steuer.Items.Add(DGV.Rows(i).Cells("Steuersatz").Value.ToString & "%")
@@ -241,7 +242,7 @@ Public Class fSteuersatz
         ' saved at once.
         Dim Zeile As Integer = Me.DGV.CurrentRow.Index
 
-        Me.DGV.Rows.Remove(Me.DGV.Rows(Zeile))
+        Me.BindingSource1.RemoveAt(Zeile) ' wie DGV.Rows.Remove, das unter Mono die Tabelle nicht erreicht
         Call SteuSpeichern()
     End Sub
 End Class
