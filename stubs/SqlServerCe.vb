@@ -359,7 +359,9 @@ Namespace System.Data.SqlServerCe
                                           Using befehl As SqliteCommand = s.CreateCommand()
                                               Select Case zeile.RowState
                                                   Case DataRowState.Added
-                                                      befehl.CommandText = "INSERT INTO " & name & " (" & String.Join(", ", spalten.Select(Function(c) c.ColumnName)) & ") VALUES (" & String.Join(", ", spalten.Select(Function(c, i) "@p" & i)) & "); SELECT last_insert_rowid()"
+                                                      ' Bei identity(0,1) bekommt die erste Zeile den Startwert 0, den AUTOINCREMENT selbst nie vergibt.
+                                                      befehl.CommandText = "INSERT INTO " & name & " (" & schluessel & ", " & String.Join(", ", spalten.Select(Function(c) c.ColumnName)) & ") VALUES ((SELECT seq + 1 FROM sqlite_sequence WHERE name = @name AND seq < 0), " & String.Join(", ", spalten.Select(Function(c, i) "@p" & i)) & "); SELECT last_insert_rowid()"
+                                                      befehl.Parameters.AddWithValue("@name", name)
                                                   Case DataRowState.Modified
                                                       befehl.CommandText = "UPDATE " & name & " SET " & String.Join(", ", spalten.Select(Function(c, i) c.ColumnName & " = @p" & i)) & " WHERE " & schluessel & " = @id"
                                                   Case DataRowState.Deleted
