@@ -85,6 +85,10 @@ Public Class ftxtExport
         ReDim CB(dgvSpaltenZahl)
         Dim x As Integer = 0
         Dim y As Integer = 0
+        ' Load runs again on every ShowDialog: the boxes of an earlier opening are removed first.
+        For Each alt As CheckBox In Me.Controls.OfType(Of CheckBox)().ToList()
+            alt.Dispose()
+        Next
         For i = 0 To dgvSpaltenEin
             CB(i) = New CheckBox
             With CB(i)
