@@ -967,7 +967,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub DGV_1_RowValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV_1.RowValidated
+    Private Sub DGV_1_RowValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV_1.RowValidated, DGV_1.RowEnter
         ' This runs after every row validation, so the enabled buttons follow the row count.
         BT_EinAus()
     End Sub
