@@ -1666,8 +1666,6 @@ Public Class cDGV
         ' The position is set again after the totals are recalculated, so the cursor ends on the
         ' new row.
         Form1.BindingSource1.Position = Form1.DGV.akColumNr
-        ' Mono löst DGV_1.RowValidated hier nicht aus: die Knöpfe folgen der Zeilenzahl von hier.
-        Form1.BT_EinAus()
 
 
     End Sub
