@@ -108,4 +108,23 @@ Public Class DruckenTests
         Assert.True(a4quer > a4)
     End Sub
 
+    <Fact>
+    Sub DruckknopfDerVorschauDrucktDieselbenSeiten()
+        Dim datei As String = IO.Path.GetTempFileName()
+        Dim angezeigt, gedruckt As Integer
+        Drucken(120, Sub(f)
+                         angezeigt = Vorschau(f).Length
+                         f.pd.PrinterSettings.PrintToFile = True
+                         f.pd.PrinterSettings.PrintFileName = datei
+                         Programm.Antwort(Of PrintPreviewDialog)(Sub(v)
+                                                                     Dim leiste As ToolBar = v.Controls.OfType(Of ToolBar)().First()
+                                                                     GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(leiste, {New ToolBarButtonClickEventArgs(leiste.Buttons(0))})
+                                                                     v.Close()
+                                                                 End Sub)
+                         f.BT_vorschau.PerformClick()
+                     End Sub)
+        gedruckt = IO.File.ReadAllLines(datei).Count(Function(z) z.StartsWith("%%Page:"))
+        Assert.Equal(angezeigt, gedruckt)
+    End Sub
+
 End Class
