@@ -78,7 +78,7 @@ Public Class DruckenTests
                          For Each s As PreviewPageInfo In seiten
                              striche.Add(Linien(s))
                          Next
-                         ' Der Druckknopf der Vorschau druckt dieselben Seiten noch einmal.
+                         ' Ein zweiter Lauf (so druckt der Knopf der Vorschau) beginnt wieder bei Seite 1.
                          zweiterLauf = Vorschau(f)
                      End Sub)
         Assert.Equal("", meldungen)
@@ -124,6 +124,7 @@ Public Class DruckenTests
                          f.BT_vorschau.PerformClick()
                      End Sub)
         gedruckt = IO.File.ReadAllLines(datei).Count(Function(z) z.StartsWith("%%Page:"))
+        IO.File.Delete(datei)
         Assert.Equal(angezeigt, gedruckt)
     End Sub
 
