@@ -2,9 +2,9 @@
 ' haben. Nur die Mitglieder, die mNachExcel aufruft: früh gebunden Application, Workbooks, Workbook,
 ' Worksheet, Range und Constants; spät gebunden (über App.ActiveSheet und App.Selection, zur Laufzeit
 ' beim Namen gesucht) Shapes, Shape mit ShapeRange, Linie, Füllung und Textrahmen, Font, Interior,
-' Borders und PageSetup. Ein Blatt hält seine Zellen nach (Zeile, Spalte) mit Wert, Formel (wie
-' geschrieben: es wird nichts berechnet) und Formaten als einfachen Eigenschaften, dazu die Texte
-' seiner Textfelder. Wird Application.Visible True, wo Excel das Blatt zeigen würde, schreibt es das
+' Borders und PageSetup. Ein Blatt hält seine Zellen nach (Zeile, Spalte) mit Wert oder Formel (wie
+' geschrieben: es wird nichts berechnet) und die Texte seiner Textfelder; Formate werden nur
+' angenommen. Wird Application.Visible True, wo Excel das Blatt zeigen würde, schreibt es das
 ' Blatt als tab-getrennte Textdatei in den Temp-Ordner (Zeile n der Datei = Blattzeile n, eine Formel
 ' statt ihres Werts, danach die Textfelder) und gibt ihren Pfad auf der Konsole aus.
 Imports System.IO
@@ -83,27 +83,16 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
     End Class
 
-    ''' <summary>Eine Zelle des Blatts: Wert oder Formel und ihre Formate.</summary>
+    ''' <summary>Eine Zelle des Blatts: Wert oder Formel.</summary>
     Friend Class Zelle
         Public Wert As Object
         Public Formel As Object
-        Public Ausrichtung As Object
-        Public Zahlenformat As Object
-        Public Gesperrt As Object
-        Public FormelVerborgen As Object
-        Public SchriftName As Object
-        Public SchriftStil As Object
-        Public SchriftGroesse As Object
-        Public Fett As Object
-        Public Farbe As Object
     End Class
 
     Public Class Worksheet
 
         Friend ReadOnly Anwendung As Application
         Friend ReadOnly Zellen As New Dictionary(Of Tuple(Of Integer, Integer), Zelle)
-        Friend ReadOnly Spaltenbreiten As New Dictionary(Of Integer, Object)
-        Friend ReadOnly Rahmenlinien As New List(Of Border)
 
         Public ReadOnly Property Shapes As Shapes
         Public ReadOnly Property PageSetup As New PageSetup
@@ -229,170 +218,33 @@ Namespace Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        ' Formate werden angenommen, aber nicht gehalten.
         Public Property HorizontalAlignment As Object
-            Get
-                Return Zellen()(0).Ausrichtung
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In Zellen()
-                    z.Ausrichtung = value
-                Next
-            End Set
-        End Property
-
         Public Property NumberFormat As Object
-            Get
-                Return Zellen()(0).Zahlenformat
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In Zellen()
-                    z.Zahlenformat = value
-                Next
-            End Set
-        End Property
-
         Public Property Locked As Object
-            Get
-                Return Zellen()(0).Gesperrt
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In Zellen()
-                    z.Gesperrt = value
-                Next
-            End Set
-        End Property
-
         Public Property FormulaHidden As Object
-            Get
-                Return Zellen()(0).FormelVerborgen
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In Zellen()
-                    z.FormelVerborgen = value
-                Next
-            End Set
-        End Property
-
-        ''' <summary>Die Breite gehört der Spalte, wie in Excel.</summary>
         Public Property ColumnWidth As Object
-            Get
-                Dim breite As Object = Nothing
-                blatt.Spaltenbreiten.TryGetValue(vonSpalte, breite)
-                Return breite
-            End Get
-            Set(ByVal value As Object)
-                For s As Integer = vonSpalte To bisSpalte
-                    blatt.Spaltenbreiten(s) = value
-                Next
-            End Set
-        End Property
+        Public ReadOnly Property Font As New Font
+        Public ReadOnly Property Interior As New Interior
 
-        Public ReadOnly Property Font As Font
-            Get
-                Return New Font(Zellen())
-            End Get
-        End Property
-
-        Public ReadOnly Property Interior As Interior
-            Get
-                Return New Interior(Zellen())
-            End Get
-        End Property
-
-        ''' <summary>Eine Rahmenlinie des Bereichs (7 bis 10 die Außenkanten, 11 und 12 innen); das Blatt behält sie.</summary>
+        ''' <summary>Eine Rahmenlinie des Bereichs (7 bis 10 die Außenkanten, 11 und 12 innen).</summary>
         Public Function Borders(ByVal index As Integer) As Border
-            Dim linie As New Border(vonZeile, vonSpalte, bisZeile, bisSpalte, index)
-            blatt.Rahmenlinien.Add(linie)
-            Return linie
+            Return New Border
         End Function
     End Class
 
-    ''' <summary>Die Schrift eines Bereichs: setzt in allen seinen Zellen, liest aus der ersten.</summary>
     Public Class Font
-
-        Private ReadOnly zellen As List(Of Zelle)
-
-        Friend Sub New(ByVal zellen As List(Of Zelle))
-            Me.zellen = zellen
-        End Sub
-
         Public Property Name As Object
-            Get
-                Return zellen(0).SchriftName
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In zellen
-                    z.SchriftName = value
-                Next
-            End Set
-        End Property
-
         Public Property FontStyle As Object
-            Get
-                Return zellen(0).SchriftStil
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In zellen
-                    z.SchriftStil = value
-                Next
-            End Set
-        End Property
-
         Public Property Size As Object
-            Get
-                Return zellen(0).SchriftGroesse
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In zellen
-                    z.SchriftGroesse = value
-                Next
-            End Set
-        End Property
-
         Public Property Bold As Object
-            Get
-                Return zellen(0).Fett
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In zellen
-                    z.Fett = value
-                Next
-            End Set
-        End Property
     End Class
 
-    ''' <summary>Die Füllfarbe eines Bereichs.</summary>
     Public Class Interior
-
-        Private ReadOnly zellen As List(Of Zelle)
-
-        Friend Sub New(ByVal zellen As List(Of Zelle))
-            Me.zellen = zellen
-        End Sub
-
         Public Property Color As Object
-            Get
-                Return zellen(0).Farbe
-            End Get
-            Set(ByVal value As Object)
-                For Each z As Zelle In zellen
-                    z.Farbe = value
-                Next
-            End Set
-        End Property
     End Class
 
     Public Class Border
-        Friend ReadOnly VonZeile, VonSpalte, BisZeile, BisSpalte, Kante As Integer
-
-        Friend Sub New(ByVal vonZeile As Integer, ByVal vonSpalte As Integer, ByVal bisZeile As Integer, ByVal bisSpalte As Integer, ByVal kante As Integer)
-            Me.VonZeile = vonZeile
-            Me.VonSpalte = vonSpalte
-            Me.BisZeile = bisZeile
-            Me.BisSpalte = bisSpalte
-            Me.Kante = kante
-        End Sub
-
         Public Property LineStyle As Object
         Public Property Weight As Object
         Public Property ThemeColor As Object
@@ -458,15 +310,11 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class FillFormat
-
-        Friend Einfarbig As Boolean
-
         Public Property Visible As Object
         Public Property Transparency As Object
         Public ReadOnly Property ForeColor As New ColorFormat
 
         Public Sub Solid()
-            Einfarbig = True
         End Sub
     End Class
 
