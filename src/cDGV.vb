@@ -1021,6 +1021,8 @@ Public Class cDGV
 
     End Sub
     Sub FormComponentenAusrichten()
+        ' Mono gibt der Fill-Spalte Anmerkung ihre Breite erst beim Layout.
+        Form1.DGV_1.PerformLayout()
         ' With fewer than eight columns only the text boxes are placed.
         If Form1.DGV_1.ColumnCount < 8 Then
             TextboxenAusrichten()

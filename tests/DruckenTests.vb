@@ -128,4 +128,23 @@ Public Class DruckenTests
         Assert.Equal(angezeigt, gedruckt)
     End Sub
 
+    <Fact>
+    Sub DruckfensterZeigtEinKleinesFreewareKassenbuchMitAllenSpalten()
+        Programm.Starten()
+        Dim spalten As String = Nothing, zeilen As Integer
+        Programm.Ausfuehren(Sub()
+                                For i As Integer = 1 To 2
+                                    Forms.Form1.DGV.strNeuerDatensatz = String.Join(Chr(255), {"0" & i & ".02.2021", "", "", "Notiz " & i, "", "10", "", "", ""})
+                                Next
+                                Programm.Antwort(Of FormD)(Sub(f)
+                                                               spalten = String.Join(" ", f.DGV.DGV.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name))
+                                                               zeilen = f.DGV.DGV.RowCount
+                                                               f.Close()
+                                                           End Sub)
+                                Forms.Form1.TS_Drucken.PerformClick()
+                            End Sub)
+        Assert.Equal(2, zeilen)
+        Assert.Contains("Anmerkung", spalten)
+    End Sub
+
 End Class
