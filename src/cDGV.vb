@@ -1021,6 +1021,8 @@ Public Class cDGV
 
     End Sub
     Sub FormComponentenAusrichten()
+        ' Mono gibt der Fill-Spalte Anmerkung ihre Breite erst beim Layout.
+        Form1.DGV_1.PerformLayout()
         ' With fewer than eight columns only the text boxes are placed.
         If Form1.DGV_1.ColumnCount < 8 Then
             TextboxenAusrichten()
@@ -1666,8 +1668,6 @@ Public Class cDGV
         ' The position is set again after the totals are recalculated, so the cursor ends on the
         ' new row.
         Form1.BindingSource1.Position = Form1.DGV.akColumNr
-        ' Mono löst DGV_1.RowValidated hier nicht aus: die Knöpfe folgen der Zeilenzahl von hier.
-        Form1.BT_EinAus()
 
 
     End Sub
