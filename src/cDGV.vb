@@ -872,6 +872,8 @@ Public Class cDGV
         End If
 
         Form1.DGV_1.Columns.Clear()
+        ' Mono legt die gebundenen Spalten sonst erst nach KasSteuer und Kas wieder an.
+        Form1.DGV_1.DataSource = Nothing
         'Zugriff auf die Database, Variante Mit Adapter
         Dim Verbindung As Common.DbConnection = New SqlCeConnection()
         ' The password is part of the connection string. Encrypt = TRUE opens the encrypted SQL
@@ -956,6 +958,8 @@ Public Class cDGV
         End If
 
         Form1.DGV_1.Columns.Clear()
+        ' Mono legt die gebundenen Spalten sonst erst nach KasSteuer und Kas wieder an.
+        Form1.DGV_1.DataSource = Nothing
         'Zugriff auf die Database, Variante Mit Adapter
         Dim Verbindung As Common.DbConnection = New SqlCeConnection()
         Verbindung.ConnectionString = "Data Source= " & mVar.akDateiPfad & "; Password= " & mVar.Password & "; Encrypt = TRUE;"

@@ -94,4 +94,22 @@ Public Class DatensatzTests
         Assert.Equal({"-45.00", "-38.00"}, Betraege("Kas"))
     End Sub
 
+    <Fact>
+    Sub BearbeitenNachNeuladenZeigtDieWerteDerZeile()
+        Programm.Starten()
+        Erfassen(Function(f) f.ToolStripButton1, "01.01.2022", "100", "")
+        Erfassen(Function(f) f.ToolStripButton1, "02.01.2022", "", "40")
+        ' Ohne Filter lädt der Ein/Aus-Knopf nach seiner Meldung das ganze Kassenbuch neu.
+        Programm.Ausfuehren(Sub() Forms.Form1.TS_FilterEinAus.PerformClick())
+        Auswaehlen(1)
+        Dim vorgabe As String = Nothing
+        Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                      vorgabe = f.TB_Datum.Text & " " & f.TB_Ausgang.Text
+                                                      f.BT_Abbruch.PerformClick()
+                                                  End Sub)
+        Programm.Ausfuehren(Sub() Forms.Form1.ToolStripButton4.PerformClick())
+        Assert.Equal("02.01.2022 40,00", vorgabe)
+        Assert.Equal({"100.00", "60.00"}, Betraege("Kas"))
+    End Sub
+
 End Class

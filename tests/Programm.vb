@@ -141,10 +141,11 @@ Module Programm
 
     Sub Herunterfahren()
         If Traeger Is Nothing Then Exit Sub
-        Ausfuehren(Sub()
-                       Beenden()
-                       Application.ExitThread()
-                   End Sub)
+        ' Ohne Warten: hängt nach einem Fehler noch ein Dialog, endet der Prozess trotzdem.
+        Traeger.BeginInvoke(New Action(Sub()
+                                           Beenden()
+                                           Application.ExitThread()
+                                       End Sub))
         UiThread.Join(10000)
     End Sub
 
