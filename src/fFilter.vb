@@ -908,10 +908,9 @@ Public Class fFilter
         ' Testen ob Tabelle mit Datumswertem vorhanden ist.
         If Form1.DGV_1.Rows.Count > 1 Then
             For i = 0 To Form1.DGV_1.RowCount - 1
-                ' The entry date is read by its column name: under Mono, after a reload, KasSteuer
-                ' stands before the table's columns and index 6 holds erstellDatum.
-                If IsDate(Form1.DGV_1.Rows.Item(i).Cells("Datum").Value) Then
-                    datumHt = Form1.DGV_1.Rows.Item(i).Cells("Datum").Value
+                ' Column 6 of Form1.DGV_1 is read as the entry date.
+                If IsDate(Form1.DGV_1.Rows.Item(i).Cells(6).Value) Then
+                    datumHt = Form1.DGV_1.Rows.Item(i).Cells(6).Value
                     Exit For
                 End If
             Next
@@ -922,8 +921,8 @@ Public Class fFilter
             CB_JahrBis.Items.Add("")
 
             For i = 0 To Form1.DGV_1.RowCount - 1
-                If IsDate(Form1.DGV_1.Rows.Item(i).Cells("Datum").Value) Then
-                    datumHt = Form1.DGV_1.Rows.Item(i).Cells("Datum").Value
+                If IsDate(Form1.DGV_1.Rows.Item(i).Cells(6).Value) Then
+                    datumHt = Form1.DGV_1.Rows.Item(i).Cells(6).Value
                     JahrHt = Year(datumHt)
                 End If
                 ' Falls das Datum !!!!!!geöffnet!!!! wurde. 
