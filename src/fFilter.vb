@@ -1251,7 +1251,7 @@ Public Class fFilter
         TT.SetToolTip(GroupBox4, mSprache.SPR(132)) 'Tooltips ein und ausschalten + den Haken hinter Kategorie
         GroupBox5.Text = mSprache.SPR(126) ' "Filter speichern"
         TT.SetToolTip(GroupBox5, mSprache.SPR(133)) 'Tooltips ein und ausschalten + den Haken hinter Filter speichern
-        TB_Jahr.Text = mSprache.SPR(126) '"Jahr"
+        TB_Jahr.Text = mSprache.SPR(119) '"Jahr"
         BT_Alles.Text = mSprache.SPR(120) '"Alles"
         DGV.Columns(2).HeaderText = mSprache.SPR(122) ' "Filtername"
         BT_OK.Text = mSprache.SPR(127) '"OK"

@@ -15,18 +15,24 @@ Public Class SpracheTests
     Private Function Beschriftungen() As String
         Dim texte As String = Nothing
         Programm.Ausfuehren(Sub() texte = Forms.Form1.BT_Beenden.Text & " " & Forms.Form1.ExtrasToolStripMenuItem.Text & " " & Forms.Form1.LB_Periode.Text)
+        ' Dazu die Beschriftung vor den Jahreslisten des Filterdialogs.
+        Programm.Antwort(Of fFilter)(Sub(f)
+                                         texte &= " " & f.TB_Jahr.Text
+                                         f.BT_Abbruch.PerformClick()
+                                     End Sub)
+        Programm.Ausfuehren(Sub() Forms.Form1.TS_FilterBearbeiten.PerformClick())
         Return texte
     End Function
 
     <Fact>
     Sub OptionenSchaltenDieSpracheUmOhneTexteGiltEnglisch()
         Programm.Starten()
-        Assert.Equal("Beenden Extras Zeitraum:", Beschriftungen())
+        Assert.Equal("Beenden Extras Zeitraum: Jahr", Beschriftungen())
         SpracheWaehlen(1)
-        Assert.Equal("Exit Tools Period:", Beschriftungen())
+        Assert.Equal("Exit Tools Period: Year", Beschriftungen())
         SpracheWaehlen(0)
         SpracheWaehlen(2)
-        Assert.Equal("Exit Tools Period:", Beschriftungen())
+        Assert.Equal("Exit Tools Period: Year", Beschriftungen())
     End Sub
 
     <Fact>
