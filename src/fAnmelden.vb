@@ -101,6 +101,11 @@ Public Class fAnmelden
     End Sub
 
     Private Sub BT_Anmelden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_Anmelden.Click
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            ' Mono gibt eine Adresse mit Process.Start nicht weiter: sie geht an den Browser-Öffner des Systems.
+            System.Diagnostics.Process.Start("xdg-open", "http://anmeldung.example/kassenbuch")
+            Exit Sub
+        End If
         ' Process.Start with an address opens it in the default browser.
         System.Diagnostics.Process.Start("http://anmeldung.example/kassenbuch")
     End Sub

@@ -114,13 +114,19 @@ Public Class DruckenTests
         Dim angezeigt, gedruckt As Integer
         Drucken(120, Sub(f)
                          angezeigt = Vorschau(f).Length
-                         f.pd.PrinterSettings.PrintToFile = True
-                         f.pd.PrinterSettings.PrintFileName = datei
-                         Programm.Antwort(Of PrintPreviewDialog)(Sub(v)
-                                                                     Dim leiste As ToolBar = v.Controls.OfType(Of ToolBar)().First()
-                                                                     GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(leiste, {New ToolBarButtonClickEventArgs(leiste.Buttons(0))})
-                                                                     v.Close()
-                                                                 End Sub)
+                         ' Gedrückt wird erst, wenn die Vorschau ihre Seiten gezeichnet hat, wie ein Benutzer;
+                         ' erst dann geht der Druck in die Datei (Monos Vorschau fragte sonst nach einem Dateinamen).
+                         Dim gezeichnet As Boolean = False
+                         AddHandler f.pd.EndPrint, Sub() gezeichnet = True
+                         Programm.Antwort(Function(v)
+                                              If Not TypeOf v Is PrintPreviewDialog OrElse Not gezeichnet Then Return False
+                                              f.pd.PrinterSettings.PrintToFile = True
+                                              f.pd.PrinterSettings.PrintFileName = datei
+                                              Dim leiste As ToolBar = v.Controls.OfType(Of ToolBar)().First()
+                                              GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(leiste, {New ToolBarButtonClickEventArgs(leiste.Buttons(0))})
+                                              v.Close()
+                                              Return True
+                                          End Function)
                          f.BT_vorschau.PerformClick()
                      End Sub)
         gedruckt = IO.File.ReadAllLines(datei).Count(Function(z) z.StartsWith("%%Page:"))

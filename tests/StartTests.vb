@@ -45,6 +45,37 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Sub AnmeldenGibtDieAdresseAnDenBrowserOeffnerUndDerDialogBleibt()
+        Dim datei As String = Path.GetTempFileName()
+        Dim browser As String = datei & ".sh"
+        File.WriteAllText(browser, "#!/bin/sh" & vbLf & "echo ""$1"" > " & datei & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & browser).WaitForExit()
+        Environment.SetEnvironmentVariable("BROWSER", browser)
+        Dim offen As Boolean, fehler As Exception = Nothing
+        Programm.Antwort(Of fAnmelden)(Sub(f)
+                                           Try
+                                               f.BT_Anmelden.PerformClick()
+                                               offen = f.Visible
+                                           Catch ex As Exception
+                                               fehler = ex
+                                           End Try
+                                           f.BT_OK.PerformClick()
+                                       End Sub)
+        Programm.Starten(antwortenBehalten:=True)
+        Dim bis As Date = Now.AddSeconds(30)
+        Do While New FileInfo(datei).Length = 0 AndAlso Now < bis
+            Threading.Thread.Sleep(100)
+        Loop
+        Dim adresse As String = File.ReadAllText(datei).Trim()
+        File.Delete(datei)
+        File.Delete(browser)
+        Assert.Null(fehler)
+        Assert.True(offen)
+        Assert.Equal("http://anmeldung.example/kassenbuch", adresse)
+        Programm.Ausfuehren(Sub() Assert.True(Forms.Form1.Visible))
+    End Sub
+
+    <Fact>
     Sub CodedialogLehntFalscheUndKurzeSchluesselAb()
         Dim zustand As New List(Of String)
         Programm.Antwort(Of fAnmelden)(Sub(f) f.BT_IchHabeCode.PerformClick())
