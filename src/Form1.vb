@@ -124,6 +124,9 @@ Public Class Form1
     Private Sub BindingNavigatorDeleteItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorDeleteItem.Click
         ' Der Navigator löscht die Zeile erst nach diesem Handler: danach neu rechnen.
         BeginInvoke(New MethodInvoker(AddressOf mKasseBerechnen.KassenBerechnen))
+        ' Mono: das Raster setzt die Position vor dem Entfernen auf die folgende Zeile, danach steht sie eine
+        ' Zeile hinter der angezeigten; sie folgt wieder der angezeigten Zeile.
+        BeginInvoke(New MethodInvoker(Sub() If DGV_1.CurrentRow IsNot Nothing Then BindingSource1.Position = DGV_1.CurrentRow.Index))
     End Sub
 
 

@@ -95,6 +95,26 @@ Public Class DatensatzTests
     End Sub
 
     <Fact>
+    Sub NachDemLoeschenBearbeitetDerKnopfDieAngezeigteZeile()
+        Programm.Starten()
+        Erfassen(Function(f) f.ToolStripButton1, "05.01.2026", "1", "")
+        Erfassen(Function(f) f.ToolStripButton1, "10.01.2026", "2", "")
+        Erfassen(Function(f) f.ToolStripButton1, "15.01.2026", "3", "")
+        Programm.Ausfuehren(Sub() Forms.Form1.AllesSpeichern())
+        Auswaehlen(0)
+        Programm.Ausfuehren(Sub() Forms.Form1.BindingNavigatorDeleteItem.PerformClick())
+        Dim angezeigt As String = Nothing, vorgabe As String = Nothing
+        Programm.Ausfuehren(Sub() angezeigt = CDate(Forms.Form1.DGV_1.CurrentRow.Cells("Datum").Value).ToString("dd.MM.yyyy"))
+        Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                      vorgabe = f.TB_Datum.Text
+                                                      f.BT_Abbruch.PerformClick()
+                                                  End Sub)
+        Programm.Ausfuehren(Sub() Forms.Form1.ToolStripButton4.PerformClick())
+        Assert.Equal("10.01.2026", angezeigt)
+        Assert.Equal(angezeigt, vorgabe)
+    End Sub
+
+    <Fact>
     Sub BearbeitenNachNeuladenZeigtDieWerteDerZeile()
         Programm.Starten()
         Erfassen(Function(f) f.ToolStripButton1, "01.01.2022", "100", "")
