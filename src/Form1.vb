@@ -258,6 +258,7 @@ Public Class Form1
 
                 fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Bearbeiten"
                 fDatensatzBearbeiten.ShowDialog()
+                Exit Sub 'Auf der letzten Zeile bewegt Return das Raster nicht: tasReturn bleibt aus
 
             Else
                 'Wenn letzter Eitnrag erreicht dann Aktionsverhinderung

@@ -395,10 +395,11 @@ Public Class cDGV
         Set(ByVal value As Boolean)
             _eaKasseBetrag = value
             If _eaKasseBetrag = True Then
+                Form1.DGV_1.Columns("Kas").Visible = True
                 SpaltenbreitenBerechnen()
             Else
-                Form1.DGV_1.Columns("KasseBetrag").Visible = False
-                sprKasseSteuer = 0
+                Form1.DGV_1.Columns("Kas").Visible = False
+                sprKasse = 0
             End If
         End Set
     End Property
@@ -1641,9 +1642,9 @@ Public Class cDGV
             ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Ausgang") = SuchtextDemDatensatznamenUmgewandeltWerden(7)
         End If
 
-        ' Starting value for the search for the largest IDsec. With fewer than three grid rows the
-        ' search starts from 0 instead of the IDsec of row 0.
-        If Form1.DGV_1.RowCount < 3 Then
+        ' Starting value for the search for the largest IDsec. With fewer than three grid rows, or
+        ' when row 0 is marked deleted, the search starts from 0 instead of the IDsec of row 0.
+        If Form1.DGV_1.RowCount < 3 Or ds.Tables(0).Rows(0).RowState = DataRowState.Deleted Then
             DSID = 0
         Else
             DSID = CInt(ds.Tables(0).Rows(0).Item(1))

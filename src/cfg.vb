@@ -87,6 +87,7 @@ Public Class cfg
 
         Version = cfgArray2(0)
         Ausführung = cfgArray2(1)
+        akDateiPfad = cfgArray2(2)
         Sprache = cfgArray2(8)
 
 

@@ -482,7 +482,7 @@ Public Class fDatensatzBearbeiten
             Case Keys.Back
             Case 13
                 text = TB_Eingang.Text
-                If Double.TryParse("1,1", 0) = False Then
+                If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
                     text = text.Replace(",", ".")
                 Else : text = text.Replace(".", ",")
                 End If
@@ -490,7 +490,6 @@ Public Class fDatensatzBearbeiten
                     TB_Eingang.Text = CDbl(text).ToString("F2")
                 End If
                 Call DatensatzUebernehmen()
-                Me.Close()
                 Exit Sub
 
             Case Else
@@ -510,7 +509,7 @@ Public Class fDatensatzBearbeiten
                 Exit Sub
             End If
             Dim text As String = TB_Eingang.Text
-            If Double.TryParse("1,1", 0) = False Then
+            If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
                 text = text.Replace(",", ".")
             Else : text = text.Replace(".", ",")
             End If
@@ -587,7 +586,7 @@ Public Class fDatensatzBearbeiten
             Case Keys.Back
             Case 13
                 text = TB_Ausgang.Text
-                If Double.TryParse("1,1", 0) = False Then
+                If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
                     text = text.Replace(",", ".")
                 Else : text = text.Replace(".", ",")
                 End If
@@ -595,7 +594,6 @@ Public Class fDatensatzBearbeiten
                     TB_Ausgang.Text = CDbl(text).ToString("F2")
                 End If
                 Call DatensatzUebernehmen()
-                Me.Close()
                 Exit Sub
             Case Else
                 e.Handled = True
@@ -612,7 +610,7 @@ Public Class fDatensatzBearbeiten
                 Exit Sub
             End If
             Dim text As String = TB_Ausgang.Text
-            If Double.TryParse("1,1", 0) = False Then
+            If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
                 text = text.Replace(",", ".")
             Else : text = text.Replace(".", ",")
             End If
@@ -637,7 +635,6 @@ Public Class fDatensatzBearbeiten
                 Exit Sub
             Case Keys.Enter
                 Call DatensatzUebernehmen()
-                Me.Close()
                 Exit Sub
             Case Else
                 e.Handled = True
@@ -763,7 +760,7 @@ Public Class fDatensatzBearbeiten
 
     Private Sub CB_Steuer_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles CB_Steuer.KeyPress
 
-        If Double.TryParse("1,1", 0) = False Then
+        If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
 
             Select Case Asc(e.KeyChar)
                 Case 48 To 57
@@ -818,7 +815,7 @@ Public Class fDatensatzBearbeiten
         ' Parsing the sample "1,1" under the current culture picks which separator gets rewritten.
         ' If it parses, dots become commas; otherwise commas become dots. The same test appears in
         ' every amount and tax handler, so all of them normalise input the same way.
-        If Double.TryParse("1,1", 0) = False Then
+        If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
             temp = temp.Replace(",", ".")
         Else : temp = temp.Replace(".", ",")
         End If
@@ -939,7 +936,6 @@ Public Class fDatensatzBearbeiten
             Case Keys.Escape
             Case Keys.Enter
                 Call DatensatzUebernehmen()
-                Me.Close()
         End Select
 
 

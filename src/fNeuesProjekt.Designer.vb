@@ -99,6 +99,7 @@ Partial Class fNeuesProjekt
         Me.TB_Password.Name = "TB_Password"
         Me.TB_Password.Size = New System.Drawing.Size(108, 20)
         Me.TB_Password.TabIndex = 19
+        Me.TB_Password.UseSystemPasswordChar = True
         '
         'Label1
         '
@@ -243,6 +244,7 @@ Partial Class fNeuesProjekt
         Me.TB_PasswordBestätigen.Name = "TB_PasswordBestätigen"
         Me.TB_PasswordBestätigen.Size = New System.Drawing.Size(108, 20)
         Me.TB_PasswordBestätigen.TabIndex = 36
+        Me.TB_PasswordBestätigen.UseSystemPasswordChar = True
         '
         'LB_PasswordBestaetigen
         '

@@ -85,6 +85,7 @@ Public Class fNeuesProjekt
         If bearb = False Then 'Neues Projekt
             ' Das bisherige Kassenbuch wird mit seinen eigenen Daten gespeichert, bevor die neuen gelten.
             Form1.AllesSpeichern()
+            Dim altPassword As String = Password
             ' Only the confirmation box supplies the stored password. It is cleared whenever the
             ' password has 4 or fewer characters, so a shorter password stores "-1".
             If TB_PasswordBestätigen.Text.Length > 1 Then
@@ -97,6 +98,13 @@ Public Class fNeuesProjekt
             ' dbErstellen sets Dateiname without extension and akDateiPfad before creating the
             ' file.
             dbErstellen()
+            ' Ohne neue Datei (Name leer oder schon vorhanden) bleibt der Dialog offen, und das offene
+            ' Kassenbuch erhält sein Passwort und seine Projektdaten zurück.
+            If Dateiname <> TB_Projektname.Text Then
+                Password = altPassword
+                fcfg.dbcfgLaden()
+                Exit Sub
+            End If
             Form1.Grundeinstellungen.sdfDateienSuchen()
 
             ' Dateiname is reset here with the ".sdf" extension before the last cash book file is

@@ -108,6 +108,7 @@ Public Class fOptionen
         ' Divider at x=120, just left of the panels at x=122; 180 spans the 179-pixel client
         ' height.
         e.Graphics.DrawLine(pen, 120, 0, 120, 180)
+        pen.Dispose()
 
     End Sub
 

@@ -67,6 +67,7 @@ Partial Class fPassword
         Me.TB_Password.Name = "TB_Password"
         Me.TB_Password.Size = New System.Drawing.Size(209, 20)
         Me.TB_Password.TabIndex = 98
+        Me.TB_Password.UseSystemPasswordChar = True
         '
         'LB_Password
         '

@@ -24,6 +24,7 @@ Module mCheckMsOffice
             tkey = .OpenSubKey(SubKey)
             If Not IsNothing(tkey) Then
                 CheckMSOApplication = True
+                tkey.Close()
             End If
             .Close()
         End With

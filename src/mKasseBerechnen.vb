@@ -29,8 +29,15 @@ Module mKasseBerechnen
         GesammtBezahlteSteuer = 0
         GesamterEingang = 0
         GesamterAusgang = 0
-        ' An empty grid returns before any total is set and before the last row is read.
-        If Form1.DGV_1.Rows.Count < 1 Then Exit Sub
+        ' An empty grid sets the totals to 0 and returns before the last row is read.
+        If Form1.DGV_1.Rows.Count < 1 Then
+            Form1.DGV.GesamterKasseSteuern = 0
+            Form1.DGV.GesamterKasse = 0
+            Form1.DGV.GesamterEingang = 0
+            Form1.DGV.GesamterAusgang = 0
+            Form1.DGV.BezSteuerbetrag = 0
+            Exit Sub
+        End If
 
         Dim dblA As Double
 

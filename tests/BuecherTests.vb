@@ -46,7 +46,9 @@ Public Class BuecherTests
         ProjektdatenEingeben(Function(f) f.TS_NeueDatei, "Zweit", "Zweit AG", "geheim2")
         Oeffnen("Cashbook.sdf")
         ' Das Passwort wird erst falsch, dann richtig eingegeben.
+        Dim maskiert As Boolean = False
         Programm.Antwort(Of fPassword)(Sub(f)
+                                           maskiert = f.TB_Password.UseSystemPasswordChar
                                            f.TB_Password.Text = "falsch1"
                                            f.BT_Weiter.PerformClick()
                                        End Sub)
@@ -57,6 +59,7 @@ Public Class BuecherTests
                                            f.BT_Weiter.PerformClick()
                                        End Sub)
         Oeffnen("Zweit.sdf")
+        Assert.True(maskiert)
         Assert.True(zweiteAbfrage)
         Assert.Equal("Zweit.sdf Zweit AG", Offen())
         Oeffnen("Cashbook.sdf")
@@ -66,6 +69,42 @@ Public Class BuecherTests
         Assert.Equal(vorher, Offen())
         Programm.Ausfuehren(Sub()
                                 Assert.EndsWith("Cashbook.sdf", mVar.akDateiPfad)
+                                Forms.Form1.AllesSpeichern()
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Sub VorhandenerNameErstelltNichtsUndDasOffeneKassenbuchBleibt()
+        Programm.Starten(pro:=True)
+        ProjektdatenEingeben(Function(f) f.TS_NeueDatei, "Zweit", "Zweit AG", "geheim2")
+        Dim vorher As Integer = Programm.Meldungen.Count
+        Dim maskiert As Boolean = False
+        Programm.Antwort(Of fNeuesProjekt)(Sub(f)
+                                               f.TB_Projektname.Text = "Zweit"
+                                               f.TB_Firma.Text = "Andere AG"
+                                               f.TB_Password.Text = "anders3"
+                                               f.TB_PasswordBestätigen.Text = "anders3"
+                                               maskiert = f.TB_Password.UseSystemPasswordChar And f.TB_PasswordBestätigen.UseSystemPasswordChar
+                                               f.BT_Erstellen.PerformClick()
+                                           End Sub)
+        ' Nach der Meldung "existiert bereits" ist der Dialog noch offen und wird abgebrochen.
+        Dim dialogOffen As Boolean = False
+        Programm.Antwort(Function(f)
+                             If Not TypeOf f Is fNeuesProjekt OrElse Programm.Meldungen.Count = vorher OrElse Not f.Enabled Then Return False
+                             dialogOffen = True
+                             CType(f, fNeuesProjekt).BT_Abbruch.PerformClick()
+                             Return True
+                         End Function)
+        ' Ohne die Rückkehr fragte das Laden des vorhandenen Buchs nach dessen Passwort.
+        Programm.Antwort(Of fPassword)(Sub(f) f.BT_Abbruch.PerformClick())
+        Programm.Ausfuehren(Sub() Forms.Form1.TS_NeueDatei.PerformClick())
+        Assert.True(maskiert)
+        Assert.True(dialogOffen)
+        Assert.Equal(vorher + 1, Programm.Meldungen.Count)
+        Programm.Ausfuehren(Sub()
+                                Assert.Equal("geheim2", mVar.Password)
+                                Assert.Equal("Zweit AG", mVar.Firma)
+                                Assert.EndsWith("Zweit.sdf", mVar.akDateiPfad)
                                 Forms.Form1.AllesSpeichern()
                             End Sub)
     End Sub

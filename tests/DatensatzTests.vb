@@ -132,4 +132,71 @@ Public Class DatensatzTests
         Assert.Equal({"100.00", "60.00"}, Betraege("Kas"))
     End Sub
 
+    ''' <summary>Drückt Enter in einem Feld des Datensatzdialogs, wie es sein KeyPress-Handler erhält.</summary>
+    Private Sub Enter(ByVal f As fDatensatzBearbeiten, ByVal feld As Control)
+        GetType(fDatensatzBearbeiten).GetMethod(feld.Name & "_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {feld, New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    <Fact>
+    Sub EnterMitUngueltigemBetragLaesstDenDialogOffen()
+        Programm.Starten()
+        ' Eingang bleibt ungültig markiert: Enter in jedem Feld darf den Dialog nicht schließen.
+        For Each feld As String In {"TB_Eingang", "TB_Ausgang", "TB_Beleg", "TB_Anmerkung"}
+            Dim name As String = feld
+            Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                          f.TB_Datum.Text = "05.03.2020"
+                                                          f.TB_Eingang.Text = "1,2,3"
+                                                          Enter(f, f.Controls.Find(name, True)(0))
+                                                      End Sub)
+        Next
+        Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                      f.TB_Eingang.Text = "5"
+                                                      Enter(f, f.TB_Eingang)
+                                                  End Sub)
+        Programm.Ausfuehren(Sub() Forms.Form1.ToolStripButton1.PerformClick())
+        Assert.Equal({"5.00"}, Betraege("Eingang"))
+    End Sub
+
+    <Fact>
+    Sub BetragUndSteuerMitDezimalpunktUnterEnglischerKultur()
+        Programm.Starten()
+        Dim kultur As Globalization.CultureInfo = Nothing
+        Programm.Ausfuehren(Sub()
+                                kultur = Threading.Thread.CurrentThread.CurrentCulture
+                                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+                            End Sub)
+        Try
+            Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                          f.TB_Datum.Text = "2020-03-05"
+                                                          f.CB_Steuer.Text = "19.0"
+                                                          f.TB_Eingang.Text = "12.50"
+                                                          Enter(f, f.TB_Eingang)
+                                                      End Sub)
+            ' Lehnt der Dialog den Steuersatz ab, bleibt er offen und wird abgebrochen.
+            Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f) f.BT_Abbruch.PerformClick())
+            Programm.Ausfuehren(Sub() Forms.Form1.ToolStripButton1.PerformClick())
+            Programm.Ausfuehren(Sub()
+                                    Assert.Equal(1, Forms.Form1.DGV_1.RowCount)
+                                    Assert.Equal(12.5, CDbl(Forms.Form1.DGV_1.Rows(0).Cells("Eingang").Value))
+                                    Assert.Equal(0.19, CDbl(Forms.Form1.DGV_1.Rows(0).Cells("Steuer").Value), 6)
+                                End Sub)
+        Finally
+            Programm.Ausfuehren(Sub() Threading.Thread.CurrentThread.CurrentCulture = kultur)
+        End Try
+    End Sub
+
+    <Fact>
+    Sub NeuerDatensatzNachNeustartMitGeloeschtemLeerenErstenEintrag()
+        Programm.Starten()
+        ' Ein Eintrag ohne Beträge wird beim nächsten Laden als gelöscht markiert.
+        Erfassen(Function(f) f.ToolStripButton1, "01.01.2023", "", "")
+        Erfassen(Function(f) f.ToolStripButton1, "02.01.2023", "10", "")
+        Erfassen(Function(f) f.ToolStripButton1, "03.01.2023", "20", "")
+        Erfassen(Function(f) f.ToolStripButton1, "04.01.2023", "30", "")
+        Programm.Ausfuehren(Sub() Forms.Form1.AllesSpeichern())
+        Programm.Starten(neu:=False)
+        Erfassen(Function(f) f.ToolStripButton1, "05.01.2023", "40", "")
+        Assert.Equal({"10.00", "20.00", "30.00", "40.00"}, Betraege("Eingang"))
+    End Sub
+
 End Class
