@@ -118,7 +118,7 @@ Public Class FormD
     Private Sub PrintEinstellungen_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintEinstellungen.PrintPage
         '-----
         Dim RandL As Integer = var.RandLinks - pd.DefaultPageSettings.HardMarginX * 0.254
-        Dim RandO As Integer = var.RandOben - pd.DefaultPageSettings.HardMarginX * 0.254
+        Dim RandO As Integer = var.RandOben - pd.DefaultPageSettings.HardMarginY * 0.254
         Dim Weite As Integer = var.druckWeite
         Dim Hoehe As Integer = var.druckHoehe
         Dim Zeile As Integer = 0
@@ -154,6 +154,8 @@ Public Class FormD
         e.Graphics.DrawString("Schrift = " & var.Schrift, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
         Zeile = Zeile + DruckSchriftHoehe
         e.Graphics.DrawString("SchriftGroesse = " & var.SchriftGroesse, Schrift, Brushes.Black, RandL + 5, RandO + 5 + Zeile)
+        Stift.Dispose()
+        Schrift.Dispose()
     End Sub
     '- - - - - - - - - - - - - - -
     Private Sub Laden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Laden.Click
@@ -255,6 +257,7 @@ Public Class FormD
         If Not e.HasMorePages Then
             Totale(e, Schrift, Stift, efp, New PointF(efp.X + Weite, efp.Y), New PointF, New PointF, schriftgröse, schriftgröse / 5)
         End If
+        Stift.Dispose()
     End Sub
     '- - - - - - - - - - - - - -
     ''' <summary>
@@ -283,7 +286,7 @@ Public Class FormD
     '- - - - - - - - - - - - - -
     Private Sub KopfUeberschrift(ByVal e As Printing.PrintPageEventArgs, ByVal Font12fett As Font, ByVal Font8 As Font, ByVal pen2 As Pen, ByVal KopfName As String)
         Dim ab As Integer
-        Dim projekt As String
+        Dim projekt As String = ""
         Dim seite As String = "Page: " & akSeite.ToString & "/" & AnzSeiten.ToString
         Dim i As Integer = 0
         LB_Test.Font = Font12fett
@@ -293,9 +296,10 @@ Public Class FormD
         ' Centres the title: half the band width minus half the measured text width in mm.
         ab = efp.X + Weite / 2 - LB_Test.Width * 0.254 / 2
         Schreiben(e, KopfName, Font12fett, Brushes.Black, ab, efp.Y + 1)
-        ' Needs a Datum value in row 0. The loop adds the date of the last row holding a date, so
-        ' the header reads "first - last". If only row 0 holds a date, that date shows twice.
-        projekt = DGV.DGV.Rows(0).Cells("Datum").Value.ToString
+        ' Starts with the Datum value of row 0, empty if there is no row or no date. The loop adds
+        ' the date of the last row holding a date, so the header reads "first - last". If only row
+        ' 0 holds a date, that date shows twice.
+        If DGV.DGV.RowCount > 0 Then projekt = Convert.ToString(DGV.DGV.Rows(0).Cells("Datum").Value)
         '- - - 
         For i = DGV.DGV.RowCount - 1 To 0 Step -1
             If DGV.DGV.Rows(i).Cells("Datum").Value IsNot Nothing Then

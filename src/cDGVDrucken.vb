@@ -351,7 +351,8 @@ Public Class cDGVDrucken
         Dim q As Integer ' Index Text
         Dim f As Integer
 
-        ' Entry lines follow the five header lines, so list index f maps to row f - 5.
+        ' Entry lines follow the five header lines. A line that adds a row fills that row, which is
+        ' then the last one.
         For f = 5 To dListe.Count - 1
             z = (z) + 1
 
@@ -372,55 +373,55 @@ Public Class cDGVDrucken
                             ' Empty date and amount fields leave the cell as Nothing, while text
                             ' columns always receive the string, even an empty one.
                             If tEmp(q).Length > 0 Then
-                                DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
                             End If
 
                         Case "Beleg"
-                            DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
 
                         Case "Konto"
-                            DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
 
                         Case "Anmerkung"
-                            DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
 
                         Case "Kategorie"
-                            DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
 
                         Case "Eingang"
 
                             If tEmp(q).Length > 0 Then
-                                DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
                             End If
 
                         Case "Steuer"
 
                             If tEmp(q).Length > 0 Then
-                                DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
                             End If
 
                         Case "Ausgang"
 
                             If tEmp(q).Length > 0 Then
-                                DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
                             End If
 
                         Case "SteuernBetrag"
 
                             If tEmp(q).Length > 0 Then
-                                DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
                             End If
 
                         Case "KasSteuer"
 
                             If tEmp(q).Length > 0 Then
-                                DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
                             End If
 
                         Case "Kas"
 
                             If tEmp(q).Length > 0 Then
-                                DGV.Rows(f - 5).Cells(q).Value = tEmp(q)
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
                             End If
 
                     End Select
@@ -571,7 +572,7 @@ Public Class cDGVDrucken
         For c = 0 To DGV.Columns.Count - 1
             If DGV.Columns(c).Name = "Beleg" Then
 
-                DGV.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
+                DGV.Columns(c).AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
                 Exit For
             End If
         Next
@@ -580,7 +581,7 @@ Public Class cDGVDrucken
         For c = 0 To DGV.Columns.Count - 1
             If DGV.Columns(c).Name = "Konto" Then
 
-                DGV.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
+                DGV.Columns(c).AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
                 Exit For
             End If
         Next

@@ -469,23 +469,23 @@ Public Class cEinstellungen
     End Sub
     Private Sub TB_LostFocus0(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Writing the stored value back into the box shows the value that var actually holds after
-        ' the assignment.
-        FormD.var.RandOben = TB(0).Text
+        ' the assignment. An empty box gives 0, which var raises to the printer minimum.
+        FormD.var.RandOben = Val(TB(0).Text)
         TB(0).Text = FormD.var.RandOben.ToString
         PapierrandGrafisch()
     End Sub
     Private Sub TB_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormD.var.RandRechts = TB(1).Text
+        FormD.var.RandRechts = Val(TB(1).Text)
         TB(1).Text = FormD.var.RandRechts.ToString
         PapierrandGrafisch()
     End Sub
     Private Sub TB_LostFocus2(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormD.var.RandUnten = TB(2).Text
+        FormD.var.RandUnten = Val(TB(2).Text)
         TB(2).Text = FormD.var.RandUnten.ToString
         PapierrandGrafisch()
     End Sub
     Private Sub TB_LostFocus3(ByVal sender As Object, ByVal e As System.EventArgs)
-        FormD.var.RandLinks = TB(3).Text
+        FormD.var.RandLinks = Val(TB(3).Text)
         TB(3).Text = FormD.var.RandLinks.ToString
         PapierrandGrafisch()
     End Sub
@@ -584,13 +584,13 @@ Public Class cEinstellungen
             FormD.var.Querdruck = False
             If mal > 0 Then
                 FormD.DGV.SpaltenBreitenEinstellen()
-                FormD.PrintDocument1.DefaultPageSettings.Landscape = True
+                FormD.PrintDocument1.DefaultPageSettings.Landscape = False
             End If
             mal = 1
         Else
             FormD.var.Querdruck = True
             FormD.DGV.SpaltenBreitenEinstellen()
-            FormD.PrintDocument1.DefaultPageSettings.Landscape = False
+            FormD.PrintDocument1.DefaultPageSettings.Landscape = True
         End If
         FormD.var.RandLinks = FormD.var.RandLinks  'line bewirkt die Randkontrolle, damit Rand nicht negativ wird.
         PapierrandGrafisch()

@@ -71,8 +71,8 @@ Public Class fDrucken
         KopfDatenInDGV()
         DatenInDGVEinlesen()
         Me.BringToFront()
-        CB_Schriftgrösse.Text = "8"
         CB_Schrift.Text = "Arial"
+        CB_Schriftgrösse.Text = "8"
 
         PhysikalischerDruckerRand()
         ' The printer list must be filled before StandartDrucker puts the default printer's name
@@ -424,28 +424,28 @@ Public Class fDrucken
                 If Form1.DGV_1.Columns.Item(coloumn).Name = "Datum" Then maxString = "19.01.1950"
                 If Form1.DGV_1.Columns.Item(coloumn).Name = "Beleg" Then
                     maxString = ""
-                    For zeile = 0 To dgvSpaltenZahl - 1
+                    For zeile = 0 To dgvLinienZahl
                         If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString).Length > maxString.Length Then _
                             maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString)
                     Next
                 End If
                 If Form1.DGV_1.Columns.Item(coloumn).Name = "Konto" Then
                     maxString = ""
-                    For zeile = 0 To dgvSpaltenZahl - 1
+                    For zeile = 0 To dgvLinienZahl
                         If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString).Length > maxString.Length Then _
                             maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString)
                     Next
                 End If
                 If Form1.DGV_1.Columns.Item(coloumn).Name = "Anmerkung" Then
                     maxString = ""
-                    For zeile = 0 To dgvSpaltenZahl - 1
+                    For zeile = 0 To dgvLinienZahl
                         If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString).Length > maxString.Length Then _
                             maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString)
                     Next
                 End If
                 If Form1.DGV_1.Columns.Item(coloumn).Name = "Kategorie" Then
                     maxString = ""
-                    For zeile = 0 To dgvSpaltenZahl - 1
+                    For zeile = 0 To dgvLinienZahl
                         If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString).Length > maxString.Length Then _
                             maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString)
                     Next
@@ -458,7 +458,7 @@ Public Class fDrucken
                 End If
                 If Form1.DGV_1.Columns.Item(coloumn).Name = "Steuer" Then
                     maxString = ""
-                    For zeile = 0 To dgvSpaltenZahl - 1
+                    For zeile = 0 To dgvLinienZahl
                         If Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString.Length > maxString.Length Then _
                             maxString = Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString
                     Next
@@ -501,9 +501,9 @@ Public Class fDrucken
     'Datan eionlesen_____________________________________________________________________________________
     Private Sub DatenInDGVEinlesen()
         ' At most 8 data rows (0 to 7) are copied. With fewer source rows, datenzeilen =
-        ' dgvLinienZahl − 1, e.g. 4 gives rows 0 to 3.
+        ' dgvLinienZahl, the last row's index, e.g. 4 gives rows 0 to 4.
         Dim datenzeilen = 7
-        If dgvLinienZahl < datenzeilen Then datenzeilen = dgvLinienZahl - 1
+        If dgvLinienZahl < datenzeilen Then datenzeilen = dgvLinienZahl
         ' datenzeilen + 2 rows are added. The two extra rows at the end take the "... ." marker
         ' and the totals.
         For a As Integer = 0 To datenzeilen + 1
@@ -611,7 +611,7 @@ Public Class fDrucken
         'nun die letzte Linie:
         With DGV
             ' Count − 2 and Count − 1 address the last two rows, whatever the number of data rows.
-            ' These cells are overwritten even if data was written there.
+            ' These are the two extra rows after the data rows.
             .Rows.Item(DGV.Rows.Count - 2).Cells.Item("Eingang").Value = "... ."
             .Rows.Item(DGV.Rows.Count - 1).Cells.Item("Eingang").Value = Form1.TB_Eingang.Text
             .Rows.Item(DGV.Rows.Count - 2).Cells.Item("SteuernBetrag").Value = "... ."

@@ -26,13 +26,16 @@ Module mDrucken
         Dim g1 As Drawing.Graphics = Drawing.Graphics.FromImage(bitmap)
         ' GenericTypographic drops the padding the default format adds, so the size fits the text
         ' more tightly.
-        Return g1.MeasureString(temp, font2use, 0, Drawing.StringFormat.GenericTypographic)
+        GetStringLengthAsPixel = g1.MeasureString(temp, font2use, 0, Drawing.StringFormat.GenericTypographic)
+        g1.Dispose()
+        bitmap.Dispose()
     End Function
 
     Public Function GetStringLengthAsPixel2(ByVal temp As String, ByVal font2use As Font) As SizeF
         Dim MyLabel As New Label
         Dim faktor As SizeF
         Dim MyFont As New Font("Arial", 5)
+        MyFont.Dispose()
 
 
         With fDrucken.LB_Test

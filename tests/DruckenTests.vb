@@ -153,4 +153,80 @@ Public Class DruckenTests
         Assert.Contains("Anmerkung", spalten)
     End Sub
 
+    <Fact>
+    Sub QuerformatDrucktQuerUndHochformatHoch()
+        Dim seiten As New List(Of Boolean)
+        Drucken(3, Sub(f)
+                       AddHandler f.pd.PrintPage, Sub(s, e) seiten.Add(e.PageSettings.Landscape)
+                       CType(f.Controls("RB1"), RadioButton).PerformClick()
+                       Vorschau(f)
+                       CType(f.Controls("RB0"), RadioButton).PerformClick()
+                       Vorschau(f)
+                   End Sub)
+        ' Erst eine Seite quer, dann eine hoch.
+        Assert.Equal({True, False}, seiten.ToArray())
+    End Sub
+
+    <Fact>
+    Sub LeererSeitenrandGiltBeimVerlassenAlsKleinsterRand()
+        Dim texte As New List(Of String), minima As New List(Of String), seiten As Integer
+        Drucken(3, Sub(f)
+                       For i As Integer = 0 To 3
+                           Dim tb As TextBox = CType(f.Controls("TB" & i), TextBox)
+                           tb.Text = ""
+                           GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {EventArgs.Empty})
+                           texte.Add(tb.Text)
+                       Next
+                       minima.AddRange({f.var.minDruckerOben, f.var.minDruckerRechts, f.var.minDruckerUnten, f.var.minDruckerLinks}.Select(Function(m) m.ToString))
+                       seiten = Vorschau(f).Length
+                   End Sub)
+        Assert.Equal(minima, texte)
+        Assert.Equal(1, seiten)
+    End Sub
+
+    <Fact>
+    Sub EintragOhneDatumVerschiebtDieFolgendenZeilenNicht()
+        Dim zeilen As Integer, letzte As String = Nothing
+        Drucken(3, Sub(f)
+                       Dim liste As New List(Of String)(f.dListe)
+                       Dim felder() As String = liste(6).Split(Chr(255))
+                       felder(0) = ""
+                       liste.Insert(6, String.Join(Chr(255), felder))
+                       f.DGV.DatenUebergeben(liste)
+                       zeilen = f.DGV.DGV.RowCount
+                       letzte = CStr(f.DGV.DGV.Rows(zeilen - 1).Cells("Anmerkung").Value)
+                   End Sub)
+        Assert.Equal(3, zeilen)
+        Assert.Equal("Einkauf Nummer 3", letzte)
+    End Sub
+
+    <Fact>
+    Sub LeereTabelleUndZeileOhneDatumDruckenDenKopf()
+        Dim ohneDatum, leer As Integer
+        Drucken(3, Sub(f)
+                       f.DGV.DGV.Rows(0).Cells("Datum").Value = Nothing
+                       ohneDatum = Vorschau(f).Length
+                       f.DGV.DGV.Rows.Clear()
+                       leer = Vorschau(f).Length
+                   End Sub)
+        Assert.Equal(1, ohneDatum)
+        Assert.Equal(1, leer)
+    End Sub
+
+    <Fact>
+    Sub AltesDruckfensterMisstAlleZeilenEinesKleinenKassenbuchs()
+        Programm.Starten(pro:=True)
+        Dim anmerkung As String = Nothing
+        Programm.Ausfuehren(Sub()
+                                For i As Integer = 1 To 2
+                                    Forms.Form1.DGV.strNeuerDatensatz = String.Join(Chr(255), {"0" & i & ".02.2021", "B" & i, "", If(i = 2, "Eine längere Notiz", "Notiz"), "", "10", "", "", ""})
+                                Next
+                                Dim f As New fDrucken
+                                GetType(fDrucken).GetMethod("KopfdatenEinlesen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+                                anmerkung = mDrucken.KopfArray.First(Function(k) k.KName = "Anmerkung").LString
+                                f.Dispose()
+                            End Sub)
+        Assert.Equal("Eine längere Notiz", anmerkung)
+    End Sub
+
 End Class
