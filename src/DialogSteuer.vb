@@ -19,7 +19,7 @@ Public Class DialogSteuer
 #End Region
 
         TB_Text.BackColor = BackColor
-        TB_Text.Text = ""
+        If _neu Then TB_Text.Text = "" ' for an edit OeffneDialog has already set the rate
 
     End Sub
 
@@ -138,6 +138,8 @@ Public Class DialogSteuer
             Else
                 TB_Text.BackColor = Color.LightSalmon
             End If
+        Else
+            TB_Text.BackColor = BackColor
         End If
     End Sub
 

@@ -97,7 +97,7 @@ Public Class fKategorie
 
         For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
             ' A name that matches after trimming adds nothing and does not save.
-            If (Trim(ds.Tables(0).Rows(i).Item("Kategorie").ToString) = Trim(strNeu)) Then
+            If ds.Tables(0).Rows(i).RowState <> DataRowState.Deleted AndAlso (Trim(ds.Tables(0).Rows(i).Item("Kategorie").ToString) = Trim(strNeu)) Then
                 Exit Sub
             End If
         Next
@@ -153,7 +153,7 @@ Public Class fKategorie
     End Sub
 
     Private Sub DGV_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellDoubleClick
-        If e.ColumnIndex = -1 OrElse e.RowIndex = -1 OrElse DGV.Rows(selIndex).Cells(1).Value.ToString.Length < 1 Then
+        If e.ColumnIndex = -1 OrElse e.RowIndex = -1 OrElse DGV.Rows(e.RowIndex).Cells(1).Value.ToString.Length < 1 Then
             Exit Sub
         Else
             selIndex = e.RowIndex
@@ -226,6 +226,7 @@ Public Class fKategorie
 
     Private Sub TS_Löschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TS_Löschen.Click
         Dim x As Integer
+        If DGV.CurrentRow Is Nothing Then Exit Sub ' leeres Raster
         x = DGV.CurrentRow.Index
         ' Removing a bound row marks its data row as deleted, and the next line saves that at
         ' once.

@@ -113,7 +113,7 @@ Public Class fKonto
     Public Sub AufNeuPrüfen(ByVal strNeu As String)
         Dim i As Integer
         For i = 0 To ds.Tables(0).Rows.Count - 1
-            If Trim(ds.Tables(0).Rows(i)("Konto").ToString) = Trim(strNeu) Then ' Abfrage'
+            If ds.Tables(0).Rows(i).RowState <> DataRowState.Deleted AndAlso Trim(ds.Tables(0).Rows(i)("Konto").ToString) = Trim(strNeu) Then ' Abfrage'
                 ' gefunden
                 Exit Sub
             End If
@@ -168,7 +168,7 @@ Public Class fKonto
 
     Private Sub DGV_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellDoubleClick
 
-        If e.ColumnIndex = -1 OrElse e.RowIndex = -1 OrElse DGV.Rows(selIndex).Cells(1).Value.ToString.Length < 1 Then Exit Sub
+        If e.ColumnIndex = -1 OrElse e.RowIndex = -1 OrElse DGV.Rows(e.RowIndex).Cells(1).Value.ToString.Length < 1 Then Exit Sub
 
         selIndex = e.RowIndex
         akID = DGV.Rows(e.RowIndex).Cells(0).Value   '- ID Wert
@@ -228,7 +228,8 @@ Public Class fKonto
     Private Sub TS_Löschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TS_Löschen.Click
 
         ' Removing the bound grid row deletes it from the table, and the save below writes that
-        ' deletion.
+        ' deletion. An empty grid has no current row, then nothing happens.
+        If DGV.CurrentRow Is Nothing Then Exit Sub
         Dim i As Integer = DGV.CurrentRow.Index
         BindingSource1.RemoveAt(i) ' wie DGV.Rows.Remove, das unter Mono die Tabelle nicht erreicht
 

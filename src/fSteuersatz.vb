@@ -132,9 +132,9 @@ Public Class fSteuersatz
         Dim ddSaetze As Double
         Dim PruefNeu As Double = ddSaetze
 
-        ' The separator follows whether the current culture parses "1,1". On success points become
-        ' commas, otherwise commas become points, e.g. "7.5%" gives "7,5".
-        If Double.TryParse(DD, PruefNeu) = False Then
+        ' The separator follows whether the current culture reads "1,1" as a decimal. On success points
+        ' become commas, otherwise commas become points, e.g. "7.5%" gives "7,5".
+        If Double.TryParse(DD, Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, PruefNeu) = False Then
             strNeu = strNeu.Replace(",", ".")
         Else
             strNeu = strNeu.Replace(".", ",")
@@ -145,7 +145,7 @@ Public Class fSteuersatz
         ' A rate is only added when no row has the same trimmed text. "7" and "7,0" count as
         ' different.
         For i = 0 To ds.Tables(0).Rows.Count - 1
-            If Trim(ds.Tables(0).Rows(i)("Steuersatz").ToString) = Trim(strNeu) Then
+            If ds.Tables(0).Rows(i).RowState <> DataRowState.Deleted AndAlso Trim(ds.Tables(0).Rows(i)("Steuersatz").ToString) = Trim(strNeu) Then
                 Exit Sub
             End If
         Next
@@ -189,7 +189,7 @@ Public Class fSteuersatz
 
     Private Sub DGV_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGV.CellDoubleClick
 
-        If e.ColumnIndex = -1 OrElse e.RowIndex = -1 OrElse selIndex = -1 OrElse DGV.Rows(selIndex).Cells(1).Value Is Nothing OrElse DGV.Rows(selIndex).Cells(1).Value.ToString.Length < 1 Then
+        If e.ColumnIndex = -1 OrElse e.RowIndex = -1 OrElse selIndex = -1 OrElse DGV.Rows(e.RowIndex).Cells(1).Value Is Nothing OrElse DGV.Rows(e.RowIndex).Cells(1).Value.ToString.Length < 1 Then
             Exit Sub
         Else
             selIndex = e.RowIndex
@@ -238,8 +238,9 @@ Public Class fSteuersatz
 
     Private Sub TS_Löschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TS_Löschen.Click
 
-        ' Needs a current row. Removing the bound grid row deletes it in the table, and it is
-        ' saved at once.
+        ' Without a current row (empty grid) nothing happens. Removing the bound grid row deletes it
+        ' in the table, and it is saved at once.
+        If Me.DGV.CurrentRow Is Nothing Then Exit Sub
         Dim Zeile As Integer = Me.DGV.CurrentRow.Index
 
         Me.BindingSource1.RemoveAt(Zeile) ' wie DGV.Rows.Remove, das unter Mono die Tabelle nicht erreicht

@@ -156,4 +156,139 @@ Public Class ListenTests
                           End Sub)
     End Sub
 
+    ''' <summary>Schreibt eine Zeile ohne Namen in die Tabelle des offenen Kassenbuchs.</summary>
+    Private Shared Sub LeereZeileEinfuegen(ByVal tabelle As String)
+        Programm.Ausfuehren(Sub()
+                                Dim befehl As New System.Data.SqlServerCe.SqlCeCommand With {
+                                    .Connection = New System.Data.SqlServerCe.SqlCeConnection With {.ConnectionString = "Data Source= " & mVar.akDateiPfad & "; Password= " & mVar.Password & "; Encrypt = TRUE;"},
+                                    .CommandText = "INSERT INTO " & tabelle & " (" & tabelle & ") VALUES (NULL)"}
+                                befehl.ExecuteNonQuery()
+                            End Sub)
+    End Sub
+
+    ''' <summary>Öffnet die Liste über ihren Knopf und schließt sie mit Abbrechen (die leeren Zeilen sind dann nur markiert).</summary>
+    Private Shared Sub ListeAbbrechen(Of TListe As Form)(ByVal f As fDatensatzBearbeiten, ByVal knopf As String)
+        Programm.Antwort(Of TListe)(Sub(l) CType(Element(l, "BT_Abbruch"), Button).PerformClick())
+        CType(Element(f, knopf), Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Sub KontoNachAbgebrochenerListeMitLeererZeile()
+        Programm.Starten()
+        LeereZeileEinfuegen("Konto")
+        ImDatensatzdialog(Sub(f)
+                              ListeAbbrechen(Of fKonto)(f, "BT_KontoBearbeiten")
+                              f.CB_Konto.Text = "Bank"
+                              Ausloesen(f.CB_Konto, "OnLostFocus", EventArgs.Empty)
+                              Assert.Equal({"Bank"}, Eintraege(f.CB_Konto))
+                          End Sub)
+    End Sub
+
+    <Fact>
+    Sub KategorieNachAbgebrochenerListeMitLeererZeile()
+        Programm.Starten()
+        LeereZeileEinfuegen("Kategorie")
+        ImDatensatzdialog(Sub(f)
+                              ListeAbbrechen(Of fKategorie)(f, "BT_KategorieBearbeiten")
+                              f.CB_Kategorie.Text = "Reisen"
+                              Ausloesen(f.CB_Kategorie, "OnLostFocus", EventArgs.Empty)
+                              Assert.Equal({"Reisen"}, Eintraege(f.CB_Kategorie))
+                          End Sub)
+    End Sub
+
+    <Fact>
+    Sub SteuersatzNachAbgebrochenerListeMitLeererZeile()
+        Programm.Starten()
+        LeereZeileEinfuegen("Steuersatz")
+        ImDatensatzdialog(Sub(f)
+                              ListeAbbrechen(Of fSteuersatz)(f, "BT_SteuerBearbeiten")
+                              f.TB_Eingang.Text = "10"
+                              f.CB_Steuer.Text = "7,5"
+                              Ausloesen(f.CB_Steuer, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                          End Sub)
+        ImDatensatzdialog(Sub(f) Assert.Equal({"7,5%"}, Eintraege(f.CB_Steuer)))
+    End Sub
+
+    ''' <summary>Der Steuerdialog zeigt beim ersten Öffnen zum Ändern den bisherigen Satz.</summary>
+    <Fact>
+    Sub SteuerdialogZeigtDenSatzZumAendern()
+        Programm.Starten()
+        ImDatensatzdialog(Sub(f)
+                              InDerListe(Of fSteuersatz)(f, "BT_SteuerBearbeiten", Sub(l)
+                                                                                     Eingeben(Of DialogSteuer)("7,5")
+                                                                                     Leiste(l, "TS_OK").PerformClick()
+                                                                                 End Sub)
+                          End Sub)
+        Programm.Starten(neu:=False)
+        Dim gezeigt As String = Nothing
+        ImDatensatzdialog(Sub(f)
+                              InDerListe(Of fSteuersatz)(f, "BT_SteuerBearbeiten", Sub(l)
+                                                                                     ZeileWaehlen(l, "7,5")
+                                                                                     Programm.Antwort(Of DialogSteuer)(Sub(d)
+                                                                                                                          gezeigt = Element(d, "TB_Text").Text
+                                                                                                                          CType(Element(d, "Cancel_Button"), Button).PerformClick()
+                                                                                                                      End Sub)
+                                                                                     Ausloesen(Element(l, "DGV"), "OnCellDoubleClick", New DataGridViewCellEventArgs(1, CType(Element(l, "DGV"), DataGridView).CurrentCell.RowIndex))
+                                                                                 End Sub)
+                          End Sub)
+        Assert.Equal("7,5", gezeigt)
+    End Sub
+
+    ''' <summary>Unter einer Kultur mit Komma als Tausendertrennzeichen bleibt der Punkt das Dezimalzeichen.</summary>
+    <Fact>
+    Sub SteuersatzMitPunktUnterEnglischerKultur()
+        Programm.Starten()
+        Dim saetze As String() = Nothing
+        ' Die Kultur gilt nur innerhalb eines Aufrufs: der Datensatzdialog wird darin geöffnet.
+        Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                      Forms.fSteuersatz.AufNeuPrüfen("7.5%")
+                                                      saetze = Eintraege(f.CB_Steuer)
+                                                      f.BT_Abbruch.PerformClick()
+                                                  End Sub)
+        Programm.Ausfuehren(Sub()
+                                Dim alt As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+                                Try
+                                    Forms.Form1.ToolStripButton1.PerformClick()
+                                Finally
+                                    Threading.Thread.CurrentThread.CurrentCulture = alt
+                                End Try
+                            End Sub)
+        Assert.Equal({"7.5%"}, saetze)
+    End Sub
+
+    <Fact>
+    Sub KontoLoeschenInLeererListe()
+        Programm.Starten()
+        ImDatensatzdialog(Sub(f) InDerListe(Of fKonto)(f, "BT_KontoBearbeiten", Sub(l) Leiste(l, "TS_Löschen").PerformClick()))
+    End Sub
+
+    <Fact>
+    Sub SteuersatzLoeschenInLeererListe()
+        Programm.Starten()
+        ImDatensatzdialog(Sub(f) InDerListe(Of fSteuersatz)(f, "BT_SteuerBearbeiten", Sub(l) Leiste(l, "TS_Löschen").PerformClick()))
+    End Sub
+
+    ''' <summary>Doppelklick auf eine Zeile gleich nach "Neu" (ohne Klick dazwischen) öffnet den Dialog zum Umbenennen.</summary>
+    <Fact>
+    Sub DoppelklickNachNeuBenenntUm()
+        Programm.Starten()
+        ImDatensatzdialog(Sub(f)
+                              InDerListe(Of fKonto)(f, "BT_KontoBearbeiten", Sub(l)
+                                                                                 Eingeben(Of DialogKonto)("Bank")
+                                                                                 Leiste(l, "TS_OK").PerformClick()
+                                                                                 Eingeben(Of DialogKonto)("Post")
+                                                                                 Ausloesen(Element(l, "DGV"), "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
+                                                                             End Sub)
+                              InDerListe(Of fKategorie)(f, "BT_KategorieBearbeiten", Sub(l)
+                                                                                         Eingeben(Of DialogKategorie)("Essen")
+                                                                                         Leiste(l, "TS_OK").PerformClick()
+                                                                                         Eingeben(Of DialogKategorie)("Reisen")
+                                                                                         Ausloesen(Element(l, "DGV"), "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 0))
+                                                                                     End Sub)
+                              Assert.Equal({"Post"}, Eintraege(f.CB_Konto))
+                              Assert.Equal({"Reisen"}, Eintraege(f.CB_Kategorie))
+                          End Sub)
+    End Sub
+
 End Class
