@@ -48,7 +48,7 @@ Public Class FilterSpeichern
 
         ' Eingabe prüfen, ob wirklich ein Text da ist
         If IsNothing(TB_NeuerFilter.Text) = False Then
-            If TB_NeuerFilter.Text.Length > 0 Then
+            If Trim(TB_NeuerFilter.Text).Length > 0 Then
                 Me.OK_Button.Enabled = True
             Else
                 Me.OK_Button.Enabled = False

@@ -494,7 +494,7 @@ Public Class fFilter
             TB_DatumVon.Text = CDate(TB_DatumVon.Text)
             mFilter.GruppeDatumInVariablen() ' übertragung der Datumseingabe in die Filtervariabaln
         Else
-            TB_DatumBis.Text = ""
+            TB_DatumVon.Text = ""
             mFilter.GruppeDatumInVariablen() ' übertragung der Datumseingabe in die Filtervariabaln
         End If
     End Sub
@@ -1287,6 +1287,7 @@ Public Class fFilter
         ' A faint white line (alpha 100) across the full 236 px width at y 108 separates the date
         ' range from the year picker below it.
         e.Graphics.DrawLine(stift, 0, 108, 236, 108)
+        stift.Dispose()
     End Sub
 
     Private Sub TB_DatumVon_MaskInputRejected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MaskInputRejectedEventArgs) Handles TB_DatumVon.MaskInputRejected

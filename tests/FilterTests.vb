@@ -312,6 +312,24 @@ Public Class FilterTests
         Assert.Equal(140.0, Eingang())
     End Sub
 
+    <Fact>
+    Sub UngueltigesVonDatumWirdBeimVerlassenGeleertDasBisDatumBleibt()
+        BuchAnlegen()
+        Dim von As String = Nothing
+        Dim bis As String = Nothing
+        ImFilterdialog(Function(f) f.TS_FilterBearbeiten, Sub(f)
+                                                              f.DateTimePicker2.Value = #12/31/2020#
+                                                              f.TB_DatumVon.Text = "abc"
+                                                              Ausloesen(f.TB_DatumVon, "LostFocus")
+                                                              von = f.TB_DatumVon.Text
+                                                              bis = f.TB_DatumBis.Text
+                                                              f.BT_OK.PerformClick()
+                                                          End Sub)
+        Assert.Equal("", von)
+        Assert.Equal("31.12.2020", bis)
+        Assert.Equal({"10.03.2019 Bank Essen", "20.03.2020 Bank Miete", "15.07.2020 Kasse Miete"}, Zeilen())
+    End Sub
+
     ''' <summary>Setzt die Filterwerte wie der Dialog und gibt den WHERE-Text zurück.</summary>
     Private Function Where(ByVal jahrMonatTag As Boolean, ByVal datum As Boolean, Optional ByVal jahrVon As String = "", Optional ByVal jahrBis As String = "",
                            Optional ByVal monat As String = "", Optional ByVal tag As String = "", Optional ByVal von As String = "", Optional ByVal bis As String = "",
