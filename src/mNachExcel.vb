@@ -12,8 +12,8 @@ Module mNachExcel
     ''' <summary>
     ''' Builds the sheet from Form1.DGV_1: the title and address boxes, project and period in A3/A4,
     ''' the header in row ZNr, one sheet row per grid row below it, and then the balance and tax
-    ''' formulas. Any exception ends in the message box, and the progress window is closed
-    ''' afterwards.
+    ''' formulas. Any exception quits the hidden Excel and ends in the message box, and the progress
+    ''' window is closed afterwards.
     ''' </summary>
     Private Sub ExcelExport()
         Dim ColDatum As Integer
@@ -54,10 +54,10 @@ Module mNachExcel
             ' guard, so an empty grid gives a non-finite value that is never used.
             ProWert = 100 / Form1.DGV_1.Rows.Count / 10
             'Fortschrittsanzeige DGV
-            If AnzRows < 2 Then Exit Sub
+            If AnzRows < 1 Then Exit Sub
 
-            ' Reached only with at least two grid rows, which keeps the period index Rows.Count -
-            ' 2 used for A4 at 0 or above.
+            ' Reached only with at least one grid row, which keeps the period index Rows.Count -
+            ' 1 used for A4 at 0 or above.
             ExcelWarten.Show()
 
             'Spalten ermitteln:
@@ -207,9 +207,9 @@ Module mNachExcel
             Rng = App.Range("A4")
             With Rng
                 .Item(1, 1).HorizontalAlignment = Excel.Constants.xlLeft
-                ' Row Count - 2 is the grid row before the last one; the last grid row does not
-                ' take part in the period.
-                .Item(1, 1).Value = "Periode: " & Form1.DGV_1.Rows(0).Cells("Datum").Value & " - " & Form1.DGV_1.Rows(Form1.DGV_1.Rows.Count - 2).Cells("Datum").Value
+                ' Row Count - 1 is the last grid row; like every data pass, the period takes in
+                ' all grid rows.
+                .Item(1, 1).Value = "Periode: " & Form1.DGV_1.Rows(0).Cells("Datum").Value & " - " & Form1.DGV_1.Rows(Form1.DGV_1.Rows.Count - 1).Cells("Datum").Value
                 .Item(1, 1).Font.Bold = False
                 .Item(1, 1).Font.Size = 8
             End With
@@ -440,9 +440,9 @@ Module mNachExcel
             Next
             'Beleg
             If ColBeleg > 0 Then
-                neP = neP + ProWert
-                ExcelWarten.PB_1.Value = neP
                 For ze = 0 To Form1.DGV_1.Rows.Count - 1
+                    neP = neP + ProWert
+                    ExcelWarten.PB_1.Value = neP
                     Rng.Item(ze + 2, ColBeleg).Value = Trim(Form1.DGV_1.Rows(ze).Cells("Beleg").Value)
                 Next
             Else
@@ -598,11 +598,12 @@ Module mNachExcel
             App.Range("A1").Select()
 
         Catch ex As Exception
+            If App IsNot Nothing Then App.Quit()
             MsgBox(SPR(69) & ": " & ex.ToString)
         End Try
 
-        ' Runs after both success and the Catch. The early exit for fewer than two rows leaves
-        ' before the window is shown.
+        ' Runs after both success and the Catch. The early exit for an empty grid leaves before
+        ' the window is shown.
         ExcelWarten.Close()
     End Sub
 

@@ -52,6 +52,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function Cells(ByVal zeile As Integer, ByVal spalte As Integer) As Range
             Return New Range(CType(ActiveSheet, Worksheet), zeile, spalte, zeile, spalte)
         End Function
+
+        ''' <summary>Beendet Excel; der Stand-in hält nichts offen.</summary>
+        Public Sub Quit()
+        End Sub
     End Class
 
     Public Class Workbooks

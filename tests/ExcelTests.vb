@@ -41,6 +41,8 @@ Public Class ExcelTests
         Assert.NotEqual(datei, Excel.Application.LetzteDatei)
         Dim zeilen As String() = File.ReadAllLines(Excel.Application.LetzteDatei)
         Assert.Equal(koepfe, zeilen(5))
+        ' Der Zeitraum reicht vom ersten bis zum letzten Eintrag.
+        Assert.Equal("Periode: 01.03.2024 - 07.03.2024", zeilen(3).Split(CChar(vbTab))(0))
         ' Eine Blattzeile je Eintrag, darunter nichts mehr.
         Assert.Equal("", zeilen(9))
         Return zeilen.Skip(6).Take(3).Select(Function(z) z.Split(CChar(vbTab))).ToArray()
@@ -56,6 +58,19 @@ Public Class ExcelTests
         ' Kas: Eingang minus Ausgang, ab der zweiten Zeile auf den Kassenstand darüber.
         Assert.Equal({"=RC[-5]-RC[-3]", "=R[-1]C+RC[-5]-RC[-3]", "=R[-1]C+RC[-5]-RC[-3]"}, zeilen.Select(Function(z) z(10)))
         Assert.Equal({"=RC[-4]-RC[-1]-RC[-2]", "=R[-1]C+RC[-4]-RC[-2]-RC[-1]"}, zeilen.Take(2).Select(Function(z) z(9)))
+    End Sub
+
+    <Fact>
+    Sub EinBuchMitEinemEintragWirdExportiert()
+        Programm.Starten(pro:=True)
+        Buchen("01.03.2024", "B1", "Einlage", "100", "")
+        Dim datei As String = Excel.Application.LetzteDatei
+        Programm.Ausfuehren(Sub() Forms.Form1.TS_ExcelExport.PerformClick())
+        Assert.NotEqual(datei, Excel.Application.LetzteDatei)
+        Dim zeilen As String() = File.ReadAllLines(Excel.Application.LetzteDatei)
+        Assert.Equal("Periode: 01.03.2024 - 01.03.2024", zeilen(3).Split(CChar(vbTab))(0))
+        Assert.Equal({"01.03.2024", "B1"}, zeilen(6).Split(CChar(vbTab)).Take(2))
+        Assert.Equal("", zeilen(7))
     End Sub
 
     <Fact>
