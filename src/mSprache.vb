@@ -88,23 +88,23 @@ Module mSprache
             ' The last five lines of the file are never copied into SPR.
             For index1 = 0 To temp.Length - 1 - 5
                 tempbuch = temp(index1).Split(Chr(255))
-                ' This reads tempbuch(2), so any line with fewer than three fields throws here and
-                ' ends the loop.
-                TestTemp.ListBox1.Items.Add("s = " & index1.ToString & "  AA.Length = " & tempbuch.Length.ToString & "  " & tempbuch(2) & Environment.NewLine)
+                ' A line with fewer than three fields, such as a blank line, is listed with an empty
+                ' text.
+                TestTemp.ListBox1.Items.Add("s = " & index1.ToString & "  AA.Length = " & tempbuch.Length.ToString & "  " & If(tempbuch.Length > 2, tempbuch(2), "") & Environment.NewLine)
                 If tempbuch(0) IsNot Nothing Then
                     If IsNumeric(tempbuch(0)) Then
-                        ' If the tested column is empty or "---", the text from column 3 is used
-                        ' instead.
-                        If tempbuch(sprache + 2).Length > 0 And tempbuch(sprache + 2) <> "---" Then
+                        ' If the tested column is missing, empty or "---", the text from column 3 is
+                        ' used instead; a short line without column 3 leaves the key Nothing.
+                        If tempbuch.Length > sprache + 2 AndAlso tempbuch(sprache + 2).Length > 0 AndAlso tempbuch(sprache + 2) <> "---" Then
                             SPR(CInt(tempbuch(0))) = tempbuch(sprache + 2)
                         Else
-                            SPR(CInt(tempbuch(0))) = tempbuch(3)
+                            SPR(CInt(tempbuch(0))) = If(tempbuch.Length > 3, tempbuch(3), Nothing)
                         End If
                     End If
                 End If
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
     End Sub

@@ -55,4 +55,28 @@ Public Class SpracheTests
         Next
     End Sub
 
+    <Fact>
+    Sub LeereUndKurzeZeilenInSpaSpaLassenDieTexteDahinterStehen()
+        Dim datei As String = Path.Combine(Programm.Starten(), "Cashbook", "cfg", "spa.spa")
+        Dim zeilen As New List(Of String)(File.ReadAllLines(datei))
+        ' Schluessel 12 nur mit dem deutschen Text, dahinter eine Leerzeile.
+        zeilen(13) = "12" & ChrW(255) & "nicht verwendet" & ChrW(255) & "Hilfe"
+        zeilen.Insert(14, "")
+        File.WriteAllLines(datei, zeilen)
+        Dim meldungen As Integer = Programm.Meldungen.Count
+        Programm.Ausfuehren(Sub()
+                                mVar.Sprache = 0
+                                mSprache.Laden()
+                                Assert.Equal("Hilfe", mSprache.SPR(12))
+                                Assert.Equal("Zeitraum:", mSprache.SPR(16))
+                                mVar.Sprache = 1
+                                mSprache.Laden()
+                                Assert.Equal("Edit project data...", mSprache.SPR(10))
+                                Assert.Equal("Period:", mSprache.SPR(16))
+                                mVar.Sprache = 0
+                                mSprache.Laden()
+                            End Sub)
+        Assert.Equal(meldungen, Programm.Meldungen.Count)
+    End Sub
+
 End Class
