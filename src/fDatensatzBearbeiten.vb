@@ -846,6 +846,12 @@ Public Class fDatensatzBearbeiten
             CB_Steuer.Focus()
             CB_Steuer.SelectAll()
         Else
+            ' A valid rate keeps the separator that CB_Steuer_TextChanged checked, so "19.0" is
+            ' saved as 19 and not read as 190 under a culture with a decimal comma.
+            If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
+                CB_Steuer.Text = temp.Replace(",", ".")
+            Else : CB_Steuer.Text = temp.Replace(".", ",")
+            End If
         End If
 
     End Sub

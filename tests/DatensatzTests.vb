@@ -159,30 +159,41 @@ Public Class DatensatzTests
 
     <Fact>
     Sub BetragUndSteuerMitDezimalpunktUnterEnglischerKultur()
-        Programm.Starten()
-        Dim kultur As Globalization.CultureInfo = Nothing
+        Programm.Starten(kultur:="en-US")
+        Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                      f.TB_Datum.Text = "2020-03-05"
+                                                      f.CB_Steuer.Text = "19.0"
+                                                      f.TB_Eingang.Text = "12.50"
+                                                      Enter(f, f.TB_Eingang)
+                                                  End Sub)
+        ' Lehnt der Dialog den Steuersatz ab, bleibt er offen und wird abgebrochen.
+        Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f) f.BT_Abbruch.PerformClick())
         Programm.Ausfuehren(Sub()
-                                kultur = Threading.Thread.CurrentThread.CurrentCulture
+                                Dim kultur As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
                                 Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
-                            End Sub)
-        Try
-            Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
-                                                          f.TB_Datum.Text = "2020-03-05"
-                                                          f.CB_Steuer.Text = "19.0"
-                                                          f.TB_Eingang.Text = "12.50"
-                                                          Enter(f, f.TB_Eingang)
-                                                      End Sub)
-            ' Lehnt der Dialog den Steuersatz ab, bleibt er offen und wird abgebrochen.
-            Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f) f.BT_Abbruch.PerformClick())
-            Programm.Ausfuehren(Sub() Forms.Form1.ToolStripButton1.PerformClick())
-            Programm.Ausfuehren(Sub()
+                                Try
+                                    Forms.Form1.ToolStripButton1.PerformClick()
                                     Assert.Equal(1, Forms.Form1.DGV_1.RowCount)
                                     Assert.Equal(12.5, CDbl(Forms.Form1.DGV_1.Rows(0).Cells("Eingang").Value))
                                     Assert.Equal(0.19, CDbl(Forms.Form1.DGV_1.Rows(0).Cells("Steuer").Value), 6)
-                                End Sub)
-        Finally
-            Programm.Ausfuehren(Sub() Threading.Thread.CurrentThread.CurrentCulture = kultur)
-        End Try
+                                Finally
+                                    Threading.Thread.CurrentThread.CurrentCulture = kultur
+                                End Try
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Sub SteuersatzMitPunktGiltNachDemVerlassenAlsProzent()
+        Programm.Starten()
+        Programm.Antwort(Of fDatensatzBearbeiten)(Sub(f)
+                                                      f.TB_Datum.Text = "05.03.2020"
+                                                      f.CB_Steuer.Text = "19.0"
+                                                      GetType(fDatensatzBearbeiten).GetMethod("CB_Steuer_LostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.CB_Steuer, EventArgs.Empty})
+                                                      f.TB_Eingang.Text = "100"
+                                                      f.BT_OK.PerformClick()
+                                                  End Sub)
+        Programm.Ausfuehren(Sub() Forms.Form1.ToolStripButton1.PerformClick())
+        Programm.Ausfuehren(Sub() Assert.Equal(0.19, CDbl(Forms.Form1.DGV_1.Rows(0).Cells("Steuer").Value), 6))
     End Sub
 
     <Fact>

@@ -110,7 +110,7 @@ Module Programm
     ''' Ein Start wie My.Application: alle Standardinstanzen verworfen, bei neu ohne den Ordner
     ''' Cashbook (erster Start), dann Form1; der Lizenzdialog wird mit "Weiter" geschlossen.
     ''' </summary>
-    Function Starten(Optional ByVal neu As Boolean = True, Optional ByVal pro As Boolean = False, Optional ByVal antwortenBehalten As Boolean = False) As String
+    Function Starten(Optional ByVal neu As Boolean = True, Optional ByVal pro As Boolean = False, Optional ByVal antwortenBehalten As Boolean = False, Optional ByVal kultur As String = Nothing) As String
         ' Mono liest HOME nur beim Prozessstart: der Testbefehl setzt es auf einen frischen Ordner.
         Dim home As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         If Not home.StartsWith(IO.Path.GetTempPath()) Then Throw New InvalidOperationException("HOME muss ein Ordner unter " & IO.Path.GetTempPath() & " sein")
@@ -122,6 +122,8 @@ Module Programm
                            If Not antwortenBehalten Then Antworten.Clear()
                        End SyncLock
                        mVar.Pro = pro
+                       ' Gilt für diesen Aufruf: Tabellen, die jetzt entstehen, lesen Zahlen in dieser Kultur.
+                       If kultur IsNot Nothing Then Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(kultur)
                        If Not pro Then Antwort(Of fAnmelden)(Sub(f) f.BT_OK.PerformClick())
                        Forms.Form1.Show()
                        ' Antworten für den Start, die nicht gebraucht wurden, verfallen.
