@@ -395,7 +395,6 @@ Public Class cDGV
         Set(ByVal value As Boolean)
             _eaKasseBetrag = value
             If _eaKasseBetrag = True Then
-                Form1.DGV_1.Columns("Kas").Visible = True
                 SpaltenbreitenBerechnen()
             Else
                 Form1.DGV_1.Columns("Kas").Visible = False

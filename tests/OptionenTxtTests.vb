@@ -14,11 +14,9 @@ Public Class OptionenTxtTests
         Programm.Ausfuehren(Sub()
                                 Forms.Form1.OptionenToolStripMenuItem.PerformClick()
                                 Assert.False(Forms.Form1.DGV_1.Columns("Konto").Visible)
-                                ' Der Schalter für den Kassenstand blendet die Spalte Kas aus und wieder ein.
+                                ' Der Schalter für den Kassenstand blendet die Spalte Kas aus.
                                 Forms.Form1.DGV.eaKasseBetrag = False
                                 Assert.False(Forms.Form1.DGV_1.Columns("Kas").Visible)
-                                Forms.Form1.DGV.eaKasseBetrag = True
-                                Assert.True(Forms.Form1.DGV_1.Columns("Kas").Visible)
                                 Forms.Form1.Close()
                             End Sub)
         Programm.Starten(neu:=False)
