@@ -533,27 +533,27 @@ Module mNachExcel
 
             'Zuletzt Formeln einsetzen, damit Daten vorhanden sind
             Dim ColStart As Integer
-            Dim rowDif As Integer
+            Dim ColDif As Integer
             ' With tax, KasBetrag is five columns right of Eingang and three right of Ausgang;
             ' without tax the distances are two and one.
             If ColSteuerProzent > 0 Then
                 'ab Eingang
                 ColStart = 5
-                rowDif = 3
+                ColDif = 3
             Else
                 ColStart = 2
-                rowDif = 1
+                ColDif = 1
             End If
 
             'KasBetrag
-            Rng.Item(2, ColKasBetrag).formulaR1C1 = "=RC[-" & ColStart & "]-RC[-" & rowDif & "]"
+            Rng.Item(2, ColKasBetrag).formulaR1C1 = "=RC[-" & ColStart & "]-RC[-" & ColDif & "]"
             'Kas wird von oben addiert
             For ze = 1 To Form1.DGV_1.Rows.Count - 1
                 neP = neP + ProWert
                 ExcelWarten.PB_1.Value = neP
                 ' Running balance: previous Kas plus this row's Eingang minus Ausgang. For
                 ' example, 100 in and then 20 out gives 100, then 80.
-                Rng.Item(ze + 2, ColKasBetrag).formulaR1C1 = "=R[-1]C+RC[-" & ColStart & "]-RC[-" & rowDif & "]"
+                Rng.Item(ze + 2, ColKasBetrag).formulaR1C1 = "=R[-1]C+RC[-" & ColStart & "]-RC[-" & ColDif & "]"
             Next
 
             'Steuer nur bei vorhandenen Steuern
@@ -561,7 +561,7 @@ Module mNachExcel
                 ' Seen from Steuerbetrag, Eingang is three columns left and Steuer% two. Tax is
                 ' taken from Eingang only.
                 ColStart = 3
-                rowDif = 2
+                ColDif = 2
                 Dim ColSteuerRef As Integer
                 Dim ColSteuerBetr As Integer
                 ColSteuerRef = 4
@@ -570,10 +570,10 @@ Module mNachExcel
                 If Form1.DGV.eaSteuerBrutto = True Then
                     ' Gross: the tax is contained in Eingang. For example, 119 at 0.19 gives 119 -
                     ' 119/1.19 = 19.
-                    Rng.Item(2, ColSteuerBetrag).formulaR1C1 = "=RC[-" & ColStart & "]-(RC[-" & ColStart & "]/(RC[-" & rowDif & "]+1))"
+                    Rng.Item(2, ColSteuerBetrag).formulaR1C1 = "=RC[-" & ColStart & "]-(RC[-" & ColStart & "]/(RC[-" & ColDif & "]+1))"
                 Else
                     ' Net: the tax comes on top of Eingang. For example, 100 at 0.19 gives 19.
-                    Rng.Item(2, ColSteuerBetrag).formulaR1C1 = "=RC[-" & ColStart & "]*RC[-" & rowDif & "]"
+                    Rng.Item(2, ColSteuerBetrag).formulaR1C1 = "=RC[-" & ColStart & "]*RC[-" & ColDif & "]"
                 End If
                 ' KasSteuer is Eingang minus Ausgang minus Steuerbetrag, at offsets 4, 2 and 1.
                 ' For example, 119 in with 19 tax gives 100.
@@ -583,9 +583,9 @@ Module mNachExcel
                     neP = neP + ProWert
                     ExcelWarten.PB_1.Value = neP
                     If Form1.DGV.eaSteuerBrutto = True Then
-                        Rng.Item(ze + 2, ColSteuerBetrag).formulaR1C1 = "=RC[-" & ColStart & "]-(RC[-" & ColStart & "]/(RC[-" & rowDif & "]+1))"
+                        Rng.Item(ze + 2, ColSteuerBetrag).formulaR1C1 = "=RC[-" & ColStart & "]-(RC[-" & ColStart & "]/(RC[-" & ColDif & "]+1))"
                     Else
-                        Rng.Item(ze + 2, ColSteuerBetrag).formulaR1C1 = "=RC[-" & ColStart & "]*RC[-" & rowDif & "]"
+                        Rng.Item(ze + 2, ColSteuerBetrag).formulaR1C1 = "=RC[-" & ColStart & "]*RC[-" & ColDif & "]"
                     End If
                     ' Same terms as the first row plus the KasSteuer of the row above. The offsets
                     ' are written out here and must stay in step with the first-row formula.
