@@ -12,24 +12,24 @@ Module mSprache
     ''' then copies the column for mVar.Sprache into SPR.
     ''' </summary>
     Sub Laden()
-        Dim temp(), tempbuch() As String
+        Dim zeilen(), felder() As String
         Dim datei As New System.IO.StreamReader(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\" & "Cashbook\cfg\" & "\spa.spa")
-        Dim index1, indexsprache, MaxWertSprache As Integer
-        Dim inhalt2 As String = datei.ReadToEnd
+        Dim indexzeile, indexsprache, MaxWertSprache As Integer
+        Dim inhalt As String = datei.ReadToEnd
         ' sprache is taken before parsing because it selects the column that is read for each row.
         sprache = mVar.Sprache
         datei.Close()
 
         'lang ermitteln
-        temp = inhalt2.Split(Environment.NewLine)
+        zeilen = inhalt.Split(Environment.NewLine)
         MaxWertSprache = 0
-        For index1 = 0 To temp.Length - 1
+        For indexzeile = 0 To zeilen.Length - 1
             ' Fields are separated by Chr(255). Field 0 is the numeric key; rows without a numeric
             ' key are skipped.
-            tempbuch = temp(index1).Split(Chr(255))
-            If tempbuch(0) IsNot Nothing Then
-                If IsNumeric(tempbuch(0)) Then
-                    If CInt(tempbuch(0)) > MaxWertSprache Then MaxWertSprache = CInt(tempbuch(0))
+            felder = zeilen(indexzeile).Split(Chr(255))
+            If felder(0) IsNot Nothing Then
+                If IsNumeric(felder(0)) Then
+                    If CInt(felder(0)) > MaxWertSprache Then MaxWertSprache = CInt(felder(0))
                 End If
             End If
         Next
@@ -43,25 +43,25 @@ Module mSprache
 
             ' Row 0 is the header. Language names start at field 2, and the last field is left
             ' out. The list ends at the first name of one character or less, or at "---".
-            tempbuch = temp(0).Split(Chr(255))
-            For indexsprache = 2 To tempbuch.Length - 2
-                If tempbuch(indexsprache).Length > 1 And tempbuch(indexsprache) <> "---" Then
+            felder = zeilen(0).Split(Chr(255))
+            For indexsprache = 2 To felder.Length - 2
+                If felder(indexsprache).Length > 1 And felder(indexsprache) <> "---" Then
                     ' Only the display text in the options box gets the native name. fCode below
                     ' gets the header names unchanged.
-                    If tempbuch(indexsprache) = "Englisch" Then '(en), English(en), Spanisch(es), Portugisisch(pt), Türkisch(tr), Französisch(fr), Italienisch(it)
-                        tempbuch(indexsprache) = "English"
-                    ElseIf tempbuch(indexsprache) = "Spanisch" Then
-                        tempbuch(indexsprache) = "Español"
-                    ElseIf tempbuch(indexsprache) = "Portugisisch" Then
-                        tempbuch(indexsprache) = "Português"
-                    ElseIf tempbuch(indexsprache) = "Türkisch" Then
-                        tempbuch(indexsprache) = "Türk"
-                    ElseIf tempbuch(indexsprache) = "Französisch" Then
-                        tempbuch(indexsprache) = "Français"
-                    ElseIf tempbuch(indexsprache) = "Italienisch" Then
-                        tempbuch(indexsprache) = "Italiano"
+                    If felder(indexsprache) = "Englisch" Then '(en), English(en), Spanisch(es), Portugisisch(pt), Türkisch(tr), Französisch(fr), Italienisch(it)
+                        felder(indexsprache) = "English"
+                    ElseIf felder(indexsprache) = "Spanisch" Then
+                        felder(indexsprache) = "Español"
+                    ElseIf felder(indexsprache) = "Portugisisch" Then
+                        felder(indexsprache) = "Português"
+                    ElseIf felder(indexsprache) = "Türkisch" Then
+                        felder(indexsprache) = "Türk"
+                    ElseIf felder(indexsprache) = "Französisch" Then
+                        felder(indexsprache) = "Français"
+                    ElseIf felder(indexsprache) = "Italienisch" Then
+                        felder(indexsprache) = "Italiano"
                     End If
-                    fOptionen.CB_Sprache.Items.Add(tempbuch(indexsprache))
+                    fOptionen.CB_Sprache.Items.Add(felder(indexsprache))
                 Else
                     Exit For
                 End If
@@ -71,10 +71,10 @@ Module mSprache
         'Codierung laden
         If fCode.CB_Sprache.Items.Count < 1 Then
             fCode.CB_Sprache.Items.Clear()
-            tempbuch = temp(0).Split(Chr(255))
-            For indexsprache = 2 To tempbuch.Length - 2
-                If tempbuch(indexsprache).Length > 1 And tempbuch(indexsprache) <> "---" Then
-                    fCode.CB_Sprache.Items.Add(tempbuch(indexsprache))
+            felder = zeilen(0).Split(Chr(255))
+            For indexsprache = 2 To felder.Length - 2
+                If felder(indexsprache).Length > 1 And felder(indexsprache) <> "---" Then
+                    fCode.CB_Sprache.Items.Add(felder(indexsprache))
                 Else
                     Exit For
                 End If
@@ -86,19 +86,19 @@ Module mSprache
             'Schon dann prüfen wenn alle Daten erfasst werden, damit die LEEREN-SatzArtArt-Zeile nicht hier mit eingetragen wird.
             TestTemp.ListBox1.Items.Clear()
             ' The last five lines of the file are never copied into SPR.
-            For index1 = 0 To temp.Length - 1 - 5
-                tempbuch = temp(index1).Split(Chr(255))
+            For indexzeile = 0 To zeilen.Length - 1 - 5
+                felder = zeilen(indexzeile).Split(Chr(255))
                 ' A line with fewer than three fields, such as a blank line, is listed with an empty
                 ' text.
-                TestTemp.ListBox1.Items.Add("s = " & index1.ToString & "  AA.Length = " & tempbuch.Length.ToString & "  " & If(tempbuch.Length > 2, tempbuch(2), "") & Environment.NewLine)
-                If tempbuch(0) IsNot Nothing Then
-                    If IsNumeric(tempbuch(0)) Then
+                TestTemp.ListBox1.Items.Add("s = " & indexzeile.ToString & "  AA.Length = " & felder.Length.ToString & "  " & If(felder.Length > 2, felder(2), "") & Environment.NewLine)
+                If felder(0) IsNot Nothing Then
+                    If IsNumeric(felder(0)) Then
                         ' If the tested column is missing, empty or "---", the text from column 3 is
                         ' used instead; a short line without column 3 leaves the key Nothing.
-                        If tempbuch.Length > sprache + 2 AndAlso tempbuch(sprache + 2).Length > 0 AndAlso tempbuch(sprache + 2) <> "---" Then
-                            SPR(CInt(tempbuch(0))) = tempbuch(sprache + 2)
+                        If felder.Length > sprache + 2 AndAlso felder(sprache + 2).Length > 0 AndAlso felder(sprache + 2) <> "---" Then
+                            SPR(CInt(felder(0))) = felder(sprache + 2)
                         Else
-                            SPR(CInt(tempbuch(0))) = If(tempbuch.Length > 3, tempbuch(3), Nothing)
+                            SPR(CInt(felder(0))) = If(felder.Length > 3, felder(3), Nothing)
                         End If
                     End If
                 End If
