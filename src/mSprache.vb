@@ -145,12 +145,12 @@ Module mSprache
         Form1.DruckenToolStripMenuItem.ToolTipText = SPR(43)
         Form1.LB_Projektname.Text = SPR(15) & " " & System.IO.Path.GetFileNameWithoutExtension(mVar.Dateiname)
         Form1.ToolTip1.SetToolTip(Form1.LB_Projektname, SPR(44))
-        Dim temp() As String
+        Dim worte() As String
         If Form1.DGV_1.Rows.Count > 2 Then
             ' The second space-separated word of the count text is taken as the row count. For
             ' example, a count of 12 reads the date from row 11.
-            temp = Form1.BindingNavigatorCountItem.Text.ToString.Split(" "c)
-            Form1.LB_Periode.Text = SPR(16) & " " & CDate(Form1.DGV_1.Rows(0).Cells("Datum").Value).ToString("d") & " - " & CDate(Form1.DGV_1.Rows(CInt(temp(1)) - 1).Cells("Datum").Value).ToString("d")
+            worte = Form1.BindingNavigatorCountItem.Text.Split(" "c)
+            Form1.LB_Periode.Text = SPR(16) & " " & CDate(Form1.DGV_1.Rows(0).Cells("Datum").Value).ToString("d") & " - " & CDate(Form1.DGV_1.Rows(CInt(worte(1)) - 1).Cells("Datum").Value).ToString("d")
         Else
             Form1.LB_Periode.Text = SPR(16)
         End If
