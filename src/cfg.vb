@@ -20,13 +20,13 @@ Public Class cfg
     Dim MSGFehler As String
 
     Private Function Vorhanden() As Boolean
-        Dim a As New Boolean
-        a = False
+        Dim VorhandenB As New Boolean
+        VorhandenB = False
 
         If File.Exists(Application.StartupPath & "\Cashbook.cfg") = True Then
-            a = True
+            VorhandenB = True
         End If
-        Return a
+        Return VorhandenB
     End Function
 
 	Public Sub Laden()
