@@ -200,10 +200,10 @@ Public Class fKonto
     End Sub
 
     Private Sub BT_erstellen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_erstellen.Click
-        Dim arr() As Integer = {1212, 2540, 1819, 2256, 4500, 4320, 3000, 3020, 1918, 3920, 0}
+        Dim Konten() As Integer = {1212, 2540, 1819, 2256, 4500, 4320, 3000, 3020, 1918, 3920, 0}
         Dim i As Integer
         For i = 0 To 9
-            NeuerDatensatz(arr(i).ToString)
+            NeuerDatensatz(Konten(i).ToString)
         Next
 
 
