@@ -71,13 +71,13 @@ Public Class fKategorie
 
     Private Sub KatSpeichern()
 
-        Dim i As Integer = 0
+        Dim aend As Integer = 0
         ' Validate commits the grid's pending cell edit before the binding source and adapter see
         ' it.
         Me.Validate()
 
         BindingSource1.EndEdit()
-        i = da.Update(ds)
+        aend = da.Update(ds)
 
     End Sub
 
