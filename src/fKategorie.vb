@@ -225,12 +225,12 @@ Public Class fKategorie
 #End Region
 
     Private Sub TS_Löschen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TS_Löschen.Click
-        Dim x As Integer
+        Dim Zeile As Integer
         If DGV.CurrentRow Is Nothing Then Exit Sub ' leeres Raster
-        x = DGV.CurrentRow.Index
+        Zeile = DGV.CurrentRow.Index
         ' Removing a bound row marks its data row as deleted, and the next line saves that at
         ' once.
-        BindingSource1.RemoveAt(x) ' wie DGV.Rows.Remove, das unter Mono die Tabelle nicht erreicht
+        BindingSource1.RemoveAt(Zeile) ' wie DGV.Rows.Remove, das unter Mono die Tabelle nicht erreicht
         KatSpeichern()
     End Sub
 End Class
