@@ -67,9 +67,9 @@ Public Class fSteuersatz
 
     Private Sub FormEinrichten()
 
-        Dim dgvCmb As DataGridViewTextBoxColumn = TryCast(DGV.Columns("Steuersatz"),
+        Dim col As DataGridViewTextBoxColumn = TryCast(DGV.Columns("Steuersatz"),
                                                           DataGridViewTextBoxColumn)
-        dgvCmb.MaxInputLength = 25
+        col.MaxInputLength = 25
         DGV.RowHeadersVisible = False
         DGV.Columns("Steuersatz").Width = 130
         DGV.Columns("Steuersatz").SortMode = DataGridViewColumnSortMode.NotSortable
