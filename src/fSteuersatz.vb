@@ -128,13 +128,12 @@ Public Class fSteuersatz
 
         strNeu = strNeu.Replace("%", "")
 
-        Dim DD As String = "1,1"
-        Dim ddSaetze As Double
-        Dim PruefNeu As Double = ddSaetze
+        Dim Dwert As String = "1,1"
+        Dim DTest As Double = 0
 
         ' The separator follows whether the current culture reads "1,1" as a decimal. On success points
         ' become commas, otherwise commas become points, e.g. "7.5%" gives "7,5".
-        If Double.TryParse(DD, Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, PruefNeu) = False Then
+        If Double.TryParse(Dwert, Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, DTest) = False Then
             strNeu = strNeu.Replace(",", ".")
         Else
             strNeu = strNeu.Replace(".", ",")
