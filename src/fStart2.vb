@@ -2,7 +2,7 @@ Public Class fStart2
     Dim zähler As Double = 0
     Dim Durchlauf As Integer = 0
 
-    Private Sub fStart_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub fStart2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Me.Opacity = 0
         Me.TopMost = True
