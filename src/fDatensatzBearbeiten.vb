@@ -253,7 +253,6 @@ Public Class fDatensatzBearbeiten
     End Sub
 
     Private Sub TextboxenEinstellen()
-        Dim abStr As String
 
 
         'Summe Ausgang Eingang formatierung
@@ -278,8 +277,7 @@ Public Class fDatensatzBearbeiten
 
         'Steuersätze formatierung
         If CB_Steuer.Text.Length > 0 Then
-            abStr = (Format(CDbl(Replace(CB_Steuer.Text, "%", "")), "#,#0.0"))
-            CB_Steuer.Text = abStr & "%"
+            CB_Steuer.Text = Format(CDbl(Replace(CB_Steuer.Text, "%", "")), "#,#0.0") & "%"
         End If
 
         'eingang ausgänge steuer
@@ -303,7 +301,7 @@ Public Class fDatensatzBearbeiten
 
     Public Sub TextboxenLeeren()
 
-        TB_Datum.Text = (Format(Date.Now, "dd.MM.yyyy"))
+        TB_Datum.Text = Format(Date.Now, "dd.MM.yyyy")
         TB_Beleg.Text = ""
         CB_Konto.Text = ""
         TB_Anmerkung.Text = ""
