@@ -661,13 +661,11 @@ Public Class fDatensatzBearbeiten
     Private Sub CB_Konto_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles CB_Konto.KeyPress
 
         Dim temp As String = CB_Konto.Text
-        Dim pText As String
 
         Select Case Asc(e.KeyChar)
 
             Case Keys.Enter
-                pText = CB_Konto.Text
-                Call fKonto.AufNeuPrüfen(pText)
+                Call fKonto.AufNeuPrüfen(CB_Konto.Text)
                 Call DatensatzUebernehmen()
             Case Keys.Back
             Case Else
@@ -708,13 +706,11 @@ Public Class fDatensatzBearbeiten
     Private Sub CB_Kategorie_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles CB_Kategorie.KeyPress
 
         Dim temp As String = CB_Kategorie.Text
-        Dim pText As String
 
         Select Case Asc(e.KeyChar)
 
             Case Keys.Enter
-                pText = CB_Kategorie.Text
-                Call fKategorie.AufNeuPrüfen(pText)
+                Call fKategorie.AufNeuPrüfen(CB_Kategorie.Text)
                 Call DatensatzUebernehmen()
             Case Keys.Back
             Case Else
