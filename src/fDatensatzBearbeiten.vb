@@ -776,14 +776,10 @@ Public Class fDatensatzBearbeiten
         End If
 
 
-        Dim temp As String = CB_Steuer.Text
-        Dim pText As String
-
         ' Enter (13) is already flagged as handled by the filter above, but it still reaches this
         ' block. Setting e.Handled only stops the key from reaching the control, not this code.
         Select Case Asc(e.KeyChar)
             Case Keys.Enter
-                pText = CB_Steuer.Text
                 ' A rate marked invalid keeps focus and blocks saving. Otherwise the rate is
                 ' registered via fSteuersatz before the entry is handed back.
                 If CB_Steuer.BackColor = Color.LightSalmon Then
@@ -791,7 +787,7 @@ Public Class fDatensatzBearbeiten
                     CB_Steuer.SelectAll()
                     Exit Sub
                 End If
-                Call fSteuersatz.AufNeuPrüfen(pText)
+                Call fSteuersatz.AufNeuPrüfen(CB_Steuer.Text)
                 Call DatensatzUebernehmen()
             Case Keys.Back
         End Select
