@@ -478,7 +478,7 @@ Public Class fDatensatzBearbeiten
             Case 46
             Case 44
             Case Keys.Back
-            Case 13
+            Case Keys.Enter
                 text = TB_Eingang.Text
                 If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
                     text = text.Replace(",", ".")
@@ -582,7 +582,7 @@ Public Class fDatensatzBearbeiten
             Case 48 To 57
             Case 46
             Case Keys.Back
-            Case 13
+            Case Keys.Enter
                 text = TB_Ausgang.Text
                 If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
                     text = text.Replace(",", ".")
