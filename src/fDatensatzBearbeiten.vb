@@ -469,7 +469,7 @@ Public Class fDatensatzBearbeiten
 
     Private Sub TB_Eingang_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TB_Eingang.KeyPress
 
-        Dim text As String
+        Dim BetragText As String
 
         ' Only digits, dot, comma and backspace pass. Enter normalises and formats the amount,
         ' then hands the entry back.
@@ -479,13 +479,13 @@ Public Class fDatensatzBearbeiten
             Case 44
             Case Keys.Back
             Case Keys.Enter
-                text = TB_Eingang.Text
+                BetragText = TB_Eingang.Text
                 If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
-                    text = text.Replace(",", ".")
-                Else : text = text.Replace(".", ",")
+                    BetragText = BetragText.Replace(",", ".")
+                Else : BetragText = BetragText.Replace(".", ",")
                 End If
-                If IsNumeric(text) Then
-                    TB_Eingang.Text = CDbl(text).ToString("F2")
+                If IsNumeric(BetragText) Then
+                    TB_Eingang.Text = CDbl(BetragText).ToString("F2")
                 End If
                 Call DatensatzUebernehmen()
                 Exit Sub
@@ -506,14 +506,14 @@ Public Class fDatensatzBearbeiten
                 TB_Eingang.SelectAll()
                 Exit Sub
             End If
-            Dim text As String = TB_Eingang.Text
+            Dim BetragText As String = TB_Eingang.Text
             If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
-                text = text.Replace(",", ".")
-            Else : text = text.Replace(".", ",")
+                BetragText = BetragText.Replace(",", ".")
+            Else : BetragText = BetragText.Replace(".", ",")
             End If
             ' Valid text is rewritten with two decimals, so 12.5 is shown as 12.50 in the
             ' culture's format.
-            TB_Eingang.Text = CDbl(text).ToString("F2")
+            TB_Eingang.Text = CDbl(BetragText).ToString("F2")
         End If
     End Sub
 
@@ -575,7 +575,7 @@ Public Class fDatensatzBearbeiten
 
     Private Sub TB_Ausgang_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TB_Ausgang.KeyPress
 
-        Dim text As String
+        Dim BetragText As String
 
         ' Only digits, dot and backspace pass here; Enter works as in the income box.
         Select Case Asc(e.KeyChar)
@@ -583,13 +583,13 @@ Public Class fDatensatzBearbeiten
             Case 46
             Case Keys.Back
             Case Keys.Enter
-                text = TB_Ausgang.Text
+                BetragText = TB_Ausgang.Text
                 If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
-                    text = text.Replace(",", ".")
-                Else : text = text.Replace(".", ",")
+                    BetragText = BetragText.Replace(",", ".")
+                Else : BetragText = BetragText.Replace(".", ",")
                 End If
-                If IsNumeric(text) Then
-                    TB_Ausgang.Text = CDbl(text).ToString("F2")
+                If IsNumeric(BetragText) Then
+                    TB_Ausgang.Text = CDbl(BetragText).ToString("F2")
                 End If
                 Call DatensatzUebernehmen()
                 Exit Sub
@@ -607,12 +607,12 @@ Public Class fDatensatzBearbeiten
                 TB_Ausgang.SelectAll()
                 Exit Sub
             End If
-            Dim text As String = TB_Ausgang.Text
+            Dim BetragText As String = TB_Ausgang.Text
             If Double.TryParse("1,1", Globalization.NumberStyles.AllowDecimalPoint, Globalization.CultureInfo.CurrentCulture, 0) = False Then
-                text = text.Replace(",", ".")
-            Else : text = text.Replace(".", ",")
+                BetragText = BetragText.Replace(",", ".")
+            Else : BetragText = BetragText.Replace(".", ",")
             End If
-            TB_Ausgang.Text = CDbl(text).ToString("F2")
+            TB_Ausgang.Text = CDbl(BetragText).ToString("F2")
         End If
 
     End Sub
