@@ -740,11 +740,11 @@ Public Class Form1
     Sub PeriodeAnzeigen()
         ' With 2 rows or fewer only the caption is shown, without dates.
         If DGV_1.Rows.Count > 2 Then
-            Dim stringArray As String = BindingNavigatorCountItem.Text.ToString
+            Dim AnzahlText As String = BindingNavigatorCountItem.Text
             ' CountItemFormat is "> {0}", so after splitting on spaces words(1) is the row count.
             ' "> 25" gives 25 and last row index 24. Changing that format in the designer breaks
             ' this parse.
-            Dim words As String() = stringArray.Split(New Char() {" "c})
+            Dim words As String() = AnzahlText.Split(New Char() {" "c})
             ' The period runs from the Datum of the first grid row to that of the last, in grid
             ' order, in the culture's short date format.
             LB_Periode.Text = mSprache.SPR(16) & " " & CDate(DGV_1.Rows(0).Cells("Datum").Value).ToString("d") & " - " & CDate(DGV_1.Rows(CInt(words(1)) - 1).Cells("Datum").Value).ToString("d")
