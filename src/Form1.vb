@@ -454,32 +454,32 @@ Public Class Form1
                         If DGV_1.Rows(y).Cells("Eingang").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("Eingang").Value) = False Then   'Nothiung Datensatz IstNumeric
                             SpeicherString = SpeicherString & Chr(255)
                         Else
-                            Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("Eingang").Value)
-                            SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                            Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("Eingang").Value)
+                            SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                         End If
                     Case "Steuer"
                         If DGV_1.Rows(y).Cells("Steuer").Visible Then
                             If DGV_1.Rows(y).Cells("Steuer").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("Steuer").Value) = False Then   'Nothiung Datensatz IstNumeric
                                 SpeicherString = SpeicherString & Chr(255)
                             Else
-                                Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("Steuer").Value)
-                                SpeicherString = SpeicherString & dub.ToString("p") & Chr(255)
+                                Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("Steuer").Value)
+                                SpeicherString = SpeicherString & Wert.ToString("p") & Chr(255)
                             End If
                         End If
                     Case "Ausgang"
                         If DGV_1.Rows(y).Cells("Ausgang").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("Ausgang").Value) = False Then
                             SpeicherString = SpeicherString & Chr(255)
                         Else
-                            Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("Ausgang").Value)
-                            SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                            Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("Ausgang").Value)
+                            SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                         End If
                     Case "SteuernBetrag"
                         If DGV_1.Rows(y).Cells("SteuernBetrag").Visible Then
                             If DGV_1.Rows(y).Cells("SteuernBetrag").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("SteuernBetrag").Value) = False Then   'Nothiung Datensatz IstNumeric
                                 SpeicherString = SpeicherString & Chr(255)
                             Else
-                                Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("SteuernBetrag").Value)
-                                SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                                Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("SteuernBetrag").Value)
+                                SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                             End If
                         End If
                     Case "KasSteuer"
@@ -487,8 +487,8 @@ Public Class Form1
                             If DGV_1.Rows(y).Cells("KasSteuer").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("KasSteuer").Value) = False Then   'Nothiung Datensatz IstNumeric
                                 SpeicherString = SpeicherString & Chr(255)
                             Else
-                                Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("KasSteuer").Value)
-                                SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                                Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("KasSteuer").Value)
+                                SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                             End If
                         End If
                     Case "Kas"
@@ -496,8 +496,8 @@ Public Class Form1
                             If DGV_1.Rows(y).Cells("Kas").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("Kas").Value) = False Then   'Nothiung Datensatz IstNumeric
                                 SpeicherString = SpeicherString & Chr(255)
                             Else
-                                Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("Kas").Value)
-                                SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                                Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("Kas").Value)
+                                SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                             End If
                         End If
                 End Select
@@ -623,37 +623,37 @@ Public Class Form1
                         If DGV_1.Rows(y).Cells("Eingang").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("Eingang").Value) = False Then   'Nothiung Datensatz IstNumeric
                             SpeicherString = SpeicherString & Chr(255)
                         Else
-                            Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("Eingang").Value)
+                            Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("Eingang").Value)
                             ' "0.00" rounds to two decimals with the culture's decimal separator.
                             ' 3.456 gives 3.46 (3,46 under German settings), and 12.5 gives 12.50.
-                            SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                            SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                         End If
                     Case "Steuer"
                         If DGV_1.Rows(y).Cells("Steuer").Visible Then
                             If DGV_1.Rows(y).Cells("Steuer").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("Steuer").Value) = False Then   'Nothiung Datensatz IstNumeric
                                 SpeicherString = SpeicherString & Chr(255)
                             Else
-                                Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("Steuer").Value)
+                                Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("Steuer").Value)
                                 ' The percent format multiplies by 100, so 0.19 prints as "19.00
                                 ' %" ("19,00 %" under German settings). A rate stored as 19 would
                                 ' print as 1,900.00 %.
-                                SpeicherString = SpeicherString & dub.ToString("p") & Chr(255)
+                                SpeicherString = SpeicherString & Wert.ToString("p") & Chr(255)
                             End If
                         End If
                     Case "Ausgang"
                         If DGV_1.Rows(y).Cells("Ausgang").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("Ausgang").Value) = False Then
                             SpeicherString = SpeicherString & Chr(255)
                         Else
-                            Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("Ausgang").Value)
-                            SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                            Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("Ausgang").Value)
+                            SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                         End If
                     Case "SteuernBetrag"
                         If DGV_1.Rows(y).Cells("SteuernBetrag").Visible Then
                             If DGV_1.Rows(y).Cells("SteuernBetrag").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("SteuernBetrag").Value) = False Then   'Nothiung Datensatz IstNumeric
                                 SpeicherString = SpeicherString & Chr(255)
                             Else
-                                Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("SteuernBetrag").Value)
-                                SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                                Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("SteuernBetrag").Value)
+                                SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                             End If
                         End If
                     Case "KasSteuer"
@@ -661,8 +661,8 @@ Public Class Form1
                             If DGV_1.Rows(y).Cells("KasSteuer").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("KasSteuer").Value) = False Then   'Nothiung Datensatz IstNumeric
                                 SpeicherString = SpeicherString & Chr(255)
                             Else
-                                Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("KasSteuer").Value)
-                                SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                                Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("KasSteuer").Value)
+                                SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                             End If
                         End If
                     Case "Kas"
@@ -670,8 +670,8 @@ Public Class Form1
                             If DGV_1.Rows(y).Cells("Kas").Value Is Nothing Or IsNumeric(DGV_1.Rows(y).Cells("Kas").Value) = False Then   'Nothiung Datensatz IstNumeric
                                 SpeicherString = SpeicherString & Chr(255)
                             Else
-                                Dim dub As Double = CDbl(DGV_1.Rows(y).Cells("Kas").Value)
-                                SpeicherString = SpeicherString & dub.ToString("0.00") & Chr(255)
+                                Dim Wert As Double = CDbl(DGV_1.Rows(y).Cells("Kas").Value)
+                                SpeicherString = SpeicherString & Wert.ToString("0.00") & Chr(255)
                             End If
                         End If
                 End Select
