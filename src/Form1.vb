@@ -402,7 +402,6 @@ Public Class Form1
         liste.Add(Kopei)
         liste.Add(dString)
 
-        Dim items = SpeicherString.Split(Chr(255))
         For y As Integer = 0 To DGV_1.RowCount - 1
             SpeicherString = ""
             For ix As Integer = 0 To DGV_1.Columns.Count - 1
@@ -564,7 +563,6 @@ Public Class Form1
         liste.Add(Kopei)
         liste.Add(dString)
 
-        Dim items = SpeicherString.Split(Chr(255))
         For y As Integer = 0 To DGV_1.RowCount - 1
             SpeicherString = ""
             For ix As Integer = 0 To DGV_1.Columns.Count - 1
