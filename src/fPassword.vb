@@ -75,7 +75,6 @@ Public Class fPassword
         Dbcomm.CommandText = "Select * from Daten"
         Dbcomm.Connection = Dbconn
 
-        Dim tab As New DataTable
         ds = New DataSet
         da = New SqlCeDataAdapter
         da.SelectCommand = Dbcomm
@@ -102,7 +101,6 @@ Public Class fPassword
         Dbcomm.CommandText = "Select * from Daten"
         Dbcomm.Connection = Dbconn
 
-        Dim tab As New DataTable
         ds = New DataSet
         da = New SqlCeDataAdapter
         da.SelectCommand = Dbcomm
