@@ -205,7 +205,6 @@ Public Class fNeuesProjekt
     End Sub
 
     Private Sub TB_Projektname_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_Projektname.TextChanged
-        Dim Textdatei As String = TB_Projektname.Text
         ' Assigning Text raises this handler again if the text differs. The cleaned text cleans to
         ' itself, so the nesting stops after one level.
         TB_Projektname.Text = CleanFilename(TB_Projektname.Text)
