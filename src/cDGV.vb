@@ -1604,8 +1604,8 @@ Public Class cDGV
 
 
         'Neuen Datensatz einfügen
-        Dim DSID As Integer
-        Dim DSSEC As Integer
+        Dim MaxIDsec As Integer
+        Dim NeueID As Integer
         Dim SuchtextDemDatensatznamenUmgewandeltWerden() As String
         ' The record arrives as one string with fields separated by Chr(255), in this order:
         ' Datum, Beleg, Konto, Anmerkung, Kategorie, Eingang, Steuer, Ausgang. At least nine parts
@@ -1644,25 +1644,25 @@ Public Class cDGV
         ' Starting value for the search for the largest IDsec. With fewer than three grid rows, or
         ' when row 0 is marked deleted, the search starts from 0 instead of the IDsec of row 0.
         If Form1.DGV_1.RowCount < 3 Or ds.Tables(0).Rows(0).RowState = DataRowState.Deleted Then
-            DSID = 0
+            MaxIDsec = 0
         Else
-            DSID = CInt(ds.Tables(0).Rows(0).Item(1))
+            MaxIDsec = CInt(ds.Tables(0).Rows(0).Item(1))
         End If
 
         ' The new row gets the highest IDsec from the table's counter, so the live row with the
         ' largest IDsec is taken as the one just added. Its column 0 value goes to akID and its
         ' IDsec to akIDsec. Row 0 is skipped because it supplied the starting value. If no row
-        ' exceeds that start, DSSEC stays 0.
+        ' exceeds that start, NeueID stays 0.
         For i As Integer = 1 To ds.Tables(0).Rows.Count - 1
             If Not ds.Tables(0).Rows(i).RowState = DataRowState.Deleted Then
-                If CInt(ds.Tables(0).Rows(i).Item(1)) > DSID Then
-                    DSID = CInt(ds.Tables(0).Rows(i).Item(1))
-                    DSSEC = CInt(ds.Tables(0).Rows(i).Item(0))
+                If CInt(ds.Tables(0).Rows(i).Item(1)) > MaxIDsec Then
+                    MaxIDsec = CInt(ds.Tables(0).Rows(i).Item(1))
+                    NeueID = CInt(ds.Tables(0).Rows(i).Item(0))
                 End If
             End If
         Next i
-        akID = DSSEC
-        akIDsec = DSID
+        akID = NeueID
+        akIDsec = MaxIDsec
         ' The row is looked up in the grid, not in ds, because the binding source sorts by Datum
         ' and the grid order differs from the table order.
         akColumNr = akDgvNr(akIDsec)
