@@ -1606,39 +1606,39 @@ Public Class cDGV
         'Neuen Datensatz einfügen
         Dim MaxIDsec As Integer
         Dim NeueID As Integer
-        Dim SuchtextDemDatensatznamenUmgewandeltWerden() As String
+        Dim DatensatzTeile() As String
         ' The record arrives as one string with fields separated by Chr(255), in this order:
         ' Datum, Beleg, Konto, Anmerkung, Kategorie, Eingang, Steuer, Ausgang. At least nine parts
         ' are required, otherwise nothing is inserted.
-        SuchtextDemDatensatznamenUmgewandeltWerden = strNeuerDatensatz.Split(Chr(255))
+        DatensatzTeile = strNeuerDatensatz.Split(Chr(255))
 
-        If SuchtextDemDatensatznamenUmgewandeltWerden.Length < 9 Then
+        If DatensatzTeile.Length < 9 Then
             Exit Sub
         End If
 
         ds.Tables(0).Rows.Add()
         ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("erstellDatum") = Date.Today
-        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Datum") = SuchtextDemDatensatznamenUmgewandeltWerden(0)
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Datum") = DatensatzTeile(0)
         ' Jahr, Monat und Tag liest der Filter; sie kommen aus dem Datum.
-        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Jahr") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Year
-        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Monat") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Month
-        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Tag") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Day
-        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Beleg") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(1))
-        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Konto") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(2))
-        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Anmerkung") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(3))
-        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Kategorie") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(4))
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Jahr") = CDate(DatensatzTeile(0)).Year
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Monat") = CDate(DatensatzTeile(0)).Month
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Tag") = CDate(DatensatzTeile(0)).Day
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Beleg") = Trim(DatensatzTeile(1))
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Konto") = Trim(DatensatzTeile(2))
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Anmerkung") = Trim(DatensatzTeile(3))
+        ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Kategorie") = Trim(DatensatzTeile(4))
         ' Empty amounts are left unset, so the row keeps DBNull for that column.
-        If Not IsNothing(SuchtextDemDatensatznamenUmgewandeltWerden(5)) And SuchtextDemDatensatznamenUmgewandeltWerden(5).Length > 0 Then
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Eingang") = SuchtextDemDatensatznamenUmgewandeltWerden(5)
+        If Not IsNothing(DatensatzTeile(5)) And DatensatzTeile(5).Length > 0 Then
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Eingang") = DatensatzTeile(5)
         End If
-        If Not IsNothing(SuchtextDemDatensatznamenUmgewandeltWerden(6)) And SuchtextDemDatensatznamenUmgewandeltWerden(6).Length > 0 Then
+        If Not IsNothing(DatensatzTeile(6)) And DatensatzTeile(6).Length > 0 Then
             ' Tax is entered as a percentage and stored as a fraction. For example, "7.5%" becomes
             ' 0.075 under a culture with a point as decimal separator, since CDbl follows the
             ' current culture.
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Steuer") = CDbl(SuchtextDemDatensatznamenUmgewandeltWerden(6).Replace("%", "")) / 100
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Steuer") = CDbl(DatensatzTeile(6).Replace("%", "")) / 100
         End If
-        If Not IsNothing(SuchtextDemDatensatznamenUmgewandeltWerden(7)) And SuchtextDemDatensatznamenUmgewandeltWerden(7).Length > 0 Then
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Ausgang") = SuchtextDemDatensatznamenUmgewandeltWerden(7)
+        If Not IsNothing(DatensatzTeile(7)) And DatensatzTeile(7).Length > 0 Then
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item("Ausgang") = DatensatzTeile(7)
         End If
 
         ' Starting value for the search for the largest IDsec. With fewer than three grid rows, or
@@ -1678,10 +1678,10 @@ Public Class cDGV
 
     Private Sub geaenderterDatensatzEinfuegen()
 
-        Dim SuchtextDemDatensatznamenUmgewandeltWerden() As String
-        SuchtextDemDatensatznamenUmgewandeltWerden = strGeaenderterDatensatz.Split(Chr(255))
+        Dim DatensatzTeile() As String
+        DatensatzTeile = strGeaenderterDatensatz.Split(Chr(255))
 
-        If SuchtextDemDatensatznamenUmgewandeltWerden.Length < 9 Then
+        If DatensatzTeile.Length < 9 Then
             Exit Sub
         End If
 
@@ -1694,29 +1694,29 @@ Public Class cDGV
             End If
         Next
         ds.Tables(0).Rows(i).Item("erstellDatum") = Date.Today
-        ds.Tables(0).Rows(i).Item("Datum") = SuchtextDemDatensatznamenUmgewandeltWerden(0)
-        ds.Tables(0).Rows(i).Item("Jahr") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Year
-        ds.Tables(0).Rows(i).Item("Monat") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Month
-        ds.Tables(0).Rows(i).Item("Tag") = CDate(SuchtextDemDatensatznamenUmgewandeltWerden(0)).Day
-        ds.Tables(0).Rows(i).Item("Beleg") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(1))
-        ds.Tables(0).Rows(i).Item("Konto") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(2))
-        ds.Tables(0).Rows(i).Item("Anmerkung") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(3))
-        ds.Tables(0).Rows(i).Item("Kategorie") = Trim(SuchtextDemDatensatznamenUmgewandeltWerden(4))
+        ds.Tables(0).Rows(i).Item("Datum") = DatensatzTeile(0)
+        ds.Tables(0).Rows(i).Item("Jahr") = CDate(DatensatzTeile(0)).Year
+        ds.Tables(0).Rows(i).Item("Monat") = CDate(DatensatzTeile(0)).Month
+        ds.Tables(0).Rows(i).Item("Tag") = CDate(DatensatzTeile(0)).Day
+        ds.Tables(0).Rows(i).Item("Beleg") = Trim(DatensatzTeile(1))
+        ds.Tables(0).Rows(i).Item("Konto") = Trim(DatensatzTeile(2))
+        ds.Tables(0).Rows(i).Item("Anmerkung") = Trim(DatensatzTeile(3))
+        ds.Tables(0).Rows(i).Item("Kategorie") = Trim(DatensatzTeile(4))
         ' Unlike insertion, an empty field here clears the stored value with DBNull. If both
         ' Eingang and Ausgang end up empty, LeereDatensaetzeLoeschen deletes the row on the next
         ' load.
-        If Not IsNothing(SuchtextDemDatensatznamenUmgewandeltWerden(5)) And SuchtextDemDatensatznamenUmgewandeltWerden(5).Length > 0 Then
-            ds.Tables(0).Rows(i).Item("Eingang") = SuchtextDemDatensatznamenUmgewandeltWerden(5)
+        If Not IsNothing(DatensatzTeile(5)) And DatensatzTeile(5).Length > 0 Then
+            ds.Tables(0).Rows(i).Item("Eingang") = DatensatzTeile(5)
         Else
             ds.Tables(0).Rows(i).Item("Eingang") = DBNull.Value
         End If
-        If Not IsNothing(SuchtextDemDatensatznamenUmgewandeltWerden(6)) And SuchtextDemDatensatznamenUmgewandeltWerden(6).Length > 0 Then
-            ds.Tables(0).Rows(i).Item("Steuer") = CDbl(SuchtextDemDatensatznamenUmgewandeltWerden(6).Replace("%", "")) / 100
+        If Not IsNothing(DatensatzTeile(6)) And DatensatzTeile(6).Length > 0 Then
+            ds.Tables(0).Rows(i).Item("Steuer") = CDbl(DatensatzTeile(6).Replace("%", "")) / 100
         Else
             ds.Tables(0).Rows(i).Item("Steuer") = DBNull.Value
         End If
-        If Not IsNothing(SuchtextDemDatensatznamenUmgewandeltWerden(7)) And SuchtextDemDatensatznamenUmgewandeltWerden(7).Length > 0 Then
-            ds.Tables(0).Rows(i).Item("Ausgang") = SuchtextDemDatensatznamenUmgewandeltWerden(7)
+        If Not IsNothing(DatensatzTeile(7)) And DatensatzTeile(7).Length > 0 Then
+            ds.Tables(0).Rows(i).Item("Ausgang") = DatensatzTeile(7)
         Else
             ds.Tables(0).Rows(i).Item("Ausgang") = DBNull.Value
         End If
