@@ -1174,15 +1174,15 @@ Public Class cDGV
         Dim varBelegnummer(10) As Integer
         Dim varSteuer(6) As Double
         Dim r As New Random()
-        Dim Datei As String
-        Dim j As String
-        Dim V1 As String
-        Dim V2 As String
-        Dim V3 As String
-        Dim V4 As String
-        Dim V5 As String
-        Dim V6 As Double
-        Dim V7 As Double
+        Dim Beleg As String
+        Dim Jahr As String
+        Dim Monat As String
+        Dim Tag As String
+        Dim Konto As String
+        Dim Anmerkung As String
+        Dim Kategorie As String
+        Dim Betrag As Double
+        Dim Zehntel As Double
 
 
         ' In Visual Basic an empty Text compares equal to Nothing, so an empty box is caught here.
@@ -1277,28 +1277,28 @@ Public Class cDGV
         For i = 0 To CInt(fKontrolle.TB_AnzDatensätze.Text) - 1
             ' Random.Next excludes its upper bound, giving years 1950 to 2012, months 1 to 12 and
             ' days 1 to 27. Every such day exists in any month.
-            j = r.Next(1950, 2013)
-            V1 = r.Next(1, 13)  'Monat
+            Jahr = r.Next(1950, 2013)
+            Monat = r.Next(1, 13)  'Monat
             ' Pads to two digits so the ISO string parses, e.g. 2005-03-07T00:00:00.
-            If V1.Length < 2 Then V1 = "0" & V1
-            V2 = r.Next(1, 28)  'Tag
-            If V2.Length < 2 Then V2 = "0" & V2
-            tagerstellrn = j & "-" & V1 & "-" & V2 & "T00:00:00"
+            If Monat.Length < 2 Then Monat = "0" & Monat
+            Tag = r.Next(1, 28)  'Tag
+            If Tag.Length < 2 Then Tag = "0" & Tag
+            tagerstellrn = Jahr & "-" & Monat & "-" & Tag & "T00:00:00"
 
-            ' j, V1 and V2 are drawn again here, so the year, month and day written to columns 2
+            ' Jahr, Monat and Tag are drawn again here, so the year, month and day written to columns 2
             ' to 4 match the date in column 6, not the one in column 5.
-            j = r.Next(1950, 2013)
-            V1 = r.Next(1, 13)
-            If V1.Length < 2 Then V1 = "0" & V1
-            V2 = r.Next(1, 28)
-            If V2.Length < 2 Then V2 = "0" & V2
-            tagbelegrn = j & "-" & V1 & "-" & V2 & "T00:00:00"
+            Jahr = r.Next(1950, 2013)
+            Monat = r.Next(1, 13)
+            If Monat.Length < 2 Then Monat = "0" & Monat
+            Tag = r.Next(1, 28)
+            If Tag.Length < 2 Then Tag = "0" & Tag
+            tagbelegrn = Jahr & "-" & Monat & "-" & Tag & "T00:00:00"
 
-            Datei = "B" & r.Next(1, 999999)
+            Beleg = "B" & r.Next(1, 999999)
             ' r.Next(0, 9) yields 0 to 8, so entry 9 of each list is never picked.
-            V3 = varBelegnummer(r.Next(0, 9))
-            V4 = varVorname(r.Next(0, 9)) & " " & varNachname(r.Next(0, 9)) & " " & varStrasse(r.Next(0, 9))
-            V5 = varKategorie(r.Next(0, 9))
+            Konto = varBelegnummer(r.Next(0, 9))
+            Anmerkung = varVorname(r.Next(0, 9)) & " " & varNachname(r.Next(0, 9)) & " " & varStrasse(r.Next(0, 9))
+            Kategorie = varKategorie(r.Next(0, 9))
 
             fKontrolle.PB_1.Value = CInt(i * ProImpulsFaktor)
 
@@ -1307,30 +1307,30 @@ Public Class cDGV
             ' Columns 11, 12 and 14 get the taxed amount, rate and tax, and column 13 the other
             ' amount.
             ds.Tables(0).Rows.Add()
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(2) = Trim(j)
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(3) = Trim(V1)
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(4) = Trim(V2)
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(2) = Trim(Jahr)
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(3) = Trim(Monat)
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(4) = Trim(Tag)
             ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(5) = Convert.ToDateTime(tagerstellrn)
             ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(6) = Convert.ToDateTime(tagbelegrn)
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(7) = Trim(Datei)
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(8) = Trim(V3)
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(9) = Trim(V4)
-            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(10) = Trim(V5)
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(7) = Trim(Beleg)
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(8) = Trim(Konto)
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(9) = Trim(Anmerkung)
+            ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(10) = Trim(Kategorie)
 
-            V6 = r.Next(1, 1000)
-            V7 = r.Next(0, 9) / 10
+            Betrag = r.Next(1, 1000)
+            Zehntel = r.Next(0, 9) / 10
 
             ' Six of the nine outcomes take the taxed branch. About two thirds of the rows fill
             ' columns 11, 12 and 14; the rest fill column 13.
             If r.Next(0, 9) < 6 Then
-                ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(11) = V6 + V7
+                ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(11) = Betrag + Zehntel
                 ' Rates are stored as fractions, so 7.5 becomes 0.075. r.Next(0, 6) covers all six
                 ' rates.
                 ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(12) = varSteuer(r.Next(0, 6)) / 100
                 ' The tax is amount times rate. For example, 500.3 at 0.05 gives 25.015.
                 ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(14) = CDbl(ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(11)) * CDbl(ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(12))
             Else
-                ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(13) = V6 + V7
+                ds.Tables(0).Rows(ds.Tables(0).Rows.Count - 1).Item(13) = Betrag + Zehntel
 
             End If
         Next
