@@ -1159,11 +1159,10 @@ Public Class cDGV
     ''' </summary>
     Public Sub dbSpeichern()
 
-        Dim r As Integer = 0
         Form1.Validate()
         Form1.BindingSource1.EndEdit()
         If Not IsNothing(ds) Then
-            r = da.Update(ds)
+            da.Update(ds)
         End If
 
     End Sub
