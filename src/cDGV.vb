@@ -842,10 +842,8 @@ Public Class cDGV
     Private Sub KonfigBlockSplitten()
 
         Dim KonfBlock() As String
-        Dim TrennString As String
-        TrennString = ganzeKonfigurationsDatei
         'blocks seperieren
-        KonfBlockTeile = TrennString.Split(Chr(255))
+        KonfBlockTeile = ganzeKonfigurationsDatei.Split(Chr(255))
         'block 1 teile
         KonfBlock = KonfBlockTeile(0).Split(Chr(254))
 
