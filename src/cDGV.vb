@@ -1403,7 +1403,7 @@ Public Class cDGV
         ' The minimum form width is 370 plus the amount columns. For example, all at 50 with
         ' Steuer at 40 gives 660; the minimum height is 450.
         Form1.minFensterBreite = 370 + sprEingang + sprAusgang + sprSteuerBetrag + sprKasseSteuer + sprKasse + sprSteuer
-        Form1.MinimumSize = New System.Drawing.Size((Form1.minFensterBreite), 450)
+        Form1.MinimumSize = New System.Drawing.Size(Form1.minFensterBreite, 450)
         TextboxenAusrichten()
 
     End Sub
