@@ -775,7 +775,7 @@ Public Class cDGV
     ''' </summary>
     Private Sub neueKonfigErstellen()
 
-        Dim k As String
+        Dim Inhalt As String
         Dim Kons As String = ""
         Dim Kopf As String = ""
 
@@ -820,12 +820,12 @@ Public Class cDGV
         Kons += System.Boolean.FalseString & Chr(254)
         Kons += System.Boolean.FalseString & Chr(255)
 
-        k = ""
-        k = Kopf + Kons
-        ganzeKonfigurationsDatei = k
+        Inhalt = ""
+        Inhalt = Kopf + Kons
+        ganzeKonfigurationsDatei = Inhalt
 
         Dim strw As New StreamWriter(mVar.apPfad & "at.cfg", False)
-        strw.WriteLine(k)
+        strw.WriteLine(Inhalt)
         strw.Close()
         MsgBox(mSprache.SPR(302), MsgBoxStyle.Information, mSprache.SPR(305))
 
