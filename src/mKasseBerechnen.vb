@@ -39,7 +39,7 @@ Module mKasseBerechnen
             Exit Sub
         End If
 
-        Dim dblA As Double
+        Dim BruttoFaktor As Double
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -81,10 +81,10 @@ Module mKasseBerechnen
             '0 = Brutto
             '1 = Netto
             If Form1.DGV.eaSteuerBrutto Then
-                ' Gross at 19: dblA is 1.19, and Eingang 119 gives tax 19. Net: Eingang 100 gives
+                ' Gross at 19: BruttoFaktor is 1.19, and Eingang 119 gives tax 19. Net: Eingang 100 gives
                 ' 19. Only Eingang is taxed.
-                dblA = (akSteuer / 100) + 1          '   1.16
-                BezahlteSteuer = akEingang - akEingang / dblA
+                BruttoFaktor = (akSteuer / 100) + 1          '   1.16
+                BezahlteSteuer = akEingang - akEingang / BruttoFaktor
             Else
                 BezahlteSteuer = (akEingang / 100) * akSteuer
             End If
