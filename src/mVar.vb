@@ -341,7 +341,7 @@ Module mVar
             Return _FilterKategorie
         End Get
         Set(value As String)
-            _FilterKategorie = (value)
+            _FilterKategorie = value
             fKontrolle.TB_Kategorie.Text = _FilterKategorie
             mFilterAuswahl.FilterstringErstellen()
         End Set
