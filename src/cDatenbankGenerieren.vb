@@ -7,8 +7,8 @@ Public Class cDatenbankGenerieren
         CreateTB()
     End Sub
     Private Sub CreateDB()
-        Dim myString As String = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
-        Dim en As New System.Data.SqlServerCe.SqlCeEngine(myString)
+        Dim Verbindungstext As String = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
+        Dim en As New System.Data.SqlServerCe.SqlCeEngine(Verbindungstext)
         en.CreateDatabase()
     End Sub
     Private Sub CreateTB()
@@ -32,7 +32,7 @@ Public Class cDatenbankGenerieren
         eintrag.ConnectionString = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
         eintragBefehl.Connection = eintrag
 
-        eintragBefehl.CommandText = (SQL)
+        eintragBefehl.CommandText = SQL
         eintrag.Open()
         eintragBefehl.ExecuteNonQuery()
         eintrag.Close()
