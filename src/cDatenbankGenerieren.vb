@@ -25,16 +25,16 @@ Public Class cDatenbankGenerieren
     ''' Each statement opens its own connection, so a failure leaves earlier tables in place.
     ''' </summary>
     Private Sub setSQL(ByVal SQL As String)
-        Dim eintrag As New System.Data.SqlServerCe.SqlCeConnection
-        Dim eintragBefehl As New System.Data.SqlServerCe.SqlCeCommand
+        Dim Verbindung As New System.Data.SqlServerCe.SqlCeConnection
+        Dim Befehl As New System.Data.SqlServerCe.SqlCeCommand
 
         ' Must match the connection string in CreateDB, or the encrypted file cannot be opened.
-        eintrag.ConnectionString = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
-        eintragBefehl.Connection = eintrag
+        Verbindung.ConnectionString = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
+        Befehl.Connection = Verbindung
 
-        eintragBefehl.CommandText = SQL
-        eintrag.Open()
-        eintragBefehl.ExecuteNonQuery()
-        eintrag.Close()
+        Befehl.CommandText = SQL
+        Verbindung.Open()
+        Befehl.ExecuteNonQuery()
+        Verbindung.Close()
     End Sub
 End Class
