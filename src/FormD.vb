@@ -164,12 +164,12 @@ Public Class FormD
     '- - - - - - - - - - - - - - - - 
     Private Sub BT_vorschau_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_vorschau.Click
         ' Row height is rounded to whole millimetres, e.g. size 10 gives 5.08, stored as 5.
-        Dim schriftgröse As Double = CInt(var.SchriftGroesse * 0.508) 'höhe einer Zeile
+        Dim zeilenHoehe As Double = CInt(var.SchriftGroesse * 0.508) 'höhe einer Zeile
         zeilenZähler = 0
         ' abSeite1 and abSeite2 are written by KopfspalteDrucken and KopfUeberschrift while a page
         ' is drawn. This count therefore uses the values of the last drawn page, or 0 before any
         ' page was drawn.
-        SeitenBerechnen(abSeite1, abSeite2, schriftgröse)
+        SeitenBerechnen(abSeite1, abSeite2, zeilenHoehe)
         '- - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -
         With PrintDialog1
             .Document = PrintDocument1
@@ -203,7 +203,7 @@ Public Class FormD
     End Sub
     '- - - - - - - - - - - - - -
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim schriftgröse As Double = CInt(var.SchriftGroesse * 0.508) 'höhe einer Zeile wie in BT_vorschau_Click
+        Dim zeilenHoehe As Double = CInt(var.SchriftGroesse * 0.508) 'höhe einer Zeile wie in BT_vorschau_Click
         Dim Font12fett As New Font(var.Schrift, 12, FontStyle.Bold)
         Dim Font8 As New Font(var.Schrift, 8)
         Dim Schrift As New Font(var.Schrift, var.SchriftGroesse)
@@ -223,13 +223,13 @@ Public Class FormD
             ' (KopfDaten) und Spaltenköpfe 2 mm + 1,1 Zeilen (KopfspalteDrucken) auf der ersten
             ' Seite, auf den folgenden nur das Band. So steht die Seitenzahl, bevor der erste Kopf
             ' sie druckt.
-            SeitenBerechnen(RandO + 7 + 2 + 21 + 2 + schriftgröse * 1.1, RandO + 7 + 2, schriftgröse)
+            SeitenBerechnen(RandO + 7 + 2 + 21 + 2 + zeilenHoehe * 1.1, RandO + 7 + 2, zeilenHoehe)
         End If
         efp = New PointF(RandL, RandO)
         KopfUeberschrift(e, Font12fett, Font8, Stift, DGV.ProjektName)
         If akSeite = 1 Then
             KopfDaten(e, Font8, Stift)
-            KopfspalteDrucken(e, Schrift, Stift, schriftgröse)
+            KopfspalteDrucken(e, Schrift, Stift, zeilenHoehe)
             zeilen = anzZeilenErsteSeite
         Else
             efp.Y = abSeite2
@@ -240,14 +240,14 @@ Public Class FormD
         Do While zeilen > 0 And zeilenZähler < DGV.DGV.RowCount
             abstand = 0
             For i = 0 To DGV.DGV.ColumnCount - 1
-                e.Graphics.DrawLine(Stift, CSng(efp.X + abstand), efp.Y, CSng(efp.X + abstand), CSng(efp.Y + schriftgröse))
+                e.Graphics.DrawLine(Stift, CSng(efp.X + abstand), efp.Y, CSng(efp.X + abstand), CSng(efp.Y + zeilenHoehe))
                 If DGV.DGV.Rows(zeilenZähler).Cells(i).Value IsNot Nothing Then
-                    Schreiben(e, TextLänge(DGV.DGV.Rows(zeilenZähler).Cells(i).Value.ToString, DGV.DGV.Columns(i).Width * 0.254, Schrift), Schrift, Brushes.Black, CSng(efp.X + abstand + 0.5), CSng(efp.Y + schriftgröse / 5))
+                    Schreiben(e, TextLänge(DGV.DGV.Rows(zeilenZähler).Cells(i).Value.ToString, DGV.DGV.Columns(i).Width * 0.254, Schrift), Schrift, Brushes.Black, CSng(efp.X + abstand + 0.5), CSng(efp.Y + zeilenHoehe / 5))
                 End If
                 abstand = abstand + DGV.DGV.Columns(i).Width * 0.254
             Next
-            e.Graphics.DrawLine(Stift, efp.X + Weite, efp.Y, efp.X + Weite, CSng(efp.Y + schriftgröse))
-            efp.Y = efp.Y + schriftgröse
+            e.Graphics.DrawLine(Stift, efp.X + Weite, efp.Y, efp.X + Weite, CSng(efp.Y + zeilenHoehe))
+            efp.Y = efp.Y + zeilenHoehe
             zeilenZähler = zeilenZähler + 1
             zeilen = zeilen - 1
         Loop
@@ -255,7 +255,7 @@ Public Class FormD
         '- - - 
         e.HasMorePages = zeilenZähler < DGV.DGV.RowCount
         If Not e.HasMorePages Then
-            Totale(e, Schrift, Stift, efp, New PointF(efp.X + Weite, efp.Y), New PointF, New PointF, schriftgröse, schriftgröse / 5)
+            Totale(e, Schrift, Stift, efp, New PointF(efp.X + Weite, efp.Y), New PointF, New PointF, zeilenHoehe, zeilenHoehe / 5)
         End If
         Stift.Dispose()
     End Sub
@@ -451,14 +451,14 @@ Public Class FormD
         e.Graphics.DrawLine(pen2, nP1, nP2)
     End Sub
     'Zeilen berechnen--------
-    Private Sub SeitenBerechnen(ByVal ab1 As Double, ByVal ab2 As Double, ByVal schriftGrösse As Double)
+    Private Sub SeitenBerechnen(ByVal ab1 As Double, ByVal ab2 As Double, ByVal zeilenHoehe As Double)
         Dim txt As String
         Dim Seiten As Integer = 0
         Dim RestZeilen As Integer = DGV.DGV.RowCount
         ' A row height of 0 makes the quotient infinite, and the Integer conversion then throws
         ' OverflowException.
-        anzZeilenErsteSeite = (var.druckHoehe - ab1) / schriftGrösse
-        anzZeilenNormaleSeite = (var.druckHoehe - ab2) / schriftGrösse
+        anzZeilenErsteSeite = (var.druckHoehe - ab1) / zeilenHoehe
+        anzZeilenNormaleSeite = (var.druckHoehe - ab2) / zeilenHoehe
         anzZeilenLetzteSeite = 0
         ' With no rows the loop never runs, so AnzSeiten is 1 and the last page count stays 0.
         anzZeilenLetzteSeite = RestZeilen
