@@ -99,9 +99,9 @@ Public Class FormD
     End Sub
     '- - - - - - - - - - - - - - - - - - - 
     Private Sub VormatDucken()
-        Dim ps As String
+        Dim papierformat As String
         With PrintDialog1
-            ps = "A4"
+            papierformat = "A4"
             .Document = PrintEinstellungen
             .AllowSomePages = True
             '-----------------
@@ -286,7 +286,7 @@ Public Class FormD
     '- - - - - - - - - - - - - -
     Private Sub KopfUeberschrift(ByVal e As Printing.PrintPageEventArgs, ByVal Font12fett As Font, ByVal Font8 As Font, ByVal pen2 As Pen, ByVal KopfName As String)
         Dim ab As Integer
-        Dim projekt As String = ""
+        Dim zeitraum As String = ""
         Dim seite As String = "Page: " & akSeite.ToString & "/" & AnzSeiten.ToString
         Dim i As Integer = 0
         LB_Test.Font = Font12fett
@@ -299,19 +299,19 @@ Public Class FormD
         ' Starts with the Datum value of row 0, empty if there is no row or no date. The loop adds
         ' the date of the last row holding a date, so the header reads "first - last". If only row
         ' 0 holds a date, that date shows twice.
-        If DGV.DGV.RowCount > 0 Then projekt = Convert.ToString(DGV.DGV.Rows(0).Cells("Datum").Value)
+        If DGV.DGV.RowCount > 0 Then zeitraum = Convert.ToString(DGV.DGV.Rows(0).Cells("Datum").Value)
         '- - - 
         For i = DGV.DGV.RowCount - 1 To 0 Step -1
             If DGV.DGV.Rows(i).Cells("Datum").Value IsNot Nothing Then
                 If IsDate(DGV.DGV.Rows(i).Cells("Datum").Value) Then
-                    projekt = projekt & " - " & DGV.DGV.Rows(i).Cells("Datum").Value.ToString
+                    zeitraum = zeitraum & " - " & DGV.DGV.Rows(i).Cells("Datum").Value.ToString
                     Exit For
                 End If
             End If
         Next
         '- - - - 
         ab = efp.X
-        Schreiben(e, projekt, Font8, Brushes.Black, ab + 1, efp.Y + 2)
+        Schreiben(e, zeitraum, Font8, Brushes.Black, ab + 1, efp.Y + 2)
         LB_Test.Font = Font8
         LB_Test.Text = seite
         ab = CInt(efp.X + Weite - LB_Test.Width * 0.254) - 2
