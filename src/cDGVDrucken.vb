@@ -231,7 +231,7 @@ Public Class cDGVDrucken
                     Case "Beleg"
 
                         .Columns.Add("Beleg", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).Width = 40
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -241,7 +241,7 @@ Public Class cDGVDrucken
                     Case "Konto"
 
                         .Columns.Add("Konto", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).Width = 40
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -250,7 +250,7 @@ Public Class cDGVDrucken
 
                     Case "Anmerkung"
                         .Columns.Add("Anmerkung", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 40
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(f).Resizable = DataGridViewTriState.True
@@ -261,7 +261,7 @@ Public Class cDGVDrucken
 
                     Case "Kategorie"
                         .Columns.Add("Kategorie", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).Width = 40
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -271,7 +271,7 @@ Public Class cDGVDrucken
                     Case "Eingang"
 
                         .Columns.Add("Eingang", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).Width = 50
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -282,7 +282,7 @@ Public Class cDGVDrucken
                     Case "Steuer"
 
                         .Columns.Add("Steuer", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
                         .Columns(f).Resizable = DataGridViewTriState.True
@@ -294,7 +294,7 @@ Public Class cDGVDrucken
                     Case "Ausgang"
 
                         .Columns.Add("Ausgang", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).Width = 50
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -305,7 +305,7 @@ Public Class cDGVDrucken
                     Case "SteuernBetrag"
 
                         .Columns.Add("SteuernBetrag", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).Width = 50
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -316,7 +316,7 @@ Public Class cDGVDrucken
                     Case "KasSteuer"
 
                         .Columns.Add("KasSteuer", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).Width = 50
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -328,7 +328,7 @@ Public Class cDGVDrucken
                     Case "Kas"
 
                         .Columns.Add("Kas", txtZeileText(sp))
-                        f = (f) + 1
+                        f = f + 1
                         .Columns(f).MinimumWidth = 30
                         .Columns(f).Width = 50
                         .Columns(f).SortMode = DataGridViewColumnSortMode.NotSortable
@@ -354,7 +354,7 @@ Public Class cDGVDrucken
         ' Entry lines follow the five header lines. A line that adds a row fills that row, which is
         ' then the last one.
         For f = 5 To dListe.Count - 1
-            z = (z) + 1
+            z = z + 1
 
             tEmp = dListe(f).Split(Chr(255))
 
