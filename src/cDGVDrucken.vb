@@ -159,11 +159,11 @@ Public Class cDGVDrucken
         spaltenErstellen()
         DGVfuellen()
         SpaltenBreitenEinstellen()
-        Dim pTEmp() As String  'Projektname
-        pTEmp = ProjektDaten.Split(Chr(255))
+        Dim projektTeile() As String  'Projektname
+        projektTeile = ProjektDaten.Split(Chr(255))
         ' A project name of a single character is treated as empty.
-        If pTEmp(0).Length > 1 Then
-            ProjektName = pTEmp(0)
+        If projektTeile(0).Length > 1 Then
+            ProjektName = projektTeile(0)
         Else
             ProjektName = ""
         End If
@@ -347,7 +347,7 @@ Public Class cDGVDrucken
     'füllt die Spalten der Reihen
     Private Sub DGVfuellen()
         Static z As Integer = 0         'für dgv Reihen
-        Dim tEmp() As String
+        Dim felder() As String
         Dim q As Integer ' Index Text
         Dim f As Integer
 
@@ -356,72 +356,72 @@ Public Class cDGVDrucken
         For f = 5 To dListe.Count - 1
             z = z + 1
 
-            tEmp = dListe(f).Split(Chr(255))
+            felder = dListe(f).Split(Chr(255))
 
             ' A line whose first field is empty or one character long adds no row.
-            If tEmp(0).Length > 1 Then
+            If felder(0).Length > 1 Then
 
                 'wenn text vorhanden erstelle neuen datensatz
                 DGV.Rows.Add()
                 ' The last split part is never read. q indexes columns directly, so a line may
                 ' hold at most one field more than there are columns.
-                For q = 0 To tEmp.Length - 2 'Spalten (Zeilen prüfung)
+                For q = 0 To felder.Length - 2 'Spalten (Zeilen prüfung)
                     'Prüft innerhalb der Zeile die Spalte im Listenarray auf Text und füllt Zeile
                     Select Case DGV.Columns(q).Name
                         Case "Datum"
 
                             ' Empty date and amount fields leave the cell as Nothing, while text
                             ' columns always receive the string, even an empty one.
-                            If tEmp(q).Length > 0 Then
-                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            If felder(q).Length > 0 Then
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
                             End If
 
                         Case "Beleg"
-                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
 
                         Case "Konto"
-                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
 
                         Case "Anmerkung"
-                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
 
                         Case "Kategorie"
-                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
 
                         Case "Eingang"
 
-                            If tEmp(q).Length > 0 Then
-                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            If felder(q).Length > 0 Then
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
                             End If
 
                         Case "Steuer"
 
-                            If tEmp(q).Length > 0 Then
-                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            If felder(q).Length > 0 Then
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
                             End If
 
                         Case "Ausgang"
 
-                            If tEmp(q).Length > 0 Then
-                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            If felder(q).Length > 0 Then
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
                             End If
 
                         Case "SteuernBetrag"
 
-                            If tEmp(q).Length > 0 Then
-                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            If felder(q).Length > 0 Then
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
                             End If
 
                         Case "KasSteuer"
 
-                            If tEmp(q).Length > 0 Then
-                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            If felder(q).Length > 0 Then
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
                             End If
 
                         Case "Kas"
 
-                            If tEmp(q).Length > 0 Then
-                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = tEmp(q)
+                            If felder(q).Length > 0 Then
+                                DGV.Rows(DGV.RowCount - 1).Cells(q).Value = felder(q)
                             End If
 
                     End Select
@@ -436,35 +436,35 @@ Public Class cDGVDrucken
     'Druck (Die Grösse von SchriftTyp ist abhängig zur Spalten und Tableausgabe)
     Sub SpaltenBreitenEinstellen()
 
-        Dim txtEmp() As String  'Betragszeilen
+        Dim betraege() As String  'Betragszeilen
 
         Dim c As Integer 'Spaltenindex
-        Dim txtEmpW() As String 'SpaltenWeiten
+        Dim weiten() As String 'SpaltenWeiten
         Dim spw As Font 'speichert eingestellten Zellen Schrift
         Dim r As Integer 'Spaltenbreite Einstellung
         Dim ges As Integer 'Gesamtbreite Spallten
 
-        txtEmp = Kassen.Split(Chr(255)) 'Daten aus speicherzeilen in txtEmp einlesen an Chr(255)
+        betraege = Kassen.Split(Chr(255)) 'Daten aus speicherzeilen in betraege einlesen an Chr(255)
         spw = DGV.DefaultCellStyle.Font 'Standardschriftart laden
         r = 2 'Spaltenbreite Einstellung für Unterschied von Text und Tabelle (wert weniger als 3 passt noch)
 
-        txtEmpW = SpaltenWeiten.Split(Chr(255)) 'Spaltenbreite Laden seperatoren
+        weiten = SpaltenWeiten.Split(Chr(255)) 'Spaltenbreite Laden seperatoren
 
         'Spalten Weiten laden
 
-        For c = 0 To txtEmpW.Length - 2 '-2 weil doppalter befehl
+        For c = 0 To weiten.Length - 2 '-2 weil doppalter befehl
 
             ' The last split part is not used as a width. Each other value is converted from text
             ' and needs a column at the same index.
             ' Mono wirft unter MinimumWidth, wo .NET auf MinimumWidth setzt (so auch unten).
-            DGV.Columns(c).Width = Math.Max(CInt(txtEmpW(c)), DGV.Columns(c).MinimumWidth)
+            DGV.Columns(c).Width = Math.Max(CInt(weiten(c)), DGV.Columns(c).MinimumWidth)
 
         Next
 
         'Die letzten Spalten (Beträge)
         '-----------------------------
 
-        FormD.LB_eingang.Text = txtEmp(0)
+        FormD.LB_eingang.Text = betraege(0)
 
         ' This reads the label width before the font is copied, and the loops below set it again.
         ' Unlike those guarded loops, this line needs an "Eingang" column to exist.
@@ -629,24 +629,24 @@ Public Class cDGVDrucken
     End Sub
 
     Private Sub KassenbeträgeVerteilen()
-        Dim tEmp() As String  'Betragszeilen
+        Dim betraege() As String  'Betragszeilen
 
         ' Kassen must hold at least five fields in the order Eingang, Ausgang, SteuernBetrag,
         ' KasSteuern, Kas; fewer throw.
-        tEmp = Kassen.Split(Chr(255)) 'Daten aus speicherzeilen in txtEmp einlesen an Chr(255)
+        betraege = Kassen.Split(Chr(255)) 'Daten aus speicherzeilen in betraege einlesen an Chr(255)
 
 
-        Eingang = tEmp(0)
-        Ausgang = tEmp(1)
-        SteuernBetrag = tEmp(2)
-        KasSteuern = tEmp(3)
-        Kas = tEmp(4)
+        Eingang = betraege(0)
+        Ausgang = betraege(1)
+        SteuernBetrag = betraege(2)
+        KasSteuern = betraege(3)
+        Kas = betraege(4)
 
-        FormD.LB_eingang.Text = tEmp(0)
-        FormD.LB_Ausgang.Text = tEmp(1)
-        FormD.LB_SteuerBetrag.Text = tEmp(2)
-        FormD.LB_KasSteuer.Text = tEmp(3)
-        FormD.LB_Kas.Text = tEmp(4)
+        FormD.LB_eingang.Text = betraege(0)
+        FormD.LB_Ausgang.Text = betraege(1)
+        FormD.LB_SteuerBetrag.Text = betraege(2)
+        FormD.LB_KasSteuer.Text = betraege(3)
+        FormD.LB_Kas.Text = betraege(4)
 
     End Sub
 
