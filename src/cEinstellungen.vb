@@ -306,7 +306,7 @@ Public Class cEinstellungen
         End With
 
 
-        Dim num, num2 As Integer
+        Dim schriftNr, groesse As Integer
         ' ComboBox mit Schriftnamen befüllen
         Dim ofonts As ComboBox.ObjectCollection = ComBox(2).Items
         For Each fscript As FontFamily In Drawing.FontFamily.Families
@@ -316,9 +316,9 @@ Public Class cEinstellungen
         ' After filling, nothing is selected and Text is empty, so this test is true. Setting Text
         ' raises SelectedIndexChanged, which stores Schrift again and calls schriftGeaendert.
         If ComBox(2).Text.Length < 2 Then
-            For num = 0 To (ComBox(2).Items.Count - 1)
-                If ComBox(2).Items(num).ToString = "Microsoft Sans Serif" Then
-                    FormD.var.Schrift = (ComBox(2).Items(num).ToString)
+            For schriftNr = 0 To (ComBox(2).Items.Count - 1)
+                If ComBox(2).Items(schriftNr).ToString = "Microsoft Sans Serif" Then
+                    FormD.var.Schrift = ComBox(2).Items(schriftNr).ToString
                     ComBox(2).Text = FormD.var.Schrift
                     Exit For
                 End If
@@ -328,9 +328,9 @@ Public Class cEinstellungen
         ' Runs only if the first font was not found. If neither font exists, Schrift keeps its old
         ' value and no font is selected.
         If ComBox(2).Text.Length < 2 Then
-            For num = 0 To (ComBox(2).Items.Count - 1)
-                If ComBox(2).Items(num).ToString = "Arial" Then
-                    FormD.var.Schrift = (ComBox(2).Items(num).ToString)
+            For schriftNr = 0 To (ComBox(2).Items.Count - 1)
+                If ComBox(2).Items(schriftNr).ToString = "Arial" Then
+                    FormD.var.Schrift = ComBox(2).Items(schriftNr).ToString
                     ComBox(2).Text = FormD.var.Schrift
                     Exit For
                 End If
@@ -338,8 +338,8 @@ Public Class cEinstellungen
         End If
 
         ' The list holds only "5" to "15", so CInt in the handler always gets a number.
-        For num2 = 5 To 15
-            ComBox(3).Items.Add(num2.ToString)
+        For groesse = 5 To 15
+            ComBox(3).Items.Add(groesse.ToString)
         Next
         FormD.var.SchriftGroesse = 8
         ComBox(3).Text = FormD.var.SchriftGroesse.ToString
