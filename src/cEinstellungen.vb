@@ -352,9 +352,9 @@ Public Class cEinstellungen
 
 
     Private Sub ComBox__SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim ComBox1 As ComboBox = CType(sender, ComboBox)
+        Dim kombo As ComboBox = CType(sender, ComboBox)
 
-        If ComBox1.Name = "ComBox0" Then
+        If kombo.Name = "ComBox0" Then
             Dim enablePrinters(1) As Object   ' To store the parameter to be passed to method
 
             Dim prtD As PrintDialog   'erstellen des eigenen Drucker anstatt zu verwenden des windows standart dialogs
@@ -401,7 +401,7 @@ Public Class cEinstellungen
             End Try
         End If
 
-        If ComBox1.Name = "ComBox1" Then   'PapierFormat
+        If kombo.Name = "ComBox1" Then   'PapierFormat
             ' The index is valid only because PapirFormate adds the names in the same order as
             ' PaperSizes. If the list is sorted or filtered, a different paper gets picked.
             FormD.ps = FormD.pd.PrinterSettings.PaperSizes.Item(ComBox(1).SelectedIndex)
@@ -418,11 +418,11 @@ Public Class cEinstellungen
             FormD.DGV.DGVBreite()
             FormD.DGV.schriftGeaendert()
         End If
-        If ComBox1.Name = "ComBox2" Then  'Schriftart
+        If kombo.Name = "ComBox2" Then  'Schriftart
             FormD.var.Schrift = ComBox(2).Text
             FormD.DGV.schriftGeaendert()
         End If
-        If ComBox1.Name = "ComBox3" Then   'Schriftgröße
+        If kombo.Name = "ComBox3" Then   'Schriftgröße
             FormD.var.SchriftGroesse = CInt(ComBox(3).Text)
             FormD.DGV.schriftGeaendert()
         End If
