@@ -434,7 +434,7 @@ Public Class cEinstellungen
     ''' </summary>
     Private Sub PapirFormate()
         Dim i As Integer
-        Dim _arr() As String
+        Dim _PapierNamen() As String
         Dim _PapierFormat As String = "A4"   'OS Deutsch
         Dim _Textgetrennt As String = ""
         Dim _IndexPapierFormat As Integer = 0      'index des Papierform
@@ -447,11 +447,11 @@ Public Class cEinstellungen
             ' The loop below stops at Count - 1, so that entry is never read.
             _Textgetrennt = _Textgetrennt & ComBox(1).Items(i).ToString & Chr(255)
         Next
-        _arr = _Textgetrennt.Split(Chr(255))  'Nur mit chr(255) getrennter Text (Texte aus Papierformat)
+        _PapierNamen = _Textgetrennt.Split(Chr(255))  'Nur mit chr(255) getrennter Text (Texte aus Papierformat)
         For i = 0 To ComBox(1).Items.Count - 1
             ' This is a substring match, so a name such as "A4 Extra" wins if it comes first. If
             ' no name matches, nothing is selected.
-            If _arr(i).Contains(_PapierFormat) = True Then
+            If _PapierNamen(i).Contains(_PapierFormat) = True Then
                 ' Selecting the item raises SelectedIndexChanged, which applies this paper size.
                 ComBox(1).Text = ComBox(1).Items(i).ToString
                 _IndexPapierFormat = i
