@@ -411,81 +411,81 @@ Public Class fDrucken
     'Daten von  Form1.DGV_1 in das Array KopfArray übertragen und die Längen ermitteln_______________________________________________________
     Private Sub KopfdatenEinlesen()
         Dim maxString As String = ""
-        Dim coloumn, zeile As Integer
+        Dim spalte, zeile As Integer
         Dim KopfArrayZeile As Integer
 
         LB_1.Items.Clear()
         ' Only visible columns of Form1.DGV_1 get a KopfArray entry. DGV_1Nr keeps the source
         ' column index, and DGVNr the index in this preview grid.
-        For coloumn = 0 To dgvSpaltenZahl
-            If Form1.DGV_1.Columns.Item(coloumn).Visible Then
+        For spalte = 0 To dgvSpaltenZahl
+            If Form1.DGV_1.Columns.Item(spalte).Visible Then
 
                 ' A fixed sample string stands in for the widest date when measuring.
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Datum" Then maxString = "19.01.1950"
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Beleg" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Datum" Then maxString = "19.01.1950"
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Beleg" Then
                     maxString = ""
                     For zeile = 0 To dgvLinienZahl
-                        If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString).Length > maxString.Length Then _
-                            maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString)
+                        If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString).Length > maxString.Length Then _
+                            maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString)
                     Next
                 End If
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Konto" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Konto" Then
                     maxString = ""
                     For zeile = 0 To dgvLinienZahl
-                        If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString).Length > maxString.Length Then _
-                            maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString)
+                        If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString).Length > maxString.Length Then _
+                            maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString)
                     Next
                 End If
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Anmerkung" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Anmerkung" Then
                     maxString = ""
                     For zeile = 0 To dgvLinienZahl
-                        If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString).Length > maxString.Length Then _
-                            maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString)
+                        If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString).Length > maxString.Length Then _
+                            maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString)
                     Next
                 End If
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Kategorie" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Kategorie" Then
                     maxString = ""
                     For zeile = 0 To dgvLinienZahl
-                        If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString).Length > maxString.Length Then _
-                            maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString)
+                        If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString).Length > maxString.Length Then _
+                            maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString)
                     Next
                 End If
                 ' For the total columns, the sample string is the total shown in Form1. The same
                 ' text goes into the last preview row.
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Eingang" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Eingang" Then
                     maxString = ""
                     maxString = Form1.TB_Eingang.Text
                 End If
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Steuer" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Steuer" Then
                     maxString = ""
                     For zeile = 0 To dgvLinienZahl
-                        If Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString.Length > maxString.Length Then _
-                            maxString = Form1.DGV_1.Rows.Item(zeile).Cells.Item(coloumn).Value.ToString
+                        If Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString.Length > maxString.Length Then _
+                            maxString = Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString
                     Next
                 End If
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Ausgang" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Ausgang" Then
                     maxString = ""
                     maxString = Form1.TB_Ausgang.Text
                 End If
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "SteuernBetrag" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "SteuernBetrag" Then
                     maxString = ""
                     maxString = Form1.TB_Steuern.Text
                 End If
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "KasSteuer" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "KasSteuer" Then
                     maxString = ""
                     maxString = Form1.TB_KasseSteuern.Text
                 End If
-                If Form1.DGV_1.Columns.Item(coloumn).Name = "Kas" Then
+                If Form1.DGV_1.Columns.Item(spalte).Name = "Kas" Then
                     maxString = ""
                     maxString = Form1.TB_Kasse.Text
                 End If
                 ' A column whose name matches none of the cases above reuses maxString from the
                 ' previous visible column.
                 With mDrucken.KopfArray(KopfArrayZeile)
-                    .DGV_1Nr = coloumn 'nur wenn die spalte Sichtbar ist, Also als KopfArray.legth
+                    .DGV_1Nr = spalte 'nur wenn die spalte Sichtbar ist, Also als KopfArray.legth
                     .DGVNr = KopfArrayZeile
-                    .KName = Form1.DGV_1.Columns.Item(coloumn).Name
-                    .KText = Form1.DGV_1.Columns.Item(coloumn).HeaderText
+                    .KName = Form1.DGV_1.Columns.Item(spalte).Name
+                    .KText = Form1.DGV_1.Columns.Item(spalte).HeaderText
                     .LString = maxString
                     ' Width and height are measured with the current schrift, so schrift must be
                     ' set before this method runs.
