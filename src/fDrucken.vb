@@ -333,7 +333,7 @@ Public Class fDrucken
         ' edge. For example, widths 80, 60 and 50 give edges 0, 80 and 140.
         ReDim spBreiten(DGV.ColumnCount, 3)
         For a As Integer = 0 To DGV.ColumnCount - 1
-            spBreiten(a, 0) = (DGV.Columns.Item(a).Width)
+            spBreiten(a, 0) = DGV.Columns.Item(a).Width
         Next
         LB_1.Items.Clear()
         For a As Integer = 0 To DGV.ColumnCount - 1
@@ -584,7 +584,7 @@ Public Class fDrucken
                 For zeile As Integer = 0 To datenzeilen
                     If Not IsDBNull(Form1.DGV_1.Rows.Item(zeile).Cells.Item("SteuernBetrag").Value) Then
                         wert = Form1.DGV_1.Rows.Item(zeile).Cells.Item("SteuernBetrag").Value
-                        DGV.Rows.Item(zeile).Cells.Item("SteuernBetrag").Value = (wert).ToString("N2")
+                        DGV.Rows.Item(zeile).Cells.Item("SteuernBetrag").Value = wert.ToString("N2")
                     End If
                 Next
             End If
@@ -602,7 +602,7 @@ Public Class fDrucken
                 For zeile As Integer = 0 To datenzeilen
                     If Not IsDBNull(Form1.DGV_1.Rows.Item(zeile).Cells.Item("Kas").Value) Then
                         wert = Form1.DGV_1.Rows.Item(zeile).Cells.Item("Kas").Value
-                        DGV.Rows.Item(zeile).Cells.Item("Kas").Value = (wert).ToString("N2")
+                        DGV.Rows.Item(zeile).Cells.Item("Kas").Value = wert.ToString("N2")
                     End If
                 Next
             End If
