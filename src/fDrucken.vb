@@ -286,7 +286,7 @@ Public Class fDrucken
             ' PaperSize in both lists. Sizes are in mm, e.g. 827 x 1169 becomes 210.058 x 296.926.
             LB_1.Items.Add(size.Width * 0.254 & "  " & size.Height * 0.254)
         Next
-        Dim strTemp As String = ""
+        Dim strFormate As String = ""
         Dim Feldelement() As String
 
         papierformat = "A4" 'Welches Papierformat soll benutzt werden??
@@ -294,10 +294,10 @@ Public Class fDrucken
         For a As Integer = 0 To CB_Papierformat.Items.Count - 1
             ' Every name is joined with Chr(255) and split again. Feldelement(a) matches Items(a)
             ' only as long as no paper name itself contains Chr(255).
-            strTemp = strTemp & CB_Papierformat.Items(a).ToString & Chr(255)
+            strFormate = strFormate & CB_Papierformat.Items(a).ToString & Chr(255)
         Next
         'das String in einzelne Elemente zerlegen (Zerlegungs-Zeichen(s) = Chr(255)
-        Feldelement = strTemp.Split(Chr(255))
+        Feldelement = strFormate.Split(Chr(255))
 
         For a As Integer = 0 To CB_Papierformat.Items.Count - 1
             ' Contains matches the first name in printer order that has "A4" anywhere in it, not
@@ -359,8 +359,8 @@ Public Class fDrucken
         Dim SpaltenBreiteSchieben As Integer = 20  'um diese Zahle werden die Sp nach rechts verschoben
         SpaltenBreiten()
         For a As Integer = 0 To DGV.ColumnCount - 1
-            Dim str As Double = spBreiten(a, 2)
-            str = 4.3
+            Dim wert As Double = spBreiten(a, 2)
+            wert = 4.3
             ' No PageUnit is set on this page and no 4.3 scaling is applied, so the pixel offsets
             ' are drawn in the default page unit.
             e.Graphics.DrawLine(New Pen(Color.Black, 0.2), spBreiten(a, 2) + SpaltenBreiteSchieben, 160, spBreiten(a, 2) + SpaltenBreiteSchieben, 170)
