@@ -33,7 +33,6 @@ Module mDrucken
 
     Public Function GetStringLengthAsPixel2(ByVal temp As String, ByVal font2use As Font) As SizeF
         Dim MyLabel As New Label
-        Dim faktor As SizeF
         Dim MyFont As New Font("Arial", 5)
         MyFont.Dispose()
 
@@ -47,9 +46,7 @@ Module mDrucken
         End With
 
         ' The size is the label's own Width and Height after setting font and text.
-        faktor = New SizeF(fDrucken.LB_Test.Width, fDrucken.LB_Test.Height)
-
-        GetStringLengthAsPixel2 = faktor
+        GetStringLengthAsPixel2 = New SizeF(fDrucken.LB_Test.Width, fDrucken.LB_Test.Height)
     End Function
 
     Public Structure DGVkopf
