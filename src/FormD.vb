@@ -81,7 +81,7 @@ Public Class FormD
         BT_vorschau.BringToFront()
     End Sub
     '- - - - - - - - - - - - - - - - - - - - - 
-    Private Sub frmAbout_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FormD_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         PA_Abschluss.Width = Me.Width
         PA_Abschluss.Left = -5
         PA_Abschluss.Width = Me.Width

@@ -148,13 +148,13 @@ Public Class cEinstellungen
             End With
             AddHandler TB(i).KeyPress, AddressOf TB_KeyPress
             If i = 0 Then
-                AddHandler TB(i).Validated, AddressOf TB_LostFocus0
+                AddHandler TB(i).Validated, AddressOf TB_Validated0
             ElseIf i = 1 Then
-                AddHandler TB(i).Validated, AddressOf TB_LostFocus1
+                AddHandler TB(i).Validated, AddressOf TB_Validated1
             ElseIf i = 2 Then
-                AddHandler TB(i).Validated, AddressOf TB_LostFocus2
+                AddHandler TB(i).Validated, AddressOf TB_Validated2
             Else
-                AddHandler TB(i).Validated, AddressOf TB_LostFocus3
+                AddHandler TB(i).Validated, AddressOf TB_Validated3
             End If
         Next i
 
@@ -467,24 +467,24 @@ Public Class cEinstellungen
                 e.Handled = True
         End Select
     End Sub
-    Private Sub TB_LostFocus0(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TB_Validated0(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Writing the stored value back into the box shows the value that var actually holds after
         ' the assignment. An empty box gives 0, which var raises to the printer minimum.
         FormD.var.RandOben = Val(TB(0).Text)
         TB(0).Text = FormD.var.RandOben.ToString
         PapierrandGrafisch()
     End Sub
-    Private Sub TB_LostFocus1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TB_Validated1(ByVal sender As Object, ByVal e As System.EventArgs)
         FormD.var.RandRechts = Val(TB(1).Text)
         TB(1).Text = FormD.var.RandRechts.ToString
         PapierrandGrafisch()
     End Sub
-    Private Sub TB_LostFocus2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TB_Validated2(ByVal sender As Object, ByVal e As System.EventArgs)
         FormD.var.RandUnten = Val(TB(2).Text)
         TB(2).Text = FormD.var.RandUnten.ToString
         PapierrandGrafisch()
     End Sub
-    Private Sub TB_LostFocus3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TB_Validated3(ByVal sender As Object, ByVal e As System.EventArgs)
         FormD.var.RandLinks = Val(TB(3).Text)
         TB(3).Text = FormD.var.RandLinks.ToString
         PapierrandGrafisch()
