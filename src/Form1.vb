@@ -148,18 +148,18 @@ Public Class Form1
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         ' Wie beim Doppelklick gilt die ausgewählte Zeile.
-        DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 1
-        DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
-        DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
+        DGV.akZeilenNr = CInt(BindingNavigatorPositionItem.Text) - 1
+        DGV.akID = DGV_1.Rows(DGV.akZeilenNr).Cells(0).Value
+        DGV.akIDsec = DGV_1.Rows(DGV.akZeilenNr).Cells(1).Value
         fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Kopieren"
         fDatensatzBearbeiten.ShowDialog()
     End Sub
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         ' Wie beim Doppelklick gilt die ausgewählte Zeile.
-        DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 1
-        DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
-        DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
+        DGV.akZeilenNr = CInt(BindingNavigatorPositionItem.Text) - 1
+        DGV.akID = DGV_1.Rows(DGV.akZeilenNr).Cells(0).Value
+        DGV.akIDsec = DGV_1.Rows(DGV.akZeilenNr).Cells(1).Value
         fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Bearbeiten"
         fDatensatzBearbeiten.ShowDialog()
     End Sub
@@ -200,12 +200,12 @@ Public Class Form1
         If e.RowIndex = -1 Then Exit Sub
         ' The navigator position is 1-based, so minus 1 gives the row index. The row comes from
         ' the navigator, not from e.RowIndex, so both must stay on the same list.
-        DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 1
+        DGV.akZeilenNr = CInt(BindingNavigatorPositionItem.Text) - 1
         DGV.akSpaltenName = DGV_1.Columns(DGV_1.CurrentCell.ColumnIndex).Name
         ' Cells 0 and 1 are read as the record keys on every edit path of this form. The first two
         ' grid columns must keep that order.
-        DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
-        DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
+        DGV.akID = DGV_1.Rows(DGV.akZeilenNr).Cells(0).Value
+        DGV.akIDsec = DGV_1.Rows(DGV.akZeilenNr).Cells(1).Value
 
         fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Bearbeiten"
         fDatensatzBearbeiten.ShowDialog()
@@ -237,10 +237,10 @@ Public Class Form1
             If DGV_1.RowCount = 1 Then
                 ' A single row is handled here because the check below exits for fewer than 2
                 ' rows. This path never reaches the line that sets tasReturn.
-                DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 1
+                DGV.akZeilenNr = CInt(BindingNavigatorPositionItem.Text) - 1
                 DGV.akSpaltenName = DGV_1.Columns(DGV_1.CurrentCell.ColumnIndex).Name
-                DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
-                DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
+                DGV.akID = DGV_1.Rows(DGV.akZeilenNr).Cells(0).Value
+                DGV.akIDsec = DGV_1.Rows(DGV.akZeilenNr).Cells(1).Value
 
                 fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Bearbeiten"
                 fDatensatzBearbeiten.ShowDialog()
@@ -251,10 +251,10 @@ Public Class Form1
 
             'Letzter Eintrag 
             If CInt(BindingNavigatorPositionItem.Text) = DGV_1.RowCount Then
-                DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 1
+                DGV.akZeilenNr = CInt(BindingNavigatorPositionItem.Text) - 1
                 DGV.akSpaltenName = DGV_1.Columns(DGV_1.CurrentCell.ColumnIndex).Name
-                DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
-                DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
+                DGV.akID = DGV_1.Rows(DGV.akZeilenNr).Cells(0).Value
+                DGV.akIDsec = DGV_1.Rows(DGV.akZeilenNr).Cells(1).Value
 
                 fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Bearbeiten"
                 fDatensatzBearbeiten.ShowDialog()
@@ -263,10 +263,10 @@ Public Class Form1
             Else
                 'Wenn letzter Eitnrag erreicht dann Aktionsverhinderung
                 'sonst Mit BEarbeiten weiter
-                DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 1
+                DGV.akZeilenNr = CInt(BindingNavigatorPositionItem.Text) - 1
                 DGV.akSpaltenName = DGV_1.Columns(DGV_1.CurrentCell.ColumnIndex).Name
-                DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
-                DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
+                DGV.akID = DGV_1.Rows(DGV.akZeilenNr).Cells(0).Value
+                DGV.akIDsec = DGV_1.Rows(DGV.akZeilenNr).Cells(1).Value
                 fDatensatzBearbeiten.DatensatzNeuBearbeitenKopieren = "Bearbeiten"
                 fDatensatzBearbeiten.ShowDialog()
 
@@ -292,12 +292,12 @@ Public Class Form1
                 ' After Return the grid has already moved one row down. So the 1-based navigator
                 ' position minus 2 is the row index of the record just edited: position 5 means
                 ' the cursor is now on row index 4, and the edited record is row index 3.
-                DGV.akColumNr = CInt(BindingNavigatorPositionItem.Text) - 2
-                DGV.akID = DGV_1.Rows(DGV.akColumNr).Cells(0).Value
-                DGV.akIDsec = DGV_1.Rows(DGV.akColumNr).Cells(1).Value
+                DGV.akZeilenNr = CInt(BindingNavigatorPositionItem.Text) - 2
+                DGV.akID = DGV_1.Rows(DGV.akZeilenNr).Cells(0).Value
+                DGV.akIDsec = DGV_1.Rows(DGV.akZeilenNr).Cells(1).Value
                 ' Selection goes back to column index 6 of that row, so Return leaves the cursor
                 ' on the edited record and not on the next one.
-                DGV_1.CurrentCell = DGV_1.Item(6, DGV.akColumNr)
+                DGV_1.CurrentCell = DGV_1.Item(6, DGV.akZeilenNr)
                 DGV_1.CurrentCell.Selected = True
 
             End If

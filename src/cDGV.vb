@@ -51,7 +51,7 @@ Public Class cDGV
     Private _eaSteuerBetrag As Boolean = True
     Private _eaKasseBetrag As Boolean = True
     Private _eaSteuerBrutto As Boolean = True
-    Property akColumNr As Integer
+    Property akZeilenNr As Integer
     Property akSpaltenName As String
     Property akID As Integer
     Property akIDsec As Integer
@@ -1662,13 +1662,13 @@ Public Class cDGV
         akIDsec = MaxIDsec
         ' The row is looked up in the grid, not in ds, because the binding source sorts by Datum
         ' and the grid order differs from the table order.
-        akColumNr = akDgvNr(akIDsec)
+        akZeilenNr = akDgvNr(akIDsec)
         akSpaltenName = "Datum"
-        Form1.BindingSource1.Position = akColumNr
+        Form1.BindingSource1.Position = akZeilenNr
         mKasseBerechnen.KassenBerechnen()
         ' The position is set again after the totals are recalculated, so the cursor ends on the
         ' new row.
-        Form1.BindingSource1.Position = Form1.DGV.akColumNr
+        Form1.BindingSource1.Position = Form1.DGV.akZeilenNr
 
 
     End Sub
@@ -1718,7 +1718,7 @@ Public Class cDGV
             ds.Tables(0).Rows(i).Item("Ausgang") = DBNull.Value
         End If
         mKasseBerechnen.KassenBerechnen()
-        Form1.BindingSource1.Position = Form1.DGV.akColumNr
+        Form1.BindingSource1.Position = Form1.DGV.akZeilenNr
 
 
     End Sub

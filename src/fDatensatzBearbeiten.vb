@@ -195,57 +195,57 @@ Public Class fDatensatzBearbeiten
         ' Cells 6 to 13 of the current row hold date, receipt, account, note, category, income,
         ' tax and expense. A DBNull date falls back to today, and a DBNull amount becomes "0",
         ' which TextboxenEinstellen shows as an empty box.
-        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(6).Value) Then
+        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(6).Value) Then
             TB_Datum.Text = Date.Now.Date
         Else
-            TB_Datum.Text = CDate(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(6).Value.ToString).Date
+            TB_Datum.Text = CDate(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(6).Value.ToString).Date
         End If
 
-        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(7).Value) Then
+        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(7).Value) Then
             TB_Beleg.Text = ""
         Else
-            TB_Beleg.Text = Trim(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(7).Value.ToString)
+            TB_Beleg.Text = Trim(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(7).Value.ToString)
         End If
 
-        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(8).Value) Then
+        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(8).Value) Then
             CB_Konto.Text = ""
         Else
-            CB_Konto.Text = Trim(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(8).Value.ToString)
+            CB_Konto.Text = Trim(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(8).Value.ToString)
         End If
 
-        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(9).Value) Then
+        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(9).Value) Then
             TB_Anmerkung.Text = ""
         Else
-            TB_Anmerkung.Text = Trim(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(9).Value.ToString)
+            TB_Anmerkung.Text = Trim(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(9).Value.ToString)
         End If
 
-        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(10).Value) Then
+        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(10).Value) Then
             CB_Kategorie.Text = ""
         Else
-            CB_Kategorie.Text = Trim(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(10).Value.ToString)
+            CB_Kategorie.Text = Trim(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(10).Value.ToString)
         End If
 
-        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(11).Value) Then
+        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(11).Value) Then
             TB_Eingang.Text = "0"
         Else
-            TB_Eingang.Text = Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(11).Value.ToString
+            TB_Eingang.Text = Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(11).Value.ToString
         End If
 
-        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(12).Value) Then
+        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(12).Value) Then
             CB_Steuer.Text = ""
         Else
 
             ' The grid holds the rate as a fraction and the box shows it as a percentage. For
             ' example, 0.19 becomes 19, and TextboxenEinstellen later turns that into 19.0% using
             ' the culture's separator.
-            CB_Steuer.Text = CDbl(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(12).Value) * 100
+            CB_Steuer.Text = CDbl(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(12).Value) * 100
 
         End If
 
-        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(13).Value) Then
+        If IsDBNull(Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(13).Value) Then
             TB_Ausgang.Text = "0"
         Else
-            TB_Ausgang.Text = Form1.DGV_1.Rows(Form1.DGV.akColumNr).Cells(13).Value.ToString
+            TB_Ausgang.Text = Form1.DGV_1.Rows(Form1.DGV.akZeilenNr).Cells(13).Value.ToString
         End If
 
         Call TextboxenEinstellen()

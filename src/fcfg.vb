@@ -308,7 +308,7 @@ Public Class fcfg
         ds.Tables(0).Rows(46)(1) = mVar.Ort
         ds.Tables(0).Rows(47)(1) = mVar.Tel
         ds.Tables(0).Rows(48)(1) = mVar.Projektname
-        ds.Tables(0).Rows(49)(1) = Form1.DGV.akColumNr
+        ds.Tables(0).Rows(49)(1) = Form1.DGV.akZeilenNr
         ds.Tables(0).Rows(50)(1) = Form1.DGV.akID
         ds.Tables(0).Rows(51)(1) = Form1.DGV.akIDsec
         ds.Tables(0).Rows(52)(1) = mVar.Pro
@@ -409,9 +409,9 @@ Public Class fcfg
             End If
 
             If IsDBNull(ds.Tables(0).Rows(49)(1)) = False Then
-                Form1.DGV.akColumNr = ds.Tables(0).Rows(49)(1)
+                Form1.DGV.akZeilenNr = ds.Tables(0).Rows(49)(1)
             Else
-                Form1.DGV.akColumNr = 0
+                Form1.DGV.akZeilenNr = 0
             End If
 
             If IsDBNull(ds.Tables(0).Rows(50)(1)) = False Then
@@ -439,8 +439,8 @@ Public Class fcfg
             End If
 
 
-            ' Restores the main grid's current row from the saved akColumNr.
-            Form1.BindingSource1.Position = Form1.DGV.akColumNr
+            ' Restores the main grid's current row from the saved akZeilenNr.
+            Form1.BindingSource1.Position = Form1.DGV.akZeilenNr
 
         Catch ex As Exception
 
