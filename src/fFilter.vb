@@ -128,15 +128,15 @@ Public Class fFilter
 
     Private Sub myButton_click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bt As Button = CType(sender, Button)
-        Dim s As Integer = 0
-        Dim x As Boolean
+        Dim nr As Integer = 0
+        Dim aktiviert As Boolean
         Dim vonMonat As Integer = -1
         Dim bisMonat As Integer = -1
-        x = 0
+        aktiviert = False
         ' The number after the four-character "MBT_" prefix is the array index. Option Strict Off
         ' converts the text to Integer, so the prefix must stay four characters long.
-        s = bt.Name.Substring(4, bt.Name.Length - 4)    ' den gedrückten Button ermitteln
-        Dim c, i, aktiverBereich, gesucht1, gesucht2, vorM, nachM As Integer
+        nr = bt.Name.Substring(4, bt.Name.Length - 4)    ' den gedrückten Button ermitteln
+        Dim inaktiverBereich, i, aktiverBereich, aktivDanach, aktivDavor As Integer
         ' Variablen aufgrund der Zusammenstellung mit other Buttons
         Dim anfang, ende As Integer
 
@@ -146,25 +146,25 @@ Public Class fFilter
             mVar.FilterMonat = CType(vonMonat, String) & Chr(255) & CType(bisMonat, String)
             If bt.BackColor = Color.GreenYellow Then
                 bt.BackColor = Me.BackColor
-                x = False
+                aktiviert = False
             Else
                 bt.BackColor = Color.GreenYellow
-                x = True
+                aktiviert = True
             End If
 
             ' aktive Buttons festellen
             aktiverBereich = 0
-            c = 0
+            inaktiverBereich = 0
             For i = 0 To 11
                 If myButton(i).BackColor = Color.GreenYellow Then
                     aktiverBereich = aktiverBereich + 1
                 Else
-                    c = c + 1
+                    inaktiverBereich = inaktiverBereich + 1
                 End If
             Next i
 
             ' Alle Knöpfe gedcrückt, oder keiner gedrückt, dann Filter löschen
-            If aktiverBereich = 12 Or c = 12 Then
+            If aktiverBereich = 12 Or inaktiverBereich = 12 Then
                 mFilter.TagMonatJahrInVariablen()
             Else
                 ' Gibt es einen zusammenhängenden Bereich< oder müssen zb. Filtereinstellungen geändert werden
@@ -173,7 +173,7 @@ Public Class fFilter
                     ' A newly lit button can leave a gap. Every button between the lowest and the
                     ' highest lit one is lit, so the months form one block. Example: 2 is lit,
                     ' then 6 is clicked, which gives 2..6.
-                    If x = True Then ' Button wurde aktiviert
+                    If aktiviert = True Then ' Button wurde aktiviert
                         For i = 0 To 11 ' hier wird das hellgrüne BackColor gesucht um eine Gruppe zu erkennen.
                             ' vonMonat is still -1 here, so the second test never excludes an
                             ' index. The loop simply finds the lowest lit button.
@@ -201,37 +201,37 @@ Public Class fFilter
                     Else
                         ' Button wurde ausgeschaltet die Tage vor und nach dem deaktivierten werden ermittelt 
                         ' Prüfen Wieviele vor und nach dem deaktivierten Button aktiv sind
-                        vorM = 0
-                        nachM = 0
-                        For i = s + 1 To 11
+                        aktivDanach = 0
+                        aktivDavor = 0
+                        For i = nr + 1 To 11
                             If myButton(i).BackColor = Color.GreenYellow Then
-                                vorM = vorM + 1
+                                aktivDanach = aktivDanach + 1
                             Else
                                 Exit For
                             End If
                         Next i
 
-                        For i = s - 1 To 0 Step -1
+                        For i = nr - 1 To 0 Step -1
                             If myButton(i).BackColor = Color.GreenYellow Then
-                                nachM = nachM + 1
+                                aktivDavor = aktivDavor + 1
                             Else
                                 Exit For
                             End If
                         Next i
 
-                        mVar.FilterMonat = CType(nachM, String) & Chr(255) & CType(vorM, String)
+                        mVar.FilterMonat = CType(aktivDavor, String) & Chr(255) & CType(aktivDanach, String)
                         ' The longer run of lit months next to the cleared button survives and the
                         ' other side is cleared, so the selection stays one block. Example: with
-                        ' 2..8 lit, clicking 4 gives vorM 4 and nachM 2, so 4 down to 0 is cleared
-                        ' and 5..8 remains. Clicking 7 instead gives vorM 1 and nachM 5, so 7..11
-                        ' is cleared and 2..6 remains. On a tie, such as 2..6 with 4 clicked, the
-                        ' earlier part 2..3 stays.
-                        If vorM < nachM + 1 Then ' Falls der deaktivierte Button in der Mitte einer Kette steht.
-                            For i = s To 11
+                        ' 2..8 lit, clicking 4 gives aktivDanach 4 and aktivDavor 2, so 4 down to
+                        ' 0 is cleared and 5..8 remains. Clicking 7 instead gives aktivDanach 1 and
+                        ' aktivDavor 5, so 7..11 is cleared and 2..6 remains. On a tie, such as 2..6
+                        ' with 4 clicked, the earlier part 2..3 stays.
+                        If aktivDanach < aktivDavor + 1 Then ' Falls der deaktivierte Button in der Mitte einer Kette steht.
+                            For i = nr To 11
                                 myButton(i).BackColor = Me.BackColor
                             Next i
                         Else
-                            For i = s To 0 Step -1
+                            For i = nr To 0 Step -1
                                 myButton(i).BackColor = Me.BackColor
 
                             Next i
@@ -316,33 +316,33 @@ Public Class fFilter
     End Sub
     Private Sub BT_Tag_click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bt As Button = CType(sender, Button)
-        Dim s As Integer = 0
-        Dim x As Boolean
-        Dim vonMonat As Integer = -1
-        Dim bisMonat As Integer = -1
-        x = 0
-        s = bt.Name.Substring(4, bt.Name.Length - 4)    ' den gedrückten Button ermitteln
-        Dim c, i, aktiverBereich, gesucht1, gesucht2, vorM, nachM As Integer
+        Dim nr As Integer = 0
+        Dim aktiviert As Boolean
+        Dim vonTag As Integer = -1
+        Dim bisTag As Integer = -1
+        aktiviert = False
+        nr = bt.Name.Substring(4, bt.Name.Length - 4)    ' den gedrückten Button ermitteln
+        Dim inaktiverBereich, i, aktiverBereich, aktivDanach, aktivDavor As Integer
         ' Variablen aufgrund der Zusammenstellung mit other Buttons
         Dim anfang, ende As Integer
 
         If mVar.JahrMonatTagEinAus = True Then
             If bt.BackColor = Color.GreenYellow Then
                 bt.BackColor = Me.BackColor
-                x = False
+                aktiviert = False
             Else
                 bt.BackColor = Color.GreenYellow
-                x = True
+                aktiviert = True
             End If
 
             ' aktive Buttons festellen
             aktiverBereich = 0
-            c = 0
+            inaktiverBereich = 0
             For i = 0 To 30
                 If BT_Tag(i).BackColor = Color.GreenYellow Then
                     aktiverBereich = aktiverBereich + 1
                 Else
-                    c = c + 1
+                    inaktiverBereich = inaktiverBereich + 1
                 End If
             Next i
 
@@ -352,29 +352,29 @@ Public Class fFilter
                 mFilter.TagMonatJahrInVariablen()
                 Exit Sub
             End If
-            If c = 31 Then
+            If inaktiverBereich = 31 Then
                 mFilter.TagMonatJahrInVariablen()
                 Exit Sub
             End If
             ' Gibt es einen zusammenhängenden Bereich< oder müssen zb. Filtereinstellungen geändert werden
 
             If aktiverBereich > 1 Then  'aktive Bereiche erkennen
-                If x = True Then ' Button wurde aktiviert
+                If aktiviert = True Then ' Button wurde aktiviert
                     For i = 0 To 30 ' hier wird das hellgrüne BackColor gesucht um eine Gruppe zu erkennen.
-                        If BT_Tag(i).BackColor = Color.GreenYellow And Not (vonMonat = i) Then
-                            vonMonat = i
+                        If BT_Tag(i).BackColor = Color.GreenYellow And Not (vonTag = i) Then
+                            vonTag = i
                             Exit For
                         End If
                     Next
-                    For i = 30 To vonMonat + 1 Step -1
+                    For i = 30 To vonTag + 1 Step -1
                         If BT_Tag(i).BackColor = Color.GreenYellow Then
-                            bisMonat = i
+                            bisTag = i
                             Exit For
                         End If
                     Next
 
-                    anfang = vonMonat
-                    ende = bisMonat
+                    anfang = vonTag
+                    ende = bisTag
 
                     For i = anfang To ende
                         BT_Tag(i).BackColor = Color.GreenYellow
@@ -383,19 +383,19 @@ Public Class fFilter
                 Else
                     ' Button wurde ausgeschaltet die Tage vor und nach dem deaktivierten werden ermittelt 
                     ' Prüfen Wieviele vor und nach dem deaktivierten Button aktiv sind
-                    vorM = 0
-                    nachM = 0
-                    For i = s + 1 To 30
+                    aktivDanach = 0
+                    aktivDavor = 0
+                    For i = nr + 1 To 30
                         If BT_Tag(i).BackColor = Color.GreenYellow Then
-                            vorM = vorM + 1
+                            aktivDanach = aktivDanach + 1
                         Else
                             Exit For
                         End If
                     Next i
 
-                    For i = s - 1 To 0 Step -1
+                    For i = nr - 1 To 0 Step -1
                         If BT_Tag(i).BackColor = Color.GreenYellow Then
-                            nachM = nachM + 1
+                            aktivDavor = aktivDavor + 1
                         Else
                             Exit For
                         End If
@@ -403,12 +403,12 @@ Public Class fFilter
 
                     ' Same rule as for months: the longer run of lit days around the cleared
                     ' button survives, and on a tie the earlier part stays.
-                    If vorM < nachM + 1 Then ' Falls der deaktivierte Button in der Mitte einer Kette steht.
-                        For i = s To 30
+                    If aktivDanach < aktivDavor + 1 Then ' Falls der deaktivierte Button in der Mitte einer Kette steht.
+                        For i = nr To 30
                             BT_Tag(i).BackColor = Me.BackColor
                         Next i
                     Else
-                        For i = s To 0 Step -1
+                        For i = nr To 0 Step -1
                             BT_Tag(i).BackColor = Me.BackColor
                         Next i
                     End If
@@ -420,23 +420,23 @@ Public Class fFilter
             If mVar.JahrMonatTagEinAus = True Then
                 For i = 0 To 30
                     If BT_Tag(i).BackColor = Color.GreenYellow Then
-                        vonMonat = i '<
+                        vonTag = i '<
                         Exit For
                     Else
-                        vonMonat = -1 '<
+                        vonTag = -1 '<
                     End If
                 Next i
                 For i = 30 To 0 Step -1
                     If BT_Tag(i).BackColor = Color.GreenYellow Then
-                        bisMonat = i '<
+                        bisTag = i '<
                         Exit For
                     Else
-                        bisMonat = -1 '<
+                        bisTag = -1 '<
                     End If
                 Next i
                 ' Days are stored as zero-based indices. Days 5 to 20 become "4" & Chr(255) &
                 ' "19".
-                mVar.FilterTag = CType(vonMonat, String) & Chr(255) & CType(bisMonat, String)
+                mVar.FilterTag = CType(vonTag, String) & Chr(255) & CType(bisTag, String)
             End If
 
         End If
