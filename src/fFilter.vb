@@ -137,8 +137,6 @@ Public Class fFilter
         ' converts the text to Integer, so the prefix must stay four characters long.
         nr = bt.Name.Substring(4, bt.Name.Length - 4)    ' den gedrückten Button ermitteln
         Dim inaktiverBereich, i, aktiverBereich, aktivDanach, aktivDavor As Integer
-        ' Variablen aufgrund der Zusammenstellung mit other Buttons
-        Dim anfang, ende As Integer
 
         If mVar.JahrMonatTagEinAus = True Then
             ' This presets -1/-1. Only the partial-selection branch rewrites it, so with all or no
@@ -191,10 +189,7 @@ Public Class fFilter
                             End If
                         Next
 
-                        anfang = vonMonat
-                        ende = bisMonat
-
-                        For i = anfang To ende
+                        For i = vonMonat To bisMonat
                             myButton(i).BackColor = Color.GreenYellow
                         Next i
 
@@ -323,8 +318,6 @@ Public Class fFilter
         aktiviert = False
         nr = bt.Name.Substring(4, bt.Name.Length - 4)    ' den gedrückten Button ermitteln
         Dim inaktiverBereich, i, aktiverBereich, aktivDanach, aktivDavor As Integer
-        ' Variablen aufgrund der Zusammenstellung mit other Buttons
-        Dim anfang, ende As Integer
 
         If mVar.JahrMonatTagEinAus = True Then
             If bt.BackColor = Color.GreenYellow Then
@@ -373,10 +366,7 @@ Public Class fFilter
                         End If
                     Next
 
-                    anfang = vonTag
-                    ende = bisTag
-
-                    For i = anfang To ende
+                    For i = vonTag To bisTag
                         BT_Tag(i).BackColor = Color.GreenYellow
                     Next i
 
