@@ -693,7 +693,7 @@ Public Class fFilter
     Public ds1 As DataSet
     Public cmb1 As DbCommandBuilder = New SqlCeCommandBuilder
     Public Sub dbFilterLaden()
-        Dim htTemp As String
+        Dim FilterNameHt As String
         Dim i As Integer
 
         '   DB laden
@@ -745,7 +745,7 @@ Public Class fFilter
 
         ' Aktuell eingestellten Filter speichern: den Namen des Filters, nicht den alten Text der Auswahl,
         ' sonst lädt TS_FlterAuswahl_SelectedIndexChanged den alten Filter über einen neu gewählten.
-        htTemp = mVar.FilterName
+        FilterNameHt = mVar.FilterName
 
         ' falls Filter kein Filter vorhanden ist
         If DGV.Rows.Count > 0 Then
@@ -759,7 +759,7 @@ Public Class fFilter
                 End If
             Next
         End If
-        Form1.TS_FlterAuswahl.Text = htTemp
+        Form1.TS_FlterAuswahl.Text = FilterNameHt
     End Sub
 
     Private Sub LB_KontoAnzeige_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LB_KontoAnzeige.DoubleClick
