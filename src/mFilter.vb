@@ -158,8 +158,8 @@ Module mFilter
     End Sub
 
     Private Sub myButtonTagAus()
-        For Tage = 0 To 11
-            fFilter.myButton(Tage).BackColor = fFilter.BackColor
+        For i = 0 To 11
+            fFilter.myButton(i).BackColor = fFilter.BackColor
         Next
     End Sub
 
@@ -206,7 +206,7 @@ Module mFilter
         Dim Feld() As String
 
 
-        Dim booRätsel As Boolean
+        Dim booGefunden As Boolean
         Dim n As Integer
         Dim m As Integer
         myconnection.ConnectionString = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
@@ -237,7 +237,7 @@ Module mFilter
         End If
 
 
-        booRätsel = False
+        booGefunden = False
         If myset.Tables(0).Rows.Count > 0 Then
 
 
@@ -248,17 +248,17 @@ Module mFilter
 
                     If Trim(myset.Tables(0).Rows(n).Item("Konto").ToString()) = Trim(Feld(m)) Then
                         fFilter.LB_KontoFilter.Items.Add(Trim(myset.Tables(0).Rows(n).Item("Konto").ToString()))
-                        ' booRätsel records whether this row matched any saved name and is reset
+                        ' booGefunden records whether this row matched any saved name and is reset
                         ' for the next row.
-                        booRätsel = True
+                        booGefunden = True
                     End If
 
                 Next
 
-                If Not booRätsel Then
+                If Not booGefunden Then
                     fFilter.LB_KontoAnzeige.Items.Add(Trim(myset.Tables(0).Rows(n).Item("Konto").ToString()))
                 Else
-                    booRätsel = False
+                    booGefunden = False
                 End If
 
             Next
@@ -276,7 +276,7 @@ Module mFilter
         Dim myconnection As New SqlCeConnection
         Dim Feld() As String
 
-        Dim booRätsel As Boolean
+        Dim booGefunden As Boolean
         Dim n As Integer
         Dim m As Integer
 
@@ -307,7 +307,7 @@ Module mFilter
         End If
 
 
-        booRätsel = False
+        booGefunden = False
         If myset.Tables(0).Rows.Count > 0 Then
 
 
@@ -317,15 +317,15 @@ Module mFilter
 
                     If Trim(myset.Tables(0).Rows(n).Item("Kategorie").ToString()) = Trim(Feld(m)) Then
                         fFilter.LB_KategorieFilter.Items.Add(Trim(myset.Tables(0).Rows(n).Item("Kategorie").ToString()))
-                        booRätsel = True
+                        booGefunden = True
                     End If
 
                 Next
 
-                If Not booRätsel Then
+                If Not booGefunden Then
                     fFilter.LB_KategorieAnzeige.Items.Add(Trim(myset.Tables(0).Rows(n).Item("Kategorie").ToString()))
                 Else
-                    booRätsel = False
+                    booGefunden = False
                 End If
 
             Next
