@@ -350,28 +350,28 @@ Module mFilter
 
     Public Sub FilterSpeichern(ByVal strFiltername As String)
         Dim n As Integer
-        Dim Filter As String
+        Dim strFilter As String
 
         ' The field order here is the stored layout of a saved filter: fields are separated by
         ' Chr(254), and a reader that splits on Chr(254) depends on each position, so inserting,
         ' removing or reordering a line changes the meaning of every filter saved before.
-        Filter = FilterDatumBis & Chr(254)
-        Filter &= FilterDatumVon & Chr(254)
-        Filter &= FilterJahrVon & Chr(254)
-        Filter &= FilterJahrBis & Chr(254)
-        Filter &= FilterJahr & Chr(254)
-        Filter &= FilterKategorie & Chr(254)
-        Filter &= FilterKonto & Chr(254)
-        Filter &= FilterMonat & Chr(254)
-        Filter &= FilterTag & Chr(254)
-        Filter &= FilterTag & Chr(254)
-        Filter &= JahrMonatTagEinAus & Chr(254)
-        Filter &= DatumEinAus
+        strFilter = FilterDatumBis & Chr(254)
+        strFilter &= FilterDatumVon & Chr(254)
+        strFilter &= FilterJahrVon & Chr(254)
+        strFilter &= FilterJahrBis & Chr(254)
+        strFilter &= FilterJahr & Chr(254)
+        strFilter &= FilterKategorie & Chr(254)
+        strFilter &= FilterKonto & Chr(254)
+        strFilter &= FilterMonat & Chr(254)
+        strFilter &= FilterTag & Chr(254)
+        strFilter &= FilterTag & Chr(254)
+        strFilter &= JahrMonatTagEinAus & Chr(254)
+        strFilter &= DatumEinAus
 
         fFilter.ds1.Tables(0).Rows.Add()
         ' Rows.Add() appended the new row, so the last index is the one just added.
         fFilter.ds1.Tables(0).Rows(fFilter.ds1.Tables(0).Rows.Count - 1)("FilterName") = Trim(strFiltername)
-        fFilter.ds1.Tables(0).Rows(fFilter.ds1.Tables(0).Rows.Count - 1)("Filter") = Filter
+        fFilter.ds1.Tables(0).Rows(fFilter.ds1.Tables(0).Rows.Count - 1)("Filter") = strFilter
 
         fFilter.BindingSource1.MoveLast()
         FilterDateiSpeichern()
