@@ -211,7 +211,7 @@ Module mFilter
         Dim m As Integer
         myconnection.ConnectionString = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
 
-        mycommand.CommandText = ("Select * from Konto")
+        mycommand.CommandText = "Select * from Konto"
         mycommand.Connection = myconnection
         myadapter.SelectCommand = mycommand
         ' FillSchema and Fill open a closed connection themselves and close it again afterwards.
@@ -282,7 +282,7 @@ Module mFilter
 
         myconnection.ConnectionString = "Data Source= " & akDateiPfad & "; Password= " & Password & "; Encrypt = TRUE;"
 
-        mycommand.CommandText = ("Select * from Kategorie")
+        mycommand.CommandText = "Select * from Kategorie"
         mycommand.Connection = myconnection
         myadapter.SelectCommand = mycommand
         myadapter.FillSchema(myset, SchemaType.Source)
