@@ -126,7 +126,7 @@ Module mFilterAuswahl
         Filter = ""
         Dim FilterDatumTextArray() As String
         Dim i As Integer
-        Dim FilterDatumTag As String
+        Dim FilterTeil As String
 
         ' Year, month and day conditions apply only in year/month/day mode, and each one also
         ' requires DatumEinAus to be False. So when both modes are on, only the date range is
@@ -151,7 +151,7 @@ Module mFilterAuswahl
                 End If
             End If
 
-            FilterDatumTag = ""
+            FilterTeil = ""
             If Not IsNothing(FilterMonat) And DatumEinAus = False Then
                 If FilterMonat.Length > 1 Then
                     ' A month is stored as two zero-based indexes joined by Chr(255), and +1 turns
@@ -162,9 +162,9 @@ Module mFilterAuswahl
                     If FilterDatumTextArray.Length = 2 Then
                         If IsNumeric(FilterDatumTextArray(0)) And IsNumeric(FilterDatumTextArray(1)) Then
                             If CInt(FilterDatumTextArray(0)) = CInt(FilterDatumTextArray(1)) Then
-                                If CInt(FilterDatumTextArray(0)) > -1 Then FilterDatumTag = "(Monat = '" & CInt(FilterDatumTextArray(0)) + 1 & "')"
+                                If CInt(FilterDatumTextArray(0)) > -1 Then FilterTeil = "(Monat = '" & CInt(FilterDatumTextArray(0)) + 1 & "')"
                             Else
-                                FilterDatumTag = "(Monat >= '" & CInt(FilterDatumTextArray(0)) + 1 & "' and Monat <= '" & CInt(FilterDatumTextArray(1)) + 1 & "')"
+                                FilterTeil = "(Monat >= '" & CInt(FilterDatumTextArray(0)) + 1 & "' and Monat <= '" & CInt(FilterDatumTextArray(1)) + 1 & "')"
                             End If
                         End If
                     Else
@@ -173,15 +173,15 @@ Module mFilterAuswahl
             End If
             ' Each part is wrapped in parentheses and joined with " and ", so the or-lists of
             ' accounts and categories stay grouped.
-            If FilterDatumTag <> "" Then
+            If FilterTeil <> "" Then
                 If Filter <> "" Then
-                    Filter &= " and " & FilterDatumTag
+                    Filter &= " and " & FilterTeil
                 Else
-                    Filter &= FilterDatumTag
+                    Filter &= FilterTeil
                 End If
             End If
 
-            FilterDatumTag = ""
+            FilterTeil = ""
             If Not IsNothing(FilterTag) And DatumEinAus = False Then
                 If FilterTag.Length > 1 Then
                     ' Days use the same two-index form as months, so "0" Chr(255) "0" gives (Tag =
@@ -190,57 +190,57 @@ Module mFilterAuswahl
                     If FilterDatumTextArray.Length = 2 Then
                         If IsNumeric(FilterDatumTextArray(0)) And IsNumeric(FilterDatumTextArray(1)) Then
                             If CInt(FilterDatumTextArray(0)) = CInt(FilterDatumTextArray(1)) Then
-                                If CInt(FilterDatumTextArray(0)) > -1 Then FilterDatumTag = "(Tag = '" & CInt(FilterDatumTextArray(0)) + 1 & "')"
+                                If CInt(FilterDatumTextArray(0)) > -1 Then FilterTeil = "(Tag = '" & CInt(FilterDatumTextArray(0)) + 1 & "')"
                             Else
-                                FilterDatumTag = "(Tag >= '" & CInt(FilterDatumTextArray(0)) + 1 & "' and Tag <= '" & CInt(FilterDatumTextArray(1)) + 1 & "')"
+                                FilterTeil = "(Tag >= '" & CInt(FilterDatumTextArray(0)) + 1 & "' and Tag <= '" & CInt(FilterDatumTextArray(1)) + 1 & "')"
                             End If
                         End If
                     Else
                     End If
                 End If
             End If
-            If FilterDatumTag <> "" Then
+            If FilterTeil <> "" Then
                 If Filter <> "" Then
-                    Filter &= " and " & FilterDatumTag
+                    Filter &= " and " & FilterTeil
                 Else
-                    Filter &= FilterDatumTag
+                    Filter &= FilterTeil
                 End If
             End If
 
         End If
 
         If DatumEinAus = True Then
-            FilterDatumTag = ""
+            FilterTeil = ""
             If Not IsNothing(FilterDatumVon) Or Not IsNothing(FilterDatumBis) And DatumEinAus = True Then
                 ' Dates are written as yyyy-MM-dd whatever format they were typed in. If only one
                 ' side parses, that side gives an open bound.
                 If IsDate(FilterDatumVon) Or IsDate(FilterDatumBis) Then
                     If IsDate(FilterDatumVon) And IsDate(FilterDatumBis) Then
                         If CDate(FilterDatumVon) = CDate(FilterDatumBis) Then
-                            FilterDatumTag = "(Datum = '" & CDate(FilterDatumVon).ToString("yyyy-MM-dd") & "')"
+                            FilterTeil = "(Datum = '" & CDate(FilterDatumVon).ToString("yyyy-MM-dd") & "')"
                         Else
-                            FilterDatumTag = "(Datum >= '" & CDate(FilterDatumVon).ToString("yyyy-MM-dd") & "' and Datum <= '" & CDate(FilterDatumBis).ToString("yyyy-MM-dd") & "')"
+                            FilterTeil = "(Datum >= '" & CDate(FilterDatumVon).ToString("yyyy-MM-dd") & "' and Datum <= '" & CDate(FilterDatumBis).ToString("yyyy-MM-dd") & "')"
                         End If
                     ElseIf IsDate(FilterDatumVon) Then
-                        FilterDatumTag = "(Datum >= '" & CDate(FilterDatumVon).ToString("yyyy-MM-dd") & "')"
+                        FilterTeil = "(Datum >= '" & CDate(FilterDatumVon).ToString("yyyy-MM-dd") & "')"
                     Else
-                        FilterDatumTag = "(Datum <= '" & CDate(FilterDatumBis).ToString("yyyy-MM-dd") & "')"
+                        FilterTeil = "(Datum <= '" & CDate(FilterDatumBis).ToString("yyyy-MM-dd") & "')"
                     End If
                 End If
             End If
 
-            If FilterDatumTag <> "" Then
+            If FilterTeil <> "" Then
                 If Filter <> "" Then
-                    Filter &= " and " & FilterDatumTag
+                    Filter &= " and " & FilterTeil
                 Else
-                    Filter &= FilterDatumTag
+                    Filter &= FilterTeil
                 End If
             End If
         End If
 
-        FilterDatumTag = ""
+        FilterTeil = ""
         If Not IsNothing(FilterKonto) And Not FilterKonto = "" Then
-            FilterDatumTag = "("
+            FilterTeil = "("
             ' The chosen accounts are joined with Chr(255) and combined with "or". For example
             ' "Bank" Chr(255) "Kasse" gives (Konto = 'Bank' or Konto = 'Kasse').
             Dim FilterDatumTextArry() As String = FilterKonto.Split(Chr(255))
@@ -248,41 +248,41 @@ Module mFilterAuswahl
             For i = 0 To FilterDatumTextArry.Length - 1
                 ' Single quotes are doubled so that names containing an apostrophe still form a
                 ' valid expression literal.
-                FilterDatumTag &= "Konto = '" & Replace(FilterDatumTextArry(i), "'", "''") & "'"
+                FilterTeil &= "Konto = '" & Replace(FilterDatumTextArry(i), "'", "''") & "'"
                 If i < FilterDatumTextArry.Length - 1 Then
-                    FilterDatumTag &= " or "
+                    FilterTeil &= " or "
                 End If
             Next
-            FilterDatumTag &= ")"
+            FilterTeil &= ")"
 
         End If
-        If FilterDatumTag <> "" Then
+        If FilterTeil <> "" Then
             If Filter <> "" Then
-                Filter &= " and " & FilterDatumTag
+                Filter &= " and " & FilterTeil
             Else
-                Filter &= FilterDatumTag
+                Filter &= FilterTeil
             End If
         End If
 
-        FilterDatumTag = ""
+        FilterTeil = ""
         If Not IsNothing(FilterKategorie) And Not FilterKategorie = "" Then
-            FilterDatumTag = "("
+            FilterTeil = "("
             Dim FilterDatumTextArry() As String = FilterKategorie.Split(Chr(255))
 
             For i = 0 To FilterDatumTextArry.Length - 1
-                FilterDatumTag &= "Kategorie = '" & Replace(FilterDatumTextArry(i), "'", "''") & "'"
+                FilterTeil &= "Kategorie = '" & Replace(FilterDatumTextArry(i), "'", "''") & "'"
                 If i < FilterDatumTextArry.Length - 1 Then
-                    FilterDatumTag &= " or "
+                    FilterTeil &= " or "
                 End If
             Next
-            FilterDatumTag &= ")"
+            FilterTeil &= ")"
         End If
 
-        If FilterDatumTag <> "" Then
+        If FilterTeil <> "" Then
             If Filter <> "" Then
-                Filter &= " and " & FilterDatumTag
+                Filter &= " and " & FilterTeil
             Else
-                Filter &= FilterDatumTag
+                Filter &= FilterTeil
             End If
         End If
 
