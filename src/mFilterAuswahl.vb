@@ -243,13 +243,13 @@ Module mFilterAuswahl
             FilterTeil = "("
             ' The chosen accounts are joined with Chr(255) and combined with "or". For example
             ' "Bank" Chr(255) "Kasse" gives (Konto = 'Bank' or Konto = 'Kasse').
-            Dim FilterDatumTextArry() As String = FilterKonto.Split(Chr(255))
+            Dim KontoArray() As String = FilterKonto.Split(Chr(255))
 
-            For i = 0 To FilterDatumTextArry.Length - 1
+            For i = 0 To KontoArray.Length - 1
                 ' Single quotes are doubled so that names containing an apostrophe still form a
                 ' valid expression literal.
-                FilterTeil &= "Konto = '" & Replace(FilterDatumTextArry(i), "'", "''") & "'"
-                If i < FilterDatumTextArry.Length - 1 Then
+                FilterTeil &= "Konto = '" & Replace(KontoArray(i), "'", "''") & "'"
+                If i < KontoArray.Length - 1 Then
                     FilterTeil &= " or "
                 End If
             Next
@@ -267,11 +267,11 @@ Module mFilterAuswahl
         FilterTeil = ""
         If Not IsNothing(FilterKategorie) And Not FilterKategorie = "" Then
             FilterTeil = "("
-            Dim FilterDatumTextArry() As String = FilterKategorie.Split(Chr(255))
+            Dim KategorieArray() As String = FilterKategorie.Split(Chr(255))
 
-            For i = 0 To FilterDatumTextArry.Length - 1
-                FilterTeil &= "Kategorie = '" & Replace(FilterDatumTextArry(i), "'", "''") & "'"
-                If i < FilterDatumTextArry.Length - 1 Then
+            For i = 0 To KategorieArray.Length - 1
+                FilterTeil &= "Kategorie = '" & Replace(KategorieArray(i), "'", "''") & "'"
+                If i < KategorieArray.Length - 1 Then
                     FilterTeil &= " or "
                 End If
             Next
