@@ -158,7 +158,7 @@ Module mFilterAuswahl
                     ' them into month numbers. For example "2" Chr(255) "4" gives (Monat >= '3'
                     ' and Monat <= '5'). Equal indexes give one month, and equal indexes of -1 add
                     ' no condition.
-                    FilterDatumTextArray = FilterMonat.ToString.Split(Chr(255))
+                    FilterDatumTextArray = FilterMonat.Split(Chr(255))
                     If FilterDatumTextArray.Length = 2 Then
                         If IsNumeric(FilterDatumTextArray(0)) And IsNumeric(FilterDatumTextArray(1)) Then
                             If CInt(FilterDatumTextArray(0)) = CInt(FilterDatumTextArray(1)) Then
@@ -186,7 +186,7 @@ Module mFilterAuswahl
                 If FilterTag.Length > 1 Then
                     ' Days use the same two-index form as months, so "0" Chr(255) "0" gives (Tag =
                     ' '1').
-                    FilterDatumTextArray = FilterTag.ToString.Split(Chr(255))
+                    FilterDatumTextArray = FilterTag.Split(Chr(255))
                     If FilterDatumTextArray.Length = 2 Then
                         If IsNumeric(FilterDatumTextArray(0)) And IsNumeric(FilterDatumTextArray(1)) Then
                             If CInt(FilterDatumTextArray(0)) = CInt(FilterDatumTextArray(1)) Then
