@@ -83,8 +83,8 @@ Public Class ftxtExport
     Private Sub ZeigCheckBoxen()
         Dim CB() As CheckBox
         ReDim CB(dgvSpaltenZahl)
-        Dim x As Integer = 0
-        Dim y As Integer = 0
+        Dim zeile As Integer = 0
+        Dim spalte As Integer = 0
         ' Load runs again on every ShowDialog: the boxes of an earlier opening are removed first.
         For Each alt As CheckBox In Me.Controls.OfType(Of CheckBox)().ToList()
             alt.Dispose()
@@ -100,11 +100,11 @@ Public Class ftxtExport
                 .Text = arDGVKopfTextListe(i, 1)
                 ' Boxes are laid out four to a column, 150 px apart across and 20 px down. Box 5
                 ' goes to (170, 130).
-                .Location = New Point(20 + y * 150, 110 + x * 20)
-                x += 1
-                If x = 4 Then
-                    y += 1
-                    x = 0
+                .Location = New Point(20 + spalte * 150, 110 + zeile * 20)
+                zeile += 1
+                If zeile = 4 Then
+                    spalte += 1
+                    zeile = 0
                 End If
                 .Visible = True
                 .Checked = True
