@@ -163,7 +163,7 @@ Public Class ftxtExport
                     ' A DBNull cell still writes its separator, which keeps the fields of every
                     ' line in step with the header.
                     If Not IsDBNull(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) Then
-                        Kopf &= Trim(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value).ToString & Trennzeichen
+                        Kopf &= Trim(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) & Trennzeichen
                     Else
                         Kopf &= Trennzeichen
                     End If
@@ -229,7 +229,7 @@ Public Class ftxtExport
             For j As Integer = 0 To dgvSpaltenZahl
                 If arDGVKopfNameListe(j, 0) = 1 Then
                     If Not IsDBNull(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) Then
-                        Kopf &= Trim(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value).ToString & Trennzeichen
+                        Kopf &= Trim(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) & Trennzeichen
                     Else
                         Kopf &= Trennzeichen
                     End If
