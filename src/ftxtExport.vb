@@ -135,7 +135,7 @@ Public Class ftxtExport
         ErsteTempSpalten()
     End Sub
     Private Sub ErsteTempSpalten()
-        Dim Kopf As String = ""
+        Dim TextZeile As String = ""
         Dim x As Integer = 0
         Dim Zeilen As Object
         ' Rows 0 to 6 give at most seven data rows under the header; smaller grids show all their
@@ -145,17 +145,17 @@ Public Class ftxtExport
         If dgvLinienZahl <= Zeilen Then
             Zeilen = dgvLinienZahl - 1
         End If
-        Kopf = ""
+        TextZeile = ""
         For i As Integer = 0 To dgvSpaltenZahl
             If arDGVKopfTextListe(i, 0) = 1 Then
-                Kopf &= arDGVKopfTextListe(i, 1) & Trennzeichen
+                TextZeile &= arDGVKopfTextListe(i, 1) & Trennzeichen
             End If
         Next
-        If Kopf.Length > 0 Then
+        If TextZeile.Length > 0 Then
             ' Every offered separator is one character, so this removes exactly the trailing one.
-            Kopf = Kopf.Substring(0, Kopf.Length - 1)
-            LB_TempAnzeige.Items.Add(Kopf)
-            Kopf = ""
+            TextZeile = TextZeile.Substring(0, TextZeile.Length - 1)
+            LB_TempAnzeige.Items.Add(TextZeile)
+            TextZeile = ""
         End If
         For i As Integer = 0 To Zeilen
             For j As Integer = 0 To dgvSpaltenZahl
@@ -163,16 +163,16 @@ Public Class ftxtExport
                     ' A DBNull cell still writes its separator, which keeps the fields of every
                     ' line in step with the header.
                     If Not IsDBNull(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) Then
-                        Kopf &= Trim(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) & Trennzeichen
+                        TextZeile &= Trim(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) & Trennzeichen
                     Else
-                        Kopf &= Trennzeichen
+                        TextZeile &= Trennzeichen
                     End If
                 End If
             Next
-            If Kopf.Length > 0 Then
-                Kopf = Kopf.Substring(0, Kopf.Length - 1)
-                LB_TempAnzeige.Items.Add(Kopf)
-                Kopf = ""
+            If TextZeile.Length > 0 Then
+                TextZeile = TextZeile.Substring(0, TextZeile.Length - 1)
+                LB_TempAnzeige.Items.Add(TextZeile)
+                TextZeile = ""
             End If
         Next
     End Sub
@@ -197,7 +197,7 @@ Public Class ftxtExport
         End If
     End Sub
     Private Sub txtExport(ByVal Pfad As String)
-        Dim Kopf As String = ""
+        Dim TextZeile As String = ""
         Dim progress As Double = 0.0
 
         Cursor.Current = Cursors.WaitCursor
@@ -210,36 +210,36 @@ Public Class ftxtExport
         ' False overwrites an existing file; the save dialog has already asked about overwriting.
         Dim txtDatei As New IO.StreamWriter(Pfad, False)
 
-        Kopf = ""
+        TextZeile = ""
         For i As Integer = 0 To dgvSpaltenZahl
             If arDGVKopfTextListe(i, 0) = 1 Then
                 ' The file's header takes column names, while the preview shows header texts. Both
                 ' lists share the same flags.
-                Kopf &= arDGVKopfNameListe(i, 1) & Trennzeichen
+                TextZeile &= arDGVKopfNameListe(i, 1) & Trennzeichen
             End If
         Next
-        If Kopf.Length > 0 Then
-            Kopf = Kopf.Substring(0, Kopf.Length - 1)
-            LB_TempAnzeige.Items.Add(Kopf)
-            txtDatei.WriteLine(Kopf)
-            Kopf = ""
+        If TextZeile.Length > 0 Then
+            TextZeile = TextZeile.Substring(0, TextZeile.Length - 1)
+            LB_TempAnzeige.Items.Add(TextZeile)
+            txtDatei.WriteLine(TextZeile)
+            TextZeile = ""
         End If
         For i As Integer = 0 To dgvLinienZahl - 1
             fWarten.PB_1.Value = progress * i
             For j As Integer = 0 To dgvSpaltenZahl
                 If arDGVKopfNameListe(j, 0) = 1 Then
                     If Not IsDBNull(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) Then
-                        Kopf &= Trim(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) & Trennzeichen
+                        TextZeile &= Trim(dgv.Rows(i).Cells(arDGVKopfNameListe(j, 1)).value) & Trennzeichen
                     Else
-                        Kopf &= Trennzeichen
+                        TextZeile &= Trennzeichen
                     End If
                 End If
             Next
-            If Kopf.Length > 0 Then
-                Kopf = Kopf.Substring(0, Kopf.Length - 1)
-                LB_TempAnzeige.Items.Add(Kopf)
-                txtDatei.WriteLine(Kopf)
-                Kopf = ""
+            If TextZeile.Length > 0 Then
+                TextZeile = TextZeile.Substring(0, TextZeile.Length - 1)
+                LB_TempAnzeige.Items.Add(TextZeile)
+                txtDatei.WriteLine(TextZeile)
+                TextZeile = ""
             End If
         Next
         txtDatei.Close()
