@@ -61,7 +61,7 @@ Public Class Form1
         fcfg.VariablenUebergeben()
         Grundeinstellungen.sdfDateienSuchen()
         fFilter.BT_TageErstellen()
-        fFilter.BT_Erstellen()
+        fFilter.BT_MonateErstellen()
         mVar.DatumEinAus = False
         mVar.JahrMonatTagEinAus = False
 

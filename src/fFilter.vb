@@ -23,7 +23,7 @@ Public Class fFilter
     Private Sub fFilter_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         '   DB laden
         Form1.DGV.dbSpeichern()
-        BT_Erstellen()
+        BT_MonateErstellen()
         BT_TageErstellen()
         dbKatLaden()
         dbKontoLaden()
@@ -79,16 +79,16 @@ Public Class fFilter
         md = False
     End Sub
 
-    Public myButton(11) As Button
-    Public Sub BT_Erstellen()
+    Public BT_Monat(11) As Button
+    Public Sub BT_MonateErstellen()
         Dim i As Integer = 0 ' Reihe
         Dim j As Integer = 0 ' laufvariabel in der Reihe
 
         For i = 0 To 11
-            myButton(i) = New Button          ' es ist ein Array
-            With myButton(i)
+            BT_Monat(i) = New Button          ' es ist ein Array
+            With BT_Monat(i)
                 .Parent = Me
-                .Parent.Controls.Add(myButton(i))
+                .Parent.Controls.Add(BT_Monat(i))
                 .Name = "MBT_" & i
                 .BackColor = Me.BackColor
                 ' Unter Mono bleibt ein Knopf unter 22 Pixel Höhe ohne Text.
@@ -100,7 +100,7 @@ Public Class fFilter
                 .BringToFront()
                 .Cursor = Cursors.Hand
 
-                AddHandler .Click, AddressOf myButton_click
+                AddHandler .Click, AddressOf BT_Monat_click
 
 
                 ' den abschließenden Punkt dürft ihr nicht vergessen
@@ -110,23 +110,23 @@ Public Class fFilter
         Next i
 
         ' SPR(105) to SPR(116) are the month names in order. Index i is month i+1.
-        myButton(0).Text = mSprache.SPR(105) '"Januar"
-        myButton(1).Text = mSprache.SPR(106) '"Februar"
-        myButton(2).Text = mSprache.SPR(107) '"März"
-        myButton(3).Text = mSprache.SPR(108) '"April"
-        myButton(4).Text = mSprache.SPR(109) '"Mai"
-        myButton(5).Text = mSprache.SPR(110) '"Juni"
-        myButton(6).Text = mSprache.SPR(111) '"Juli"
-        myButton(7).Text = mSprache.SPR(112) '"August"
-        myButton(8).Text = mSprache.SPR(113) '"September"
-        myButton(9).Text = mSprache.SPR(114) '"Oktober"
-        myButton(10).Text = mSprache.SPR(115) '"November"
-        myButton(11).Text = mSprache.SPR(116) '"Dezember"
+        BT_Monat(0).Text = mSprache.SPR(105) '"Januar"
+        BT_Monat(1).Text = mSprache.SPR(106) '"Februar"
+        BT_Monat(2).Text = mSprache.SPR(107) '"März"
+        BT_Monat(3).Text = mSprache.SPR(108) '"April"
+        BT_Monat(4).Text = mSprache.SPR(109) '"Mai"
+        BT_Monat(5).Text = mSprache.SPR(110) '"Juni"
+        BT_Monat(6).Text = mSprache.SPR(111) '"Juli"
+        BT_Monat(7).Text = mSprache.SPR(112) '"August"
+        BT_Monat(8).Text = mSprache.SPR(113) '"September"
+        BT_Monat(9).Text = mSprache.SPR(114) '"Oktober"
+        BT_Monat(10).Text = mSprache.SPR(115) '"November"
+        BT_Monat(11).Text = mSprache.SPR(116) '"Dezember"
 
     End Sub
 
 
-    Private Sub myButton_click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BT_Monat_click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim bt As Button = CType(sender, Button)
         Dim nr As Integer = 0
         Dim aktiviert As Boolean
@@ -154,7 +154,7 @@ Public Class fFilter
             aktiverBereich = 0
             inaktiverBereich = 0
             For i = 0 To 11
-                If myButton(i).BackColor = Color.GreenYellow Then
+                If BT_Monat(i).BackColor = Color.GreenYellow Then
                     aktiverBereich = aktiverBereich + 1
                 Else
                     inaktiverBereich = inaktiverBereich + 1
@@ -175,7 +175,7 @@ Public Class fFilter
                         For i = 0 To 11 ' hier wird das hellgrüne BackColor gesucht um eine Gruppe zu erkennen.
                             ' vonMonat is still -1 here, so the second test never excludes an
                             ' index. The loop simply finds the lowest lit button.
-                            If myButton(i).BackColor = Color.GreenYellow And Not (vonMonat = i) Then
+                            If BT_Monat(i).BackColor = Color.GreenYellow And Not (vonMonat = i) Then
                                 vonMonat = i
                                 Exit For
                             End If
@@ -183,14 +183,14 @@ Public Class fFilter
                         ' With more than one lit button there is always one above vonMonat, so
                         ' bisMonat always gets set.
                         For i = 11 To vonMonat + 1 Step -1
-                            If myButton(i).BackColor = Color.GreenYellow Then
+                            If BT_Monat(i).BackColor = Color.GreenYellow Then
                                 bisMonat = i
                                 Exit For
                             End If
                         Next
 
                         For i = vonMonat To bisMonat
-                            myButton(i).BackColor = Color.GreenYellow
+                            BT_Monat(i).BackColor = Color.GreenYellow
                         Next i
 
                     Else
@@ -199,7 +199,7 @@ Public Class fFilter
                         aktivDanach = 0
                         aktivDavor = 0
                         For i = nr + 1 To 11
-                            If myButton(i).BackColor = Color.GreenYellow Then
+                            If BT_Monat(i).BackColor = Color.GreenYellow Then
                                 aktivDanach = aktivDanach + 1
                             Else
                                 Exit For
@@ -207,7 +207,7 @@ Public Class fFilter
                         Next i
 
                         For i = nr - 1 To 0 Step -1
-                            If myButton(i).BackColor = Color.GreenYellow Then
+                            If BT_Monat(i).BackColor = Color.GreenYellow Then
                                 aktivDavor = aktivDavor + 1
                             Else
                                 Exit For
@@ -223,11 +223,11 @@ Public Class fFilter
                         ' with 4 clicked, the earlier part 2..3 stays.
                         If aktivDanach < aktivDavor + 1 Then ' Falls der deaktivierte Button in der Mitte einer Kette steht.
                             For i = nr To 11
-                                myButton(i).BackColor = Me.BackColor
+                                BT_Monat(i).BackColor = Me.BackColor
                             Next i
                         Else
                             For i = nr To 0 Step -1
-                                myButton(i).BackColor = Me.BackColor
+                                BT_Monat(i).BackColor = Me.BackColor
 
                             Next i
                         End If
@@ -239,13 +239,13 @@ Public Class fFilter
                     vonMonat = -1 '<
                     bisMonat = -1 '<
                     For i = 0 To 11
-                        If myButton(i).BackColor = Color.GreenYellow Then
+                        If BT_Monat(i).BackColor = Color.GreenYellow Then
                             vonMonat = i '<
                             Exit For
                         End If
                     Next i
                     For i = 11 To 0 Step -1
-                        If myButton(i).BackColor = Color.GreenYellow Then
+                        If BT_Monat(i).BackColor = Color.GreenYellow Then
                             bisMonat = i '<
                             Exit For
                         End If
@@ -261,16 +261,16 @@ Public Class fFilter
 
     End Sub
 
-    Private Sub myButtonTagAus()
+    Private Sub BT_MonatAus()
         Dim i As Integer = 0
         For i = 0 To 11
-            myButton(i).BackColor = Me.BackColor
+            BT_Monat(i).BackColor = Me.BackColor
         Next
     End Sub
-    Private Sub myButtonTagEin()
+    Private Sub BT_MonatEin()
         Dim i As Integer = 0
         For i = 0 To 11
-            myButton(i).BackColor = Color.GreenYellow
+            BT_Monat(i).BackColor = Color.GreenYellow
         Next
     End Sub
 
@@ -1004,7 +1004,7 @@ Public Class fFilter
         ' Tage komplett?
         Dim i As Integer
         For i = 0 To 11
-            If myButton(i).BackColor = Color.GreenYellow Then
+            If BT_Monat(i).BackColor = Color.GreenYellow Then
                 found = True
                 Exit For
             End If
@@ -1012,10 +1012,10 @@ Public Class fFilter
         ' Any lit month turns this into clear-all. Only when none is lit are all twelve lit,
         ' stored as 0 to 11.
         If found Then
-            myButtonTagAus()
+            BT_MonatAus()
             mVar.FilterMonat = "-1" & Chr(255) & "-1"
         Else
-            myButtonTagEin()
+            BT_MonatEin()
 
             mVar.FilterMonat = "0" & Chr(255) & "11"
         End If

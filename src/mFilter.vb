@@ -15,7 +15,7 @@ Module mFilter
         Next
 
         For i = 0 To 11
-            fFilter.myButton(i).Enabled = True
+            fFilter.BT_Monat(i).Enabled = True
         Next
 
         fFilter.CB_JahrVon.Enabled = True
@@ -37,8 +37,8 @@ Module mFilter
         Next
 
         For i = 0 To 11
-            fFilter.myButton(i).BackColor = fFilter.BackColor
-            fFilter.myButton(i).Enabled = False
+            fFilter.BT_Monat(i).BackColor = fFilter.BackColor
+            fFilter.BT_Monat(i).Enabled = False
         Next
 
 
@@ -54,7 +54,7 @@ Module mFilter
     End Sub
 
     Public Sub AnzeigeDatumEin()
-        ' DatumEinAus must be True before GruppeJahrAnzeigen, which exits early while it is False.
+        ' DatumEinAus must be True before GruppeDatumAnzeigen, which exits early while it is False.
         DatumEinAus = True
         fFilter.PB_DatumEinAus.Image = My.Resources.Green_ball
         fFilter.TB_DatumVon.Enabled = True
@@ -64,7 +64,7 @@ Module mFilter
         fFilter.DateTimePicker1.Enabled = True
         fFilter.DateTimePicker2.Enabled = True
         fFilter.PictureBox2.Show()
-        GruppeJahrAnzeigen()
+        GruppeDatumAnzeigen()
         fFilter.TB_DatumVon.Focus()
 
     End Sub
@@ -121,7 +121,7 @@ Module mFilter
                 End If
             End If
         End If
-        myButtonTagAus()
+        BT_MonatAus()
         If Not IsNothing(FilterMonat) Then
             If FilterMonat.Length > 1 Then
                 Feld = FilterMonat.Split(Chr(255))
@@ -130,7 +130,7 @@ Module mFilter
                         Von = CInt(Feld(0))
                         Bis = CInt(Feld(1))
                         For n = Von To Bis
-                            fFilter.myButton(n).BackColor = Color.GreenYellow
+                            fFilter.BT_Monat(n).BackColor = Color.GreenYellow
                         Next
                     End If
                 End If
@@ -157,9 +157,9 @@ Module mFilter
         Next
     End Sub
 
-    Private Sub myButtonTagAus()
+    Private Sub BT_MonatAus()
         For i = 0 To 11
-            fFilter.myButton(i).BackColor = fFilter.BackColor
+            fFilter.BT_Monat(i).BackColor = fFilter.BackColor
         Next
     End Sub
 
@@ -171,7 +171,7 @@ Module mFilter
         FilterDatumBis = fFilter.TB_DatumBis.Text
     End Sub
 
-    Public Sub GruppeJahrAnzeigen()
+    Public Sub GruppeDatumAnzeigen()
 
         If Not DatumEinAus Then Exit Sub
 

@@ -308,7 +308,7 @@ Module mFilterAuswahl
         LbKontoFüllen()
         TagMonatJahrAnzeigen()
         LbKategorieFüllen()
-        GruppeJahrAnzeigen()
+        GruppeDatumAnzeigen()
 
         ' After clearing, date-range mode is on and year/month/day mode is off.
         JahrMonatTagEinAus = False

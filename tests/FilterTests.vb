@@ -149,7 +149,7 @@ Public Class FilterTests
         Ausloesen(f.PB_JahrMonatTagEinAus, "Click")
         f.CB_JahrVon.Text = "2020"
         f.CB_JahrBis.Text = "2021"
-        f.myButton(2).PerformClick()
+        f.BT_Monat(2).PerformClick()
         f.BT_Tag(9).PerformClick()
         f.BT_Tag(24).PerformClick()
     End Sub
