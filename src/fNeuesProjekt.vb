@@ -11,7 +11,7 @@ Public Class fNeuesProjekt
     Dim MSGDieDatenbankexistiertbereits As String = mSprache.SPR(276)
     Dim MSGFehler As String = mSprache.SPR(69)
 
-    Private Sub NeuesProjekt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub fNeuesProjekt_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TB_PasswordBestätigen.Hide()
         LB_PasswordBestaetigen.Hide()
         BT_Erstellen.Enabled = True

@@ -7,7 +7,7 @@ Public Class ftxtExport
 
     'Variablen für dgv
     Private dgvSpaltenZahl As Integer
-    Private dgvLinienZahl As Integer
+    Private dgvZeilenZahl As Integer
     Private dgvSpaltenEin As Integer
 
 
@@ -24,10 +24,10 @@ Public Class ftxtExport
         dgv = Form1.Controls(DgvName)
         ' This is the index of the last column, not the count: a grid with 8 columns gives 7.
         dgvSpaltenZahl = dgv.Columns.Count - 1
-        dgvLinienZahl = dgv.rows.count
+        dgvZeilenZahl = dgv.rows.count
         ' With no rows there is nothing to preview or export, so the dialog closes before the
         ' lists are built.
-        If dgvLinienZahl < 1 Then
+        If dgvZeilenZahl < 1 Then
             Me.Close()
             Exit Sub
         End If
@@ -142,8 +142,8 @@ Public Class ftxtExport
         ' rows.
         Zeilen = 6
         LB_TempAnzeige.Items.Clear()
-        If dgvLinienZahl <= Zeilen Then
-            Zeilen = dgvLinienZahl - 1
+        If dgvZeilenZahl <= Zeilen Then
+            Zeilen = dgvZeilenZahl - 1
         End If
         TextZeile = ""
         For i As Integer = 0 To dgvSpaltenZahl
@@ -205,7 +205,7 @@ Public Class ftxtExport
         fWarten.PB_1.Value = 0
         ' This is the percent per row: 200 rows give 0.5 each, and the last row sets 99.5, so the
         ' bar never reaches 100.
-        progress = 100.0 / dgvLinienZahl
+        progress = 100.0 / dgvZeilenZahl
         LB_TempAnzeige.Items.Clear()
         ' False overwrites an existing file; the save dialog has already asked about overwriting.
         Dim txtDatei As New IO.StreamWriter(Pfad, False)
@@ -224,7 +224,7 @@ Public Class ftxtExport
             txtDatei.WriteLine(TextZeile)
             TextZeile = ""
         End If
-        For i As Integer = 0 To dgvLinienZahl - 1
+        For i As Integer = 0 To dgvZeilenZahl - 1
             fWarten.PB_1.Value = progress * i
             For j As Integer = 0 To dgvSpaltenZahl
                 If arDGVKopfNameListe(j, 0) = 1 Then
