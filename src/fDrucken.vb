@@ -6,12 +6,12 @@ Public Class fDrucken
     ''' upper bounds (count − 1), which is what the VB array declarations below expect.
     ''' </summary>
     Dim dgvSpaltenZahl As Integer = Form1.DGV_1.Columns.Count - 1
-    Dim dgvLinienZahl As Integer = Form1.DGV_1.Rows.Count - 1
+    Dim dgvZeilenZahl As Integer = Form1.DGV_1.Rows.Count - 1
 
     Dim arDGVKopfNameListe(dgvSpaltenZahl, 2) As String
     Dim arDGVKopfTextListe(dgvSpaltenZahl, 2) As String
 
-    Dim arDaten(dgvLinienZahl, dgvSpaltenZahl) As String
+    Dim arDaten(dgvZeilenZahl, dgvSpaltenZahl) As String
     Dim strTemp As String = "Hallo das ist die gedruckte Zeile" & Environment.NewLine & _
     "Hallo das ist die gedruckte Zeile" & Environment.NewLine & _
     "Hallo das ist die gedruckte Zeile" & Environment.NewLine & _
@@ -424,28 +424,28 @@ Public Class fDrucken
                 If Form1.DGV_1.Columns.Item(spalte).Name = "Datum" Then maxString = "19.01.1950"
                 If Form1.DGV_1.Columns.Item(spalte).Name = "Beleg" Then
                     maxString = ""
-                    For zeile = 0 To dgvLinienZahl
+                    For zeile = 0 To dgvZeilenZahl
                         If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString).Length > maxString.Length Then _
                             maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString)
                     Next
                 End If
                 If Form1.DGV_1.Columns.Item(spalte).Name = "Konto" Then
                     maxString = ""
-                    For zeile = 0 To dgvLinienZahl
+                    For zeile = 0 To dgvZeilenZahl
                         If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString).Length > maxString.Length Then _
                             maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString)
                     Next
                 End If
                 If Form1.DGV_1.Columns.Item(spalte).Name = "Anmerkung" Then
                     maxString = ""
-                    For zeile = 0 To dgvLinienZahl
+                    For zeile = 0 To dgvZeilenZahl
                         If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString).Length > maxString.Length Then _
                             maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString)
                     Next
                 End If
                 If Form1.DGV_1.Columns.Item(spalte).Name = "Kategorie" Then
                     maxString = ""
-                    For zeile = 0 To dgvLinienZahl
+                    For zeile = 0 To dgvZeilenZahl
                         If Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString).Length > maxString.Length Then _
                             maxString = Trim(Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString)
                     Next
@@ -458,7 +458,7 @@ Public Class fDrucken
                 End If
                 If Form1.DGV_1.Columns.Item(spalte).Name = "Steuer" Then
                     maxString = ""
-                    For zeile = 0 To dgvLinienZahl
+                    For zeile = 0 To dgvZeilenZahl
                         If Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString.Length > maxString.Length Then _
                             maxString = Form1.DGV_1.Rows.Item(zeile).Cells.Item(spalte).Value.ToString
                     Next
@@ -501,9 +501,9 @@ Public Class fDrucken
     'Datan eionlesen_____________________________________________________________________________________
     Private Sub DatenInDGVEinlesen()
         ' At most 8 data rows (0 to 7) are copied. With fewer source rows, datenzeilen =
-        ' dgvLinienZahl, the last row's index, e.g. 4 gives rows 0 to 4.
+        ' dgvZeilenZahl, the last row's index, e.g. 4 gives rows 0 to 4.
         Dim datenzeilen = 7
-        If dgvLinienZahl < datenzeilen Then datenzeilen = dgvLinienZahl
+        If dgvZeilenZahl < datenzeilen Then datenzeilen = dgvZeilenZahl
         ' datenzeilen + 2 rows are added. The two extra rows at the end take the "... ." marker
         ' and the totals.
         For a As Integer = 0 To datenzeilen + 1
