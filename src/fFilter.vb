@@ -721,7 +721,7 @@ Public Class fFilter
         cmb1.DataAdapter = da1
 
         ' Mono: sonst greift das Raster beim Tausch der Tabelle auf seine alte Position zu, die der neuen fehlen kann.
-        BindingSource1.Position = 0
+        DGV.DataSource = Nothing
         BindingSource1.DataSource = ds1.Tables(0)
         ' Rows are sorted by name, and the two filter menus below are filled in this order.
         BindingSource1.Sort = "FilterName ASC"

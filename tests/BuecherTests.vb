@@ -41,6 +41,24 @@ Public Class BuecherTests
     End Sub
 
     <Fact>
+    Sub NeuesKassenbuchOhneFilterNachEinemMitGespeichertemFilter()
+        Programm.Starten(pro:=True)
+        ProjektdatenEingeben(Function(f) f.ProjektdatenBearbeitenToolStripMenuItem, Nothing, "Alt GmbH", Nothing)
+        FilterTests.ImFilterdialog(Function(f) f.TS_FilterBearbeiten, Sub(f)
+                                                                          FilterTests.Speichern(f, "Alles")
+                                                                          f.BT_OK.PerformClick()
+                                                                      End Sub)
+        ProjektdatenEingeben(Function(f) f.TS_NeueDatei, "Buch2", "Neu AG", "geheim")
+        Assert.Equal("Buch2.sdf Neu AG", Offen())
+        Programm.Ausfuehren(Sub()
+                                Assert.Empty(Forms.fFilter.DGV.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow))
+                                Assert.Empty(Forms.Form1.TS_FlterAuswahl.Items)
+                            End Sub)
+        Oeffnen("Cashbook.sdf")
+        Assert.Equal("Cashbook.sdf Alt GmbH", Offen())
+    End Sub
+
+    <Fact>
     Sub FalschesPasswortWirdAbgelehntAbbrechenBehaeltDasOffeneKassenbuch()
         Programm.Starten(pro:=True)
         ProjektdatenEingeben(Function(f) f.TS_NeueDatei, "Zweit", "Zweit AG", "geheim2")

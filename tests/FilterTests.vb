@@ -47,7 +47,7 @@ Public Class FilterTests
     ''' laufen in Ausfuehren, so dass ein Fehler den Test scheitern lässt und Dialoge, die sie öffnen
     ''' (Filter speichern, Meldungen), beantwortet werden.
     ''' </summary>
-    Private Sub ImFilterdialog(ByVal knopf As Func(Of Form1, ToolStripItem), ByVal schritte As Action(Of fFilter))
+    Friend Shared Sub ImFilterdialog(ByVal knopf As Func(Of Form1, ToolStripItem), ByVal schritte As Action(Of fFilter))
         Dim zurueck As Boolean = False
         Dim fehler As Exception = Nothing
         Programm.Ausfuehren(Sub()
@@ -108,7 +108,7 @@ Public Class FilterTests
     End Function
 
     ''' <summary>Speichert unter dem Namen; ein Fehler beim Speichern lässt den Test scheitern.</summary>
-    Private Sub Speichern(ByVal f As fFilter, ByVal name As String)
+    Friend Shared Sub Speichern(ByVal f As fFilter, ByVal name As String)
         Dim fehler As Exception = Nothing
         Programm.Antwort(Of FilterSpeichern)(Sub(s)
                                                  Try
